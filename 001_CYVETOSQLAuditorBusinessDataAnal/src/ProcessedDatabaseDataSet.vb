@@ -1,0 +1,2 @@
+Partial Class ProcessedDatabaseDataSet
+End Class

@@ -1,0 +1,3 @@
+Partial Class ProcessedDatabaseStatsDataSet
+
+End Class

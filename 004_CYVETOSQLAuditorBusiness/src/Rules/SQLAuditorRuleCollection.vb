@@ -1,0 +1,524 @@
+Option Compare Text
+Option Explicit On
+Option Strict On
+
+Imports System.IO
+Imports CYVETO.Framework.Data
+Imports QryRulesAll
+Imports CYVETO.SQLAuditor.Common
+Imports CYVETO.SQLAuditor.Business.Rules
+Imports CYVETO.SQLAuditor.Common.Const_AppConn
+
+Namespace Rules
+
+	Partial Public Class SQLAuditorRuleCollection
+		Inherits CollectionBase
+
+		Default Public Shadows ReadOnly Property Item(ByVal intIndex As Integer) As IRule
+			Get
+				Return CType(List.Item(intIndex), IRule)
+			End Get
+		End Property
+
+		''' <summary>
+		''' This is a linear search that returns the first match. Option Compare Text makes the ID
+		''' match ignore case. It returns Nothing when no rule matches.
+		''' </summary>
+		Default Public Shadows ReadOnly Property Item(ByVal pstrKeyFind As String) As IRule
+			Get
+				' ...so you can just loop through the array to find the right one
+				Dim nextRule As IRule
+
+				For Each nextRule In List
+					If nextRule.RuleID = pstrKeyFind Then
+						Return nextRule
+					End If
+				Next
+
+				Return Nothing
+			End Get
+		End Property
+
+		Private m_ruleResults As RuleCheckingResults
+		Public Property RuleProcessedResult() As RuleCheckingResults
+			Get
+				Return m_ruleResults
+			End Get
+			Set(ByVal Value As RuleCheckingResults)
+				m_ruleResults = Value
+			End Set
+		End Property
+
+#Region " ctors "
+		'Add Rule object manully here
+		'This is expence to add new rule, but the real way
+		'to manager rule will mess up Security info, can not
+		'called services to retreive data for other rules, but
+		'the rule itself. So, now, let's go with the normal way.
+		' will put the add rule object programmic at the last step, trace to find all the service file,
+		'instantiate object call, is this one listed in service.
+		Public ProcessingTimeoutRulesNumber As Integer = 0
+		Public ProcessingAdventureRulesNumber As Integer = 0
+		'************
+		Public Sub New()
+			' LoadRules reads the rule rows from the field filled here, so the data set must be
+			' loaded first, or LoadRules fails on an empty reference.
+			LoadRuleDataSet()
+			LoadRules()
+		End Sub
+
+#End Region
+
+#Region " methods "
+
+		Public Shadows Sub Add(ByVal pruleNew As IRule)
+			List.Add(pruleNew)
+		End Sub
+
+		Public Sub Remove(ByVal pintIndex As Integer)
+			List.RemoveAt(pintIndex)
+		End Sub
+
+		Public Function GetRule(ByVal enumRuleId As ERuleID) As SQLAuditorRuleBase
+			' The enum member name is used as the key, so stored RuleIDs must match ERuleID names,
+			' ignoring case.
+			Return GetRule(CType(enumRuleId, [Enum]).ToString)
+		End Function
+
+		Public Function GetRule(ByVal RuleId As String) As SQLAuditorRuleBase
+			' This throws InvalidCastException if the item found is an IRule but not a
+			' SQLAuditorRuleBase. A missing ID returns Nothing.
+			Return CType(Me.Item(RuleId), SQLAuditorRuleBase)
+		End Function
+
+		Public Function GetRule(ByVal orderIndex As Integer) As SQLAuditorRuleBase
+			Dim rb As SQLAuditorRuleBase
+			' Enumerating as SQLAuditorRuleBase throws if any item is another IRule. Only the
+			' first rule with the given OrderIndex is returned.
+			For Each rb In Me
+				If rb.OrderIndex = orderIndex Then
+					Return rb
+				End If
+			Next
+			Return Nothing
+		End Function
+
+		Private Sub LoadRules()
+			Dim ds1 As New CYVETO.SQLAuditor.RAD.Data.tblRuleCategoryDataSet
+			Dim ds11 As New CYVETO.SQLAuditor.RAD.BusinessService.tblRuleCategoryService
+			Dim s As Integer = ds11.GetAll(ds1)
+			Dim enumRuleId As ERuleID
+			Dim drRule As CYVETO.SQLAuditor.RAD.Data.tblRuleDataSet.tblRuleRow
+			Dim ru As SQLAuditorRuleBase
+			For Each drRule In ds.tblRule
+				ru = Nothing
+				' Enum.Parse throws on a RuleID that names no ERuleID member. The Case Else branch
+				' only sees IDs that parse but have no checker below.
+				enumRuleId = CType(System.Enum.Parse(GetType(ERuleID), drRule.RuleID, True), ERuleID)
+				Select Case enumRuleId
+						'Please refer to data.tblRule Control
+						'Convention
+					Case ERuleID.Rule001ObjectPrefixViolatesConvention : ru = New RuleObjectPrefixViolatesConvention
+						'Naming and Design
+					Case ERuleID.Rule002ObjectNameHasSpace : ru = New RuleObjectNameHasSpace
+					Case ERuleID.Rule003ObjectNameIsReservedWord : ru = New RuleObjectNameIsReservedWord
+						'Datatypes and Nullability
+					Case ERuleID.Rule009DatatypeOfVarcharOrCharIsTooHigh, ERuleID.Rule010DatatypeIsTooLong, ERuleID.Rule033DefaultDataTypeForCharacterDataIsVarchar, ERuleID.Rule038DefaultDataTypeForNumericDataIsInteger : ru = New RuleDatatypeCheck
+					Case ERuleID.Rule006ColumnAllowNullVsNotNull, ERuleID.Rule007PrimaryKeyConstraintHasNullable, ERuleID.Rule008UniqueKeyConstraintHasNullable, ERuleID.Rule034IdentityColumnDoesNotAllowNulls : ru = New RuleConstraintCheck
+					Case ERuleID.Rule011IsDatatypeDatetimeUsedWhereSmalldatetimeMightBeAcceptable : ru = New RuleDatatypeDatetimeToSmalldatetime
+					Case ERuleID.Rule022IsRowguidColumnHasIndex : ru = New RuleRowguidColumnHasIndex
+						'Indexes, Keys and Constraints
+					Case ERuleID.Rule012DoesTableHaveClusteredIndex : ru = New RuleTableMissingClusteredIndex
+					Case ERuleID.Rule021DoesTableHavePrimaryKey : ru = New RuleTableMissingPrimaryKey
+					Case ERuleID.Rule013DoesTableHaveTimestamp : ru = New RuleTableMissingTimestamp
+					Case ERuleID.Rule014DoesTableHaveLastModified : ru = New RuleTableMissingLastModified
+					Case ERuleID.Rule015DoesTableHaveStandardColumns : ru = New RuleTableMissingStandardColumns
+					Case ERuleID.Rule023RowIsBiggerThanPage : ru = New RuleRowWontFitOnPage
+					Case ERuleID.Rule024TableNamesTooLong : ru = New RuleTableLongName
+						'Storage
+					Case ERuleID.Rule032FillFactorOnIndexesIsNonStandard : ru = New RuleFillFactorNotStandard
+					Case ERuleID.Rule036DatatypeOfIntegerPrimaryKeyShouldBeIdentity : ru = New RuleDataTypeIntegerPrimaryKeyToIdentity
+
+						'Data Integrity
+					Case ERuleID.Rule025CheckBadRelationships, ERuleID.Rule026CheckIndexForForeignKey, ERuleID.Rule019CheckDisabledRelationships, ERuleID.Rule020CheckMissingRelationships, ERuleID.Rule037CheckNoCascadeDeleteOnRelationships, ERuleID.Rule027CheckNoCascadeUpdOnRelationships : ru = New RuleRelationshipCheck(drRule.RuleID)
+					Case ERuleID.Rule028CheckDataReferentialIntegrity : ru = New RuleDataReferentialIntegrityCheck
+					Case ERuleID.Rule029DataStartsWithEmptyLine : ru = New RuleDataStartsWithEmptyLine
+					Case ERuleID.Rule030DataInStringColumnsStartsOrEndsWithSpace : ru = New RuleDataStartsWithSpace
+						'Check date data
+					Case ERuleID.Rule032CheckValidDatetimeRange : ru = New RuleDateDataViolatesUserSettings
+
+						'Stored Procedures
+					Case ERuleID.Rule016CheckObjectNameUnsynchronizedWithScript : ru = New RuleObjectNameUnsynchronizedWithScript
+					Case ERuleID.Rule017CheckObjectIsOwnedByDbo : ru = New RuleObjectIsOwnedByDbo
+					Case ERuleID.Rule018VerifyStoredProcSpHasDescription : ru = New RuleProcMissingStandardDescription
+					Case ERuleID.Rule039NoStoredProcsIdentifiedWithSystemPrefix : ru = New RuleProcStartsWithSystemPrefix
+						'Misc
+					Case ERuleID.Rule043UseServerCollationInYour : ru = New RuleDbCollationVsServerCollation
+					Case ERuleID.Rule044UseDefaultCollationInYour : ru = New RuleDbCollationVsUserDefinedCollation
+					Case ERuleID.Rule045CheckInvalidCharactersInData : ru = New RuleObjectNameInvalidCharacters
+					Case ERuleID.Rule031DataPickupEmptyStringInRequiredCharField : ru = New RuleDataPickupEmptyStringInRequiredCharField
+
+						'** new added rule
+					Case ERuleID.Rule046ColumnConsistentPrimaryKey : ru = New RuleColumnConsistentPrimaryKey
+					Case ERuleID.Rule047ColumnPrimaryKeyAsRowGuid : ru = New RuleColumnPrimaryKeyAsRowGuid
+					Case ERuleID.Rule034CheckInvalidCharactersInData : ru = New RuleCheckInvalidCharactersInData
+					Case ERuleID.Rule035CheckImageDataForReplacement : ru = New RuleDataImageReplaceWithURL
+					Case Else
+						Trace.WriteLine(String.Format("Rule '{0}' was not found!", drRule.RuleID))
+
+				End Select
+				If Not ru Is Nothing Then
+					ru.RuleID = drRule.RuleID
+					ru.Selected = drRule.HasToBeProcessed
+					' Every rule's CategoryID must exist in tblRuleCategory, because
+					' FindByCategoryID gives Nothing otherwise and the CategoryName read then
+					' throws.
+					ru.CategoryName = ds1.tblRuleCategory.FindByCategoryID(drRule.CategoryID).CategoryName
+					ru.CategoryID = drRule.CategoryID
+					ru.ReasonURL = CType(IIf(drRule.IsReasonURLNull, String.Empty, drRule.ReasonURL), String)
+					ru.RuleTitle = drRule.Title
+					ru.RuleDescription = CType(IIf(drRule.IsDescriptionNull, String.Empty, drRule.Description), String)
+					ru.ScriptActionDescription = CType(IIf(drRule.IsScriptActionDescriptionNull, String.Empty, drRule.ScriptActionDescription), String)
+					ru.Enabled = drRule.IsEnabled
+					ru.OrderIndex = drRule.SortOrder
+					ru.IsProcessed = False
+					' WizardDescription must hold an EGeneratedRuleResult member name, matched
+					' ignoring case, or loading stops with an exception.
+					ru.GeneratedResultType = CType(System.Enum.Parse(GetType(EGeneratedRuleResult), drRule.WizardDescription, True), EGeneratedRuleResult)
+					ru.EnumRuleId = CType(System.Enum.Parse(GetType(ERuleID), drRule.RuleID, True), ERuleID)
+					ru.RuleIntID = drRule.RuleIntID
+
+					ru.ImplementTimes = drRule.ImplementedTimes
+					' SelectedTimes is raised to at least ImplementedTimes and then to at least 1.
+					' For example, 0 selected and 0 implemented gives 1, and 2 selected and 5
+					' implemented gives 5.
+					If drRule.SelectedTimes > drRule.ImplementedTimes Then
+						ru.SelectedTimes = drRule.SelectedTimes
+					Else
+						ru.SelectedTimes = drRule.ImplementedTimes
+					End If
+					If ru.SelectedTimes < 1 Then
+						ru.SelectedTimes = 1
+					End If
+					ru.AgreeTimes = drRule.AgreeTimes
+					ru.DisagreeTimes = drRule.DisagreeTimes
+					ru.TooHardToImplementTimes = drRule.TooHardToImplementTimes
+					ru.IgnoreTimes = drRule.IgnoreTimes
+					ru.DontUnderstandTimes = drRule.DontUnderstandTimes
+					' The typed row getter throws on a null column. In that case the state falls
+					' back to -1.
+					Try
+						ru.RuleAgreementState = CType(drRule.RuleUnselectedReasonID, ERuleAgreement)
+					Catch
+						ru.RuleAgreementState = CType(-1, ERuleAgreement)
+					End Try
+					If drRule.IsRecordAffectedNull Then
+						ru.RuleReportGeneratedResult.RecordsAffected = 0
+					Else
+						ru.RuleReportGeneratedResult.RecordsAffected = CType(drRule.RecordAffected, Integer)
+					End If
+					If drRule.IsProcessSummaryNull Then
+						ru.RuleReportGeneratedResult.Summary = String.Empty
+					Else
+						ru.RuleReportGeneratedResult.Summary = drRule.ProcessSummary
+					End If
+
+					ru.LoadRuleOptions()
+					ru.HTMLMessageWhyScriptCantAlwaysRun = drRule.HTMLMessageWhyScriptCantAlwaysRun
+					If Not drRule.IsShouldRefreshSchemaBeforeGenerateScriptNull Then
+						ru.NeedToRefreshSchemaBeforeGenerateScript = drRule.ShouldRefreshSchemaBeforeGenerateScript
+					End If
+
+					ru.ProcessTimeTaken = drRule.TimeTaken
+
+					'Add to collection following OrderIndex
+					Dim isAdded As Boolean = False
+					Dim i As Integer
+					' Insertion keeps the list sorted by OrderIndex. The strict less-than puts a
+					' rule after any with an equal OrderIndex, so ties stay in load order.
+					For i = 0 To Count - 1
+						' Items are assumed to be SQLAuditorRuleBase. InnerList.Insert bypasses
+						' the CollectionBase insert hooks that Add goes through.
+						If ru.OrderIndex < CType(Me.Item(i), SQLAuditorRuleBase).OrderIndex Then
+							Me.InnerList.Insert(i, ru)
+							isAdded = True
+							Exit For
+						End If
+					Next
+					If Not isAdded Then
+						Me.Add(ru)
+					End If
+				Else
+					Debug.WriteLine(DateTime.Now.ToString & " unknown rule: " & drRule.RuleID)
+				End If
+			Next
+		End Sub
+
+#End Region
+
+#Region "Calculating rule run result"
+
+		Private ds As RAD.Data.tblRuleDataSet
+		Private Sub LoadRuleDataSet()
+			ds = New RAD.Data.tblRuleDataSet
+			clsLocalDataHandling.GetTableFromAccessDB(ds.tblRule, "select * from tblRule", CommandType.Text)
+		End Sub
+
+		Public ReadOnly Property RuleTable() As RAD.Data.tblRuleDataSet.tblRuleDataTable
+			Get
+				Return ds.tblRule
+			End Get
+		End Property
+
+		Private m_rulesAllTable As QryRulesAll.qryRulesAllDataTable
+		Public ReadOnly Property RuleTableForDisplay() As QryRulesAll.qryRulesAllDataTable
+			Get
+				' Every read rebuilds the rows and replaces RuleProcessedResult. The same table
+				' instance is reused, so existing bindings see the new rows.
+				GenerateRuleTableForDisplay()
+				Return m_rulesAllTable
+			End Get
+		End Property
+
+#End Region
+
+#Region " Calculate Rule Info "
+
+		Public ReadOnly Property HasBeenProcessed() As Boolean
+			Get
+				For Each rbase As SQLAuditorRuleBase In Me
+					' This is true as soon as any selected rule has been processed. Unselected
+					' rules are ignored.
+					If rbase.Selected AndAlso rbase.IsProcessed Then
+						Return True
+					End If
+				Next
+				Return False
+			End Get
+		End Property
+
+#End Region
+
+#Region " Save Process Result "
+
+		''' <summary>
+		''' The display table and the result counters are rebuilt from the current rule state before
+		''' the rule table is saved.
+		''' </summary>
+		Public Function SaveAll() As Integer
+			SaveRuleOptions()
+			GenerateRuleTableForDisplay()
+			Return SaveToRuleTable()
+		End Function
+
+		Private Sub SaveRuleOptions()
+			Dim rule As SQLAuditorRuleBase
+			For Each rule In Me
+				If Not rule.RuleOption Is Nothing Then
+					rule.SaveRuleOptions()
+				End If
+			Next
+		End Sub
+
+		Public Sub ResetReportGenerateResult()
+			' Both counters start at zero for each run.
+			ProcessingTimeoutRulesNumber = 0 'Set to zero before processing
+			ProcessingAdventureRulesNumber = 0
+			Dim rule As SQLAuditorRuleBase
+			For Each rule In Me
+				rule.RuleReportGeneratedResult.RecordsAffected = 0
+				' Rules keep this summary and a zero count until something overwrites them.
+				rule.RuleReportGeneratedResult.Summary = "This rule processing was cancelled"
+				rule.IsProcessed = False
+			Next
+		End Sub
+
+		Public Sub CalculateProblemsForEachRule()
+			Dim rb As SQLAuditorRuleBase
+			Dim agreeTimes As Integer
+
+			Dim ds As RAD.Data.tblReportDataSet
+			Dim ds1 As New RAD.BusinessService.tblReportService
+			ds = New RAD.Data.tblReportDataSet
+			ds1.GetAll(ds)
+
+			' This changes counters and is not idempotent. Calling it twice in one run counts each
+			' selected rule twice.
+			For Each rb In Me
+				' Calculate the problems number
+				agreeTimes = ds.tblReport.Select(String.Format("{0}='{1}'", RAD.DatabaseSchema.tblReportTable.RuleID.ToString, rb.RuleID)).Length
+				rb.RuleReportGeneratedResult.RecordsAffected = agreeTimes
+				' As there best idea to handle implibit and explicit agree
+				If rb.Selected Then
+					rb.SelectedTimes += 1
+					' In selected Mode we can implicitly
+					' implement rule if the report with the ruleID does not exist and
+					' the rule was processed ( processing may not continue due to user 
+					' break on the timeout rule )
+					If agreeTimes = 0 AndAlso rb.IsProcessed Then
+						rb.ImplementTimes += 1
+						rb.IsImplemented = True
+						rb.Status = ERuleStatus.Agree
+					Else
+						rb.IsImplemented = False
+						rb.Status = ERuleStatus.Disagree
+					End If
+				Else
+					' An unselected rule that was implemented before is counted as selected and
+					' implemented again.
+					If rb.IsImplemented Then
+						rb.SelectedTimes += 1
+						rb.ImplementTimes += 1
+						rb.Status = ERuleStatus.Agree
+					Else
+						rb.Status = ERuleStatus.NotSelected
+					End If
+				End If
+			Next
+		End Sub
+
+		Public Function GetNumberOfImplementedRules() As Integer
+			Dim rb As SQLAuditorRuleBase
+			Dim i As Integer = 0
+			For Each rb In Me
+				If rb.IsImplemented Then
+					i += 1
+				End If
+			Next
+			Return i
+		End Function
+
+		Public Function GetNumberOfNotImplementedRules() As Integer
+			Dim rb As SQLAuditorRuleBase
+			Dim i As Integer = 0
+			For Each rb In Me
+				' Only processed rules count, so rules never reached in a run are excluded.
+				If Not rb.IsImplemented AndAlso rb.IsProcessed Then
+					i += 1
+				End If
+			Next
+			Return i
+		End Function
+
+		Public Function GetNumberOfEnabledRules() As Integer
+			Dim rb As SQLAuditorRuleBase
+			Dim i As Integer = 0
+			For Each rb In Me
+				If rb.Enabled Then
+					i += 1
+				End If
+			Next
+			Return i
+		End Function
+
+		Public Function GetNumberOfSelectedRules() As Integer
+			Dim rb As SQLAuditorRuleBase
+			Dim i As Integer = 0
+			For Each rb In Me
+				' A rule counts only when it is both selected and enabled.
+				If rb.Selected AndAlso rb.Enabled Then
+					i += 1
+				End If
+			Next
+			Return i
+		End Function
+
+		Private Sub GenerateRuleTableForDisplay()
+			If m_rulesAllTable Is Nothing Then
+				m_rulesAllTable = New QryRulesAll.qryRulesAllDataTable
+			Else
+				' The table is cleared rather than recreated, so bound views keep the same table.
+				m_rulesAllTable.Rows.Clear()
+			End If
+
+			'Clear the rule table filter 
+			m_rulesAllTable.DefaultView.RowFilter = String.Empty
+
+			m_ruleResults = New RuleCheckingResults
+
+			Dim rbase As SQLAuditorRuleBase
+			Dim row As QryRulesAll.qryRulesAllRow
+
+			For Each rbase In RuleCollection
+				' Only enabled rules get a row or add to the result counters.
+				If rbase.Enabled Then
+
+					row = m_rulesAllTable.NewqryRulesAllRow
+					row.IsEnabled = rbase.Enabled
+					row.HasToBeProcessed = rbase.Selected
+					row.Title = rbase.RuleTitle
+					row.Description = rbase.RuleDescription
+					row.ReasonURL = rbase.ReasonURL
+					row.ScriptActionDescription = rbase.ScriptActionDescription
+					row.CategoryName = rbase.CategoryName
+					row.WizardDescription = rbase.WizardDescription
+
+					row.CurrentSelected = rbase.Selected
+					' SortOrder is a Short, so an OrderIndex above 32767 throws OverflowException
+					' here.
+					row.SortOrder = CType(rbase.OrderIndex, Short)
+					row.RuleID = rbase.RuleID
+					row.RuleIntID = rbase.RuleIntID
+					row.WizardDescription = CType(rbase.GeneratedResultType, [Enum]).ToString
+					row.ProcessedTimes = rbase.SelectedTimes ' might not be correc here
+					row.ImplementTimes = rbase.ImplementTimes
+					row.AgreeTimes = rbase.AgreeTimes
+					row.DisagreeTimes = rbase.DisagreeTimes
+					row.TooHardToImplementTimes = rbase.TooHardToImplementTimes
+					row.IgnoreTimes = rbase.IgnoreTimes
+					row.DontUnderstandTimes = rbase.DontUnderstandTimes
+					' Titles that mention tools>options, in any case, get the Options marker.
+					If rbase.RuleTitle.ToLower.IndexOf("tools>options") >= 0 Then
+						row.RuleOptionString = "Options"
+					Else
+						row.RuleOptionString = String.Empty
+					End If
+
+					row.ProcessPercent = rbase.RuleAgreementPercent
+					row.ImplementPercent = rbase.RuleImplementationPercent
+					row.CurrentSelected = rbase.Selected
+					row.IsProcessed = rbase.IsProcessed
+					row.Problems = 0 'Assume no problems for this rule
+					'Calculating the result for rules
+					If rbase.Selected Then
+						If rbase.IsProcessed Then
+							If rbase.RuleReportGeneratedResult.RecordsAffected > 0 Then
+								row.Status = 0
+								'"Bad" Red problem
+								Me.m_ruleResults.ProblemsNumber += 1
+								row.Problems = rbase.RuleReportGeneratedResult.RecordsAffected
+							Else
+								row.Status = 1
+								'"good" Green problem
+								Me.m_ruleResults.GoodNumber += 1
+							End If
+						Else
+							row.Status = 2
+							'"grey" problem
+							Me.m_ruleResults.SkippedNumber += 1
+						End If
+					Else
+						row.Status = 3
+						'"not processed" problem
+						Me.m_ruleResults.NotSelectedNumber += 1
+					End If
+					' The refresh marker "o" takes precedence over the "*" shown when a script
+					' limitation message exists.
+					If rbase.NeedToRefreshSchemaBeforeGenerateScript Then
+						row.ScriptLimitation = "o"
+					Else
+						row.ScriptLimitation = CType(IIf(rbase.HTMLMessageWhyScriptCantAlwaysRun = String.Empty, String.Empty, "*"), String)
+					End If
+
+					row.TimeTaken = rbase.ProcessTimeTakenString
+
+					m_rulesAllTable.AddqryRulesAllRow(row)
+				End If
+			Next
+		End Sub
+
+#End Region
+
+	End Class
+
+End Namespace

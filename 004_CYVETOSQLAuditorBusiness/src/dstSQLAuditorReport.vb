@@ -1,0 +1,2 @@
+Partial Class dstSQLAuditorReport
+End Class

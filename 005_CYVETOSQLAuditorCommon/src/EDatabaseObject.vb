@@ -1,0 +1,10 @@
+''' <summary>
+''' Values count from 0 in declaration order, so append new kinds last.
+''' </summary>
+Public Enum EDatabaseObject
+  Table
+  View
+  Trigger
+  StroeProcedure
+  Index
+End Enum

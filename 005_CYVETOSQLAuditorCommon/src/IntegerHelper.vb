@@ -1,0 +1,38 @@
+Option Compare Text
+
+' Summary:
+'     Provides the utility functions for the Integer class.
+Public Class IntegerHelper
+
+    ' Summary:
+    '     Parse the current string to integer.
+    Public Shared Function Parse(ByVal str As String, ByVal default_value As Integer) As Integer
+        Try
+            ' Null, empty, non-numeric or out-of-range text all throw here and fall back to
+            ' the default.
+            Return Integer.Parse(str)
+        Catch
+            Return default_value
+        End Try
+    End Function
+
+    Public Shared Function Parse(ByVal str As String) As Integer
+        Return Parse(str, 0)
+    End Function
+
+    Public Shared Function Parse(ByVal str As Object) As Integer
+        ' DBNull and Nothing become 0 before ToString is called on them.
+        If str Is DBNull.Value OrElse str Is Nothing Then Return 0
+        Return Parse(str.ToString(), 0)
+    End Function
+
+    Public Shared Function Parse(ByVal str As Object, ByVal default_value As Integer) As Integer
+        ' The Catch also covers a ToString override that throws, returning the default.
+        Try
+            If str Is DBNull.Value OrElse str Is Nothing Then Return default_value
+            Return Parse(str.ToString(), default_value)
+        Catch
+            Return default_value
+        End Try
+    End Function
+End Class

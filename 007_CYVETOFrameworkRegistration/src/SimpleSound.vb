@@ -1,0 +1,30 @@
+Imports System.Runtime.InteropServices
+Imports System.Reflection
+Imports System.IO
+
+''' <summary>
+''' Plays a WAV embedded in this assembly. SND_MEMORY makes PlaySound treat the bytes as sound
+''' data rather than a file name.
+''' </summary>
+Public Class SimpleSound
+    Public Const SND_ASYNC As Integer = &H1
+    Public Const SND_MEMORY As Integer = &H4
+
+    <DllImport("Winmm.dll")> _
+    Public Shared Function PlaySound(ByVal data As Byte(), ByVal hMod As IntPtr, ByVal dwFlagsas As Int32) As Boolean
+
+    End Function
+
+    Public Shared Sub PlayWavResource(ByVal wav As String)
+        Dim str As String = System.Reflection.Assembly.GetExecutingAssembly.GetName().Name.ToString
+        ' The resource name is "<assembly name>.<wav>". A missing resource returns without
+        ' sound.
+        Dim s As Stream = Assembly.GetExecutingAssembly.GetManifestResourceStream(str + "." + wav)
+        If s Is Nothing Then Exit Sub
+        Dim b As Byte() = New Byte(s.Length) {}
+
+        s.Read(b, 0, s.Length)
+        ' SND_ASYNC returns before playback ends.
+        PlaySound(b, IntPtr.Zero, SND_MEMORY Or SND_ASYNC)
+    End Sub
+End Class

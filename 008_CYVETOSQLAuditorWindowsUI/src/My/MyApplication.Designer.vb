@@ -1,0 +1,9 @@
+Option Compare Text
+
+Namespace My
+
+    Partial Friend Class MyApplication
+
+    End Class
+
+End Namespace

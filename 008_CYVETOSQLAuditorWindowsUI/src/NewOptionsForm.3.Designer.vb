@@ -1,0 +1,53 @@
+Partial Class NewOptionsForm
+    Inherits CYVETO.Framework.WindowsUI.BaseForm
+
+    Friend WithEvents PictureBox30 As System.Windows.Forms.PictureBox
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents radConsistentColumnOtherSuffix As System.Windows.Forms.RadioButton
+    Friend WithEvents radConsistentColumnDefaultSuffix As System.Windows.Forms.RadioButton
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents btnResetConsistentColumn As System.Windows.Forms.Button
+    Friend WithEvents radConsistentColumnNotPrimary As System.Windows.Forms.RadioButton
+    Friend WithEvents radConsistentColumnPrimary As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents chkNamingConventionColumnNameShouldnotBeTableName As System.Windows.Forms.CheckBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents chkNamingFutureKeywords As System.Windows.Forms.CheckBox
+    Friend WithEvents chkNamingReservedKeywords As System.Windows.Forms.CheckBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox32 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox31 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents chkCollationAllColumns As System.Windows.Forms.CheckBox
+    Friend WithEvents tpgColumnDataTypeNumeric As System.Windows.Forms.TabPage
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox33 As System.Windows.Forms.PictureBox
+    Friend WithEvents LinkLabel4 As System.Windows.Forms.LinkLabel
+    Friend WithEvents chkNumericDataTypeInt As System.Windows.Forms.CheckBox
+    Friend WithEvents btnResetNumericDataType As System.Windows.Forms.Button
+    Friend WithEvents chkNumericDataTypeTinyint As System.Windows.Forms.CheckBox
+    Friend WithEvents chkNumericDataTypeSmallint As System.Windows.Forms.CheckBox
+    Friend WithEvents pnlTableNameOption As System.Windows.Forms.Panel
+    Friend WithEvents rdoNamingConventionSingular As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoNamingConventionPlural As System.Windows.Forms.RadioButton
+    Friend WithEvents chkNamingConventionTableName As System.Windows.Forms.CheckBox
+    Friend WithEvents chkNamingConventionForeignConstraints As System.Windows.Forms.CheckBox
+    Friend WithEvents colObjectType As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colNamingConventionsDescription As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colNamingConventionsPrefix As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colNameConventionExcludedPrefix As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colNamingConventionsPrefixDefault As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colExcludedPrefixDefault As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colCustomizedPrefix As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents imgInfoForNamingConventions As System.Windows.Forms.PictureBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents colDataTypeEnabled As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents colDataTypeChangeFrom As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colDataTypeChangeImage As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents colDataTypeChangeTo As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colDataTypeSource As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colOrderIndex As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents btnResetInvalidCharacters As System.Windows.Forms.Button
+End Class

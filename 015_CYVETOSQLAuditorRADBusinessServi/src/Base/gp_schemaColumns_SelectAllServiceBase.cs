@@ -1,0 +1,89 @@
+using System.Data;
+using CYVETO.SQLAuditor.RAD.DataAccess;
+using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
+using RAD.AppFramework;
+using RAD.AppFramework.Collections;
+using RAD.AppFramework.Data;
+using CYVETO.SQLAuditor.RAD.BusinessService;
+using CYVETO.SQLAuditor.RAD.Common;
+using CYVETO.SQLAuditor.RAD.DataAccess;
+using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
+
+namespace CYVETO.SQLAuditor.RAD.BusinessService.Base {
+	///<summary>
+	///A general service class used to Select table data from gp_schemaColumns
+	///</summary>
+	public abstract partial class gp_schemaColumns_SelectAllServiceBase : BusinessServiceObject {
+
+		///<summary>
+		///A default constructor that uses a newly created connection object.
+		///</summary>
+		public gp_schemaColumns_SelectAllServiceBase() {
+			// The default constructor gives this service its own connection. It builds it from the
+			// factory that CreateDataObjectFactory supplies.
+			DbConnection = new DatabaseConnection(DataObjectFactory.CreateConnection());
+			// The adapter shares the service's connection object.
+			m_gp_schemaColumns_SelectAllAdapter = new gp_schemaColumns_SelectAllDataAdapter(DbConnection);
+		}
+
+
+		///<summary>
+		///A constructor that uses the database connection object passed in as the connection to be used.
+		///</summary>
+		///<param name="connection">A database connection object that should be used.</param>
+		public gp_schemaColumns_SelectAllServiceBase(DatabaseConnection connection) {
+			// The caller's connection and transaction are adopted, so this work joins the caller's
+			// unit of work.
+			UseConnectionAndTransaction(connection);
+			m_gp_schemaColumns_SelectAllAdapter = new gp_schemaColumns_SelectAllDataAdapter(connection);
+		}
+
+		///<summary>
+		///Create a new data object factory.
+		/// must return the relevant factory here.
+		///</summary>
+		///<returns>A new instance of a factory of classes derived from <see cref="RAD.AppFramework.Data.DatabaseAccessObjectFactory"/></returns>
+		protected override DatabaseAccessObjectFactory CreateDataObjectFactory()
+		{
+			return CommonFactory.CreateDataObjectFactory();
+        }
+
+		///<summary>
+		/// Updates the data in the database with the data contained in the provided dataset
+		///</summary>
+		///<param name="dataSetUpdate"><see cref="CYVETO.SQLAuditor.RAD.Data.gp_schemaColumns_SelectAllDataSet"/> containing the data to be updated in the database</param>
+		///<returns>Count of rows updated</returns>
+		public virtual int UpdateDataSet(CYVETO.SQLAuditor.RAD.Data.gp_schemaColumns_SelectAllDataSet dataSetUpdate){
+			// The adapter is rebound before every call. A connection or transaction set on the
+			// service later is then honoured.
+			m_gp_schemaColumns_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
+			// Returns the number of rows the adapter wrote.
+			return m_gp_schemaColumns_SelectAllAdapter.Update(dataSetUpdate);
+		}
+
+		///<summary>
+		///Select a dataset contains all records in table 
+		///</summary>
+		///<param name="dataSetFill"><see cref="CYVETO.SQLAuditor.RAD.Data.gp_schemaColumns_SelectAllDataSet"/> to be populated by the service</param>
+		///<returns>Count of rows returned</returns>
+		public virtual int GetAll (CYVETO.SQLAuditor.RAD.Data.gp_schemaColumns_SelectAllDataSet dataSetFill){
+				// Rebinding here lets reads see uncommitted changes made in a shared transaction.
+				m_gp_schemaColumns_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
+				return m_gp_schemaColumns_SelectAllAdapter.Fill(dataSetFill);
+			}
+
+
+			///<summary>
+		///Returns all records in table whose gp_schemaColumns_SelectAll columns match the specified query defintion.
+		///</summary>
+		///<param name="dataSetFill"><see cref="System.Data.DataSet"/> the object to be filled by the service</param>
+		///<param name="queryDefinition"><see cref="RAD.AppFramework.QueryObjects.Query"/> The query definition used to determine the results.</param>
+		///<returns>Count of rows returned</returns>
+		public virtual int GetByQuery(DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition) {
+			// This service has no key lookup. Filtered reads go through the query definition only.
+			m_gp_schemaColumns_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);					
+			return m_gp_schemaColumns_SelectAllAdapter.FillByQuery(dataSetFill, queryDefinition);
+		}
+
+	}
+}

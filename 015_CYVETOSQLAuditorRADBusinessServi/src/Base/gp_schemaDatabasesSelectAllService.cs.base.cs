@@ -1,0 +1,126 @@
+using System.Data;
+using System.Data.SqlClient;
+using RAD.AppFramework;
+using RAD.AppFramework.Data;
+using RAD.AppFramework.SecurityObjects;
+using RAD.AppFramework.QueryObjects;
+using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
+using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
+using CYVETO.SQLAuditor.RAD.Common;
+using CYVETO.SQLAuditor.RAD.Data;
+
+
+namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
+{
+	/// <summary>
+	/// This service is used to create, read, update and delete records in the
+	/// gp_schemaDatabases_SelectAll table.
+	/// </summary>
+	public abstract partial class gp_schemaDatabases_SelectAllServiceBase : RAD.AppFramework.BusinessServiceObject
+	{
+  #region Constructors
+		/// <summary>
+		/// Default Constructor.
+		/// </summary>
+		public gp_schemaDatabases_SelectAllServiceBase() : base() 
+		{
+			// The default constructor builds its own connection through the factory, so this
+			// service does not share a transaction with any other service.
+			base.DbConnection = new DatabaseConnection(base.DataObjectFactory.CreateConnection());
+			// The adapter is handed the same connection so every call below runs on the connection
+			// this service owns.
+			m_gp_schemaDatabases_SelectAllAdapter = new gp_schemaDatabases_SelectAllDataAdapter(base.DbConnection);
+		}
+
+		/// <summary>
+		/// This constructor allows the service to participate within a transaction.
+		/// </summary>
+		/// <param name="connection"> Database connection object.</param>
+		public gp_schemaDatabases_SelectAllServiceBase(DatabaseConnection connection) : base() 
+		{
+			// The caller's connection and any transaction it holds are adopted here, so work done
+			// by this service commits or rolls back with the caller's work.
+			base.UseConnectionAndTransaction(connection);
+			// The adapter is built on the caller's connection rather than a new one, keeping its
+			// commands inside the shared transaction.
+			m_gp_schemaDatabases_SelectAllAdapter = new gp_schemaDatabases_SelectAllDataAdapter(connection);
+		}
+  #endregion
+
+
+  #region Override CreateDataObjectFactory Method
+		/// <summary>
+		/// Every service takes its data object factory from CommonFactory, so all services build
+		/// connections the same way.
+		/// </summary>
+		protected override DatabaseAccessObjectFactory CreateDataObjectFactory()
+		{
+			return CommonFactory.CreateDataObjectFactory();
+		}
+  #endregion
+
+
+  #region Public Methods
+
+		/// <summary>
+		/// Perform Insert/Update/Deletes and commit changes to the database.
+		/// </summary>
+		/// <param name="dataSetUpdate">The gp_schemaDatabases_SelectAll Dataset that contains inserts, updates and/or deleted records.</param>
+		/// <returns>Returns number of rows affected.</returns>
+		public virtual int UpdateDataSet(gp_schemaDatabases_SelectAllDataSet dataSetUpdate)
+		{
+			// The adapter is re-pointed at the service connection before each call, so a
+			// transaction begun on that connection after construction is still used.
+			m_gp_schemaDatabases_SelectAllAdapter.UseConnectionAndTransaction(base.DbConnection);
+			return m_gp_schemaDatabases_SelectAllAdapter.Update(dataSetUpdate);
+		}
+
+		/// <summary>
+		/// Perform Select Returns gp_schemaDatabases_SelectAll records.
+		/// </summary>
+		/// <param name="dataSetFill">A gp_schemaDatabases_SelectAllDataSet object to retrieve all the records.</param>
+		/// <returns>Returns number of rows affected.</returns>
+		public virtual int GetAll(gp_schemaDatabases_SelectAllDataSet dataSetFill)
+		{
+			// Re-bound on each call for the same reason as in UpdateDataSet.
+			m_gp_schemaDatabases_SelectAllAdapter.UseConnectionAndTransaction(base.DbConnection);
+			return m_gp_schemaDatabases_SelectAllAdapter.Fill(dataSetFill);
+		}
+  #endregion
+
+
+  #region Getter Methods
+		/// <summary>
+		/// A Select Record statement which Returns gp_schemaDatabases_SelectAll Records that match the supplied criteria.
+		/// </summary>
+		/// <param name="dataSetFill">A gp_schemaDatabases_SelectAllDataSet object to retrieve the record.</param>
+		/// <param name="DatabaseServer">DatabaseServer Value.</param>
+		/// <param name="DatabaseName">DatabaseName Value.</param>
+		/// <returns>Returns number of rows affected.</returns>
+		public virtual int GetByDatabaseServerAndDatabaseName(gp_schemaDatabases_SelectAllDataSet dataSetFill, string DatabaseServer, string DatabaseName)
+		{
+			// A database is keyed by server and name together, since the same name can occur on
+			// more than one server.
+			m_gp_schemaDatabases_SelectAllAdapter.UseConnectionAndTransaction(base.DbConnection);
+			return m_gp_schemaDatabases_SelectAllAdapter.FillByDatabaseServerAndDatabaseName(dataSetFill, DatabaseServer, DatabaseName);
+		}
+  #endregion
+
+
+  #region ExecuteQuery Method
+		/// <summary>
+		/// Executes a query object against the database and fills a Dataset object with the requested records.
+		/// </summary>
+		/// <param name="dataSetFill">A Dataset object to retrieve the records.</param>
+		/// <param name="queryDefinition">A Query object that is to be executed.</param>
+		/// <returns>Returns number of rows affected.</returns>
+		public virtual int GetByQuery(DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		{
+			// The query object runs on the service connection and transaction, like the typed
+			// getters.
+			m_gp_schemaDatabases_SelectAllAdapter.UseConnectionAndTransaction(base.DbConnection);
+			return m_gp_schemaDatabases_SelectAllAdapter.FillByQuery(dataSetFill, queryDefinition);
+		}
+  #endregion
+	}
+}

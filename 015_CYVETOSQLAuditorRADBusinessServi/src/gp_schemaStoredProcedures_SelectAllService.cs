@@ -1,0 +1,62 @@
+using RAD.AppFramework;
+using RAD.AppFramework.Data;
+using RAD.AppFramework.SecurityObjects;
+using CYVETO.SQLAuditor.RAD.Data;
+using CYVETO.SQLAuditor.RAD.BusinessService.Base;
+using CYVETO.SQLAuditor.RAD.Common;
+
+
+namespace CYVETO.SQLAuditor.RAD.BusinessService
+{
+	/// <summary>
+	/// This service is used to create, read, update and delete records in the
+	/// gp_schemaStoredProcedures_SelectAll table.
+	/// </summary>
+	public partial class gp_schemaStoredProcedures_SelectAllService : gp_schemaStoredProcedures_SelectAllServiceBase
+	{
+
+  #region Constructors
+		/// <summary>
+		/// Default Constructor.
+		/// </summary>
+		public gp_schemaStoredProcedures_SelectAllService() : base()
+		{
+		}
+
+		/// <summary>
+		/// This constructor allows the service to participate within a transaction.
+		/// </summary>
+		/// <param name="connection"> Database connection object.</param>
+		public gp_schemaStoredProcedures_SelectAllService(DatabaseConnection connection) : base(connection)
+		{
+		}
+  #endregion
+
+
+  #region Static Fields and Constructors
+		/// <summary>
+		/// This is the singleton gp_schemaStoredProcedures_SelectAllService instance that can be used
+		/// when a transaction is not required. 
+		/// </summary>
+		static gp_schemaStoredProcedures_SelectAllService()
+		{
+			// The shared instance is made once, on first use of the class, with the default
+			// constructor, so it owns its own connection and never joins a caller's transaction.
+			m_Instance = new CYVETO.SQLAuditor.RAD.BusinessService.gp_schemaStoredProcedures_SelectAllService();
+		}
+
+		/// <summary>
+		/// Property returns the singleton instance of gp_schemaStoredProcedures_SelectAllService .
+		/// </summary>
+		public static CYVETO.SQLAuditor.RAD.BusinessService.gp_schemaStoredProcedures_SelectAllService Instance
+		{
+			// Every caller receives the same instance and so shares one connection; use the
+			// connection constructor when work must be in a transaction.
+			get
+			{
+				return m_Instance;
+			}
+		}
+  #endregion
+	}
+}

@@ -1,0 +1,43 @@
+using RAD.AppFramework;
+using RAD.AppFramework.Data;
+
+using CYVETO.SQLAuditor.RAD.BusinessService.Base;
+
+namespace CYVETO.SQLAuditor.RAD.BusinessService
+{
+	/// <summary>
+	/// The gp_tblOptionNamingConventions_SelectAllService class is used to perform queries on the tables in the database and return the DataSet.
+	/// </summary>
+	public partial class gp_tblOptionNamingConventions_SelectAllService : gp_tblOptionNamingConventions_SelectAllServiceBase
+	{
+		#region Constructors
+		/// <summary>
+		/// The default constructor gives this service its own connection.
+		/// </summary>
+		public gp_tblOptionNamingConventions_SelectAllService() : base()
+		{
+		}
+		/// <summary>
+		/// Shares the caller's connection so that reads and saves can join the caller's
+		/// transaction.
+		/// </summary>
+		public gp_tblOptionNamingConventions_SelectAllService(DatabaseConnection connection) : base(connection)
+		{		        
+		}
+		#endregion
+		#region GetInstance
+		public static gp_tblOptionNamingConventions_SelectAllService Instance
+		{
+			get { return m_Instance; }
+		}
+		/// <summary>
+		/// Runs once per application domain, so Instance always returns the same object and its
+		/// connection.
+		/// </summary>
+		static gp_tblOptionNamingConventions_SelectAllService()
+		{
+			m_Instance = new gp_tblOptionNamingConventions_SelectAllService();       
+		}
+		#endregion		
+	}
+}

@@ -1,0 +1,59 @@
+namespace CYVETO.SQLAuditor.RAD.BusinessService
+{
+	using System.Data.SqlClient;
+	using RAD.AppFramework;
+	using RAD.AppFramework.Log;
+	using RAD.AppFramework.AppConfig;
+	using RAD.AppFramework.Data;
+	using CYVETO.SQLAuditor.RAD.Data;
+	using CYVETO.SQLAuditor.RAD.BusinessService.Base;
+	using RAD.AppFramework.QueryObjects;
+
+	/// <summary>
+	/// Represents the Business Logic for a service that generates its queries using System.Data.SqlClient.SqlCommands
+	/// </summary>
+	public partial class schemaIndexesService : schemaIndexesServiceBase
+	{
+		#region Constructors
+		
+		/// <summary>
+		/// Initializes a new instance of the <see cref="schemaIndexesService">schemaIndexesService</see> class.
+		/// </summary>
+		public schemaIndexesService() : base()
+		{
+		}
+
+		/// <summary>
+		/// Initializes an instance of the <see cref="schemaIndexesService">schemaIndexesService</see> class with a specified connection.
+		/// </summary>
+		/// <param name="connection">A database connection.</param>
+		public schemaIndexesService(DatabaseConnection connection) : base(connection)
+		{
+		}
+
+		/// <summary>
+		/// Runs once before first use; the shared instance opens its own connection through the
+		/// default constructor.
+		/// </summary>
+		static schemaIndexesService()
+		{
+			m_Instance = new schemaIndexesService();
+		}
+		#endregion
+
+		#region Instance Property
+
+		/// <summary>
+		/// Gets the shared instance of the <see cref="schemaIndexesService">schemaIndexesService</see> class.
+		/// </summary>
+		public static schemaIndexesService Instance
+		{
+			get
+			{
+				// Every caller shares this object and the connection it holds.
+				return m_Instance;
+			}
+		}
+		#endregion
+	}
+}

@@ -1,0 +1,53 @@
+using System;
+using RAD.AppFramework;
+using RAD.AppFramework.Data;
+using RAD.AppFramework.Validation;
+
+using CYVETO.SQLAuditor.RAD.Common;
+using CYVETO.SQLAuditor.RAD.Common.Exceptions;
+using CYVETO.SQLAuditor.RAD.Common.Validation;
+using CYVETO.SQLAuditor.RAD.Data;
+using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
+
+namespace CYVETO.SQLAuditor.RAD.BusinessService
+{
+    // Service Object generated from viewtblReservedWordSource
+    public partial class viewtblReservedWordSourceService : Base.viewtblReservedWordSourceServiceBase
+    {
+        #region constructors
+        /// <summary>
+        /// The default constructor uses the configured connection, and the shared Instance is built
+        /// this way.
+        /// </summary>
+        public viewtblReservedWordSourceService() : base()
+        {
+        }
+
+        public viewtblReservedWordSourceService(DatabaseConnection connection)
+            : base(connection)
+        {
+        }
+
+        /// <summary>
+        /// Runs once, on first use of the type, so every Instance caller shares one service and its
+        /// connection.
+        /// </summary>
+        static viewtblReservedWordSourceService()
+        {
+            m_Instance = new viewtblReservedWordSourceService();
+        }
+
+        #endregion
+        /// <summary>
+        /// For work inside a caller's own transaction, construct a service with a connection
+        /// instead.
+        /// </summary>
+        public static viewtblReservedWordSourceService Instance
+        {
+            get { return m_Instance; }
+        }
+
+        #region Non-generated methods
+        #endregion
+    }
+}

@@ -1,0 +1,183 @@
+using System;
+using System.Data;
+using System.Data.OleDb;
+using RAD.AppFramework.Data;
+using RAD.AppFramework.QueryObjects;
+using CYVETO.SQLAuditor.RAD.Common;
+
+namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
+{
+    /// <summary>
+    /// Data-access object for qryValidateConstraintName results, using stored procedures for writes
+    /// and Fill, and free text queries for FillByQuery.
+    /// </summary>
+    public abstract class qryValidateConstraintNameDataAdapterBase : DataAccessObject
+    {
+        /// <summary>
+        /// Runs the parameterless constructor first so command names and the table mapping exist
+        /// before the connection and transaction are attached.
+        /// </summary>
+        protected qryValidateConstraintNameDataAdapterBase(DatabaseConnection dbconnection) : this()
+        {
+            UseConnectionAndTransaction(dbconnection);
+        }
+        protected string SelectByCommandName = "gp_qryValidateConstraintName_SelectBy";
+
+        #region Constructors
+        public qryValidateConstraintNameDataAdapterBase()
+        {
+            InsertCommandName = "gp_qryValidateConstraintName_Insert";
+            UpdateCommandName = "gp_qryValidateConstraintName_Update";
+            DeleteCommandName = "gp_qryValidateConstraintName_Delete";
+            SelectAllCommandName = "gp_qryValidateConstraintName_SelectAll";
+            // Result sets arrive as "Table"; this mapping loads them into the
+            // qryValidateConstraintName DataTable.
+            Adapter.TableMappings.Add("Table", "qryValidateConstraintName");
+        }
+        #endregion
+
+        #region CreateDataObjectFactory
+
+        protected override DatabaseAccessObjectFactory CreateDataObjectFactory()
+        {
+            return CommonFactory.CreateDataObjectFactory();
+        }
+        #endregion
+
+        #region AddInsertCommandParameters 
+
+        protected override void AddInsertCommandParameters(IDbCommand insertCommand)
+        {
+            base.AddInsertCommandParameters(insertCommand);
+            // Order must match the insert procedure's parameters, because OLE DB binds by
+            // position.
+            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ConstraintName", "ConstraintName", OleDbType.VarWChar, 255));
+            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@Summary", "Summary", OleDbType.VarWChar, 255));
+        }
+        #endregion
+
+        #region AddUpdateCommandParameters 
+
+        protected override void AddUpdateCommandParameters(IDbCommand updateCommand)
+        {
+            base.AddUpdateCommandParameters(updateCommand);
+            // Only current values are sent; no Original version is passed, so the update procedure
+            // receives no key as first loaded.
+            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ConstraintName", "ConstraintName", OleDbType.VarWChar, 255));
+            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@Summary", "Summary", OleDbType.VarWChar, 255));
+        }
+        #endregion
+
+        #region AddDeleteCommandParameters
+
+        protected override void AddDeleteCommandParameters(IDbCommand deleteCommand)
+        {
+            // No parameters of its own are added to the delete command.
+            base.AddDeleteCommandParameters(deleteCommand);
+        }
+        #endregion
+
+        #region Update
+
+        /// <summary>
+        /// Saves changed rows through the stored procedures and returns the base count plus the
+        /// adapter count.
+        /// </summary>
+        public override int Update(DataSet dataSetUpdate)
+        {
+            int rowsAffected = 0;
+            //Call To Base Class
+            rowsAffected += base.Update(dataSetUpdate);
+
+            // Reset Command Objects Using Typed StoredProcedures
+            if ((AdapterCommands.InsertCommand == null))
+            {
+                DbConnection.Open();
+
+                // InsertCommand
+                IDbCommand insertCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+                insertCommand.CommandText = InsertCommandName;
+                // Values from the first returned row are copied back into the DataRow after each
+                // insert.
+                insertCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
+                AddInsertCommandParameters(insertCommand);
+                AdapterCommands.InsertCommand = insertCommand;
+
+                // UpdateCommand
+                IDbCommand updateCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+                updateCommand.CommandText = UpdateCommandName;
+                updateCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
+                AddUpdateCommandParameters(updateCommand);
+                AdapterCommands.UpdateCommand = updateCommand;
+
+                // DeleteCommand
+                IDbCommand deleteCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+                deleteCommand.CommandText = DeleteCommandName;
+                AddDeleteCommandParameters(deleteCommand);
+                AdapterCommands.DeleteCommand = deleteCommand;
+            }
+            else
+            {
+                // Commands from an earlier call are rebound to the current connection and
+                // transaction.
+                DbConnection.Open();
+                AdapterCommands.InsertCommand.Connection = DbConnection.Connection;
+                AdapterCommands.InsertCommand.Transaction = DbConnection.Transaction;
+                AdapterCommands.UpdateCommand.Connection = DbConnection.Connection;
+                AdapterCommands.UpdateCommand.Transaction = DbConnection.Transaction;
+                AdapterCommands.DeleteCommand.Connection = DbConnection.Connection;
+                AdapterCommands.DeleteCommand.Transaction = DbConnection.Transaction;
+            }
+
+            try
+            {
+                //Update Data Adapter With CommandObjects
+                rowsAffected += Adapter.Update((DataSet)dataSetUpdate);
+                return rowsAffected;
+            }
+            finally
+            {
+                // Closes the connection even if Adapter.Update throws.
+                DbConnection.Close();
+            }
+        }
+        #endregion
+
+        #region Fill
+
+        /// <summary>
+        /// Returns the base Fill count plus the rows loaded by the select-all procedure.
+        /// </summary>
+        public override int Fill(DataSet dataSetFill)
+        {
+            int rowsAffected = 0;
+            rowsAffected = base.Fill(dataSetFill);
+
+            IDbCommand sqlCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+            sqlCommand.CommandText = SelectAllCommandName;
+
+            return rowsAffected + LoadFromCommand(dataSetFill, sqlCommand);
+        }
+        #endregion
+
+        #region FillByQuery
+
+        public override int FillByQuery(DataSet dataSetFill, Query queryDefinition)
+        {
+            if (queryDefinition == null)
+            {
+                throw new ArgumentNullException("queryDefinition");
+            }
+            IDbCommand sqlCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.Text);
+            // An empty TableName defaults to qryValidateConstraintName and is written back into
+            // the caller's Query.
+            if (queryDefinition.TableName.Length == 0)
+            {
+                queryDefinition.TableName = "qryValidateConstraintName";
+            }
+            queryDefinition.BuildCommand(sqlCommand);
+            return LoadFromCommand(dataSetFill, sqlCommand);
+        }
+        #endregion
+    }
+}

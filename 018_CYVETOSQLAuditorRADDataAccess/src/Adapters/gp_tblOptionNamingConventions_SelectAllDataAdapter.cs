@@ -1,0 +1,58 @@
+namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
+{
+	using System.Data.OleDb;
+	using System.Data.SqlClient;
+	using global::RAD.AppFramework.Data;
+	using CYVETO.SQLAuditor.RAD.Common;
+	using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
+
+	/// <summary>
+	/// Represents the Data Access Layer for the gp_tblOptionNamingConventions_SelectAll DataAdapter.
+	/// </summary>
+	/// <tablename>gp_tblOptionNamingConventions_SelectAll</tablename>
+	public class gp_tblOptionNamingConventions_SelectAllDataAdapter : gp_tblOptionNamingConventions_SelectAllDataAdapterBase
+	{
+		/// <summary>
+		/// Holds the single shared adapter returned by Instance; it is set once by the static
+		/// constructor and never reassigned.
+		/// </summary>
+		private static gp_tblOptionNamingConventions_SelectAllDataAdapter m_Instance;
+
+		/// <summary>
+		/// Initializes an instance of the gp_tblOptionNamingConventions_SelectAllDataAdapter class.
+		/// </summary>
+		public gp_tblOptionNamingConventions_SelectAllDataAdapter(DatabaseConnection dbconnection) : base(dbconnection)
+		{
+		}
+
+		/// <summary>
+		/// Initializes an instance of the gp_tblOptionNamingConventions_SelectAllDataAdapter class.
+		/// </summary>
+		public gp_tblOptionNamingConventions_SelectAllDataAdapter()
+		{
+		}
+
+		/// <summary>
+		/// Initializes the static members on the gp_tblOptionNamingConventions_SelectAllDataAdapter class.
+		/// </summary>
+		static gp_tblOptionNamingConventions_SelectAllDataAdapter()
+		{
+			// Runs once, before the first use of the class, so Instance never returns null; the
+			// shared adapter is built without a caller-supplied connection or transaction.
+			m_Instance = new gp_tblOptionNamingConventions_SelectAllDataAdapter();
+		}
+
+		/// <summary>
+		/// Returns a static instance of the gp_tblOptionNamingConventions_SelectAllDataAdapter class.
+		/// </summary>
+		public static gp_tblOptionNamingConventions_SelectAllDataAdapter Instance
+		{
+			get
+			{
+				// Every caller gets the same object, so any connection or command state set on it
+				// by one caller is seen by all of them.
+				return m_Instance;
+			}
+		}
+	}
+}

@@ -1,0 +1,35 @@
+namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
+{
+	/// <summary>
+	/// Adds a shared instance to the base adapter.
+	/// </summary>
+	public class gp_tblOptionStandardDescriptions_SelectAllDataAdapter : CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base.gp_tblOptionStandardDescriptions_SelectAllDataAdapterBase
+	{
+		private	static	gp_tblOptionStandardDescriptions_SelectAllDataAdapter	m_Instance;
+
+		public	gp_tblOptionStandardDescriptions_SelectAllDataAdapter(RAD.AppFramework.Data.DatabaseConnection dbconnection) : base(dbconnection)
+		{
+		}
+	
+		public	gp_tblOptionStandardDescriptions_SelectAllDataAdapter() : base()
+		{
+		}
+
+		/// <summary>
+		/// Creating this instance also runs the base constructor, which replaces the shared
+		/// identity command, as does creating any other instance.
+		/// </summary>
+		static gp_tblOptionStandardDescriptions_SelectAllDataAdapter()
+		{
+			m_Instance = new gp_tblOptionStandardDescriptions_SelectAllDataAdapter();
+		}
+		
+		public static gp_tblOptionStandardDescriptions_SelectAllDataAdapter Instance
+		{
+			get
+			{
+				return m_Instance;
+			}
+		}
+	}
+}

@@ -1,0 +1,15 @@
+namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers
+{
+	using global::RAD.AppFramework.Data;
+	using CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base;
+		
+	public class gp_schemaDefaults_SelectAllDataReader : gp_schemaDefaults_SelectAllDataReaderBase
+	{
+		/// <summary>
+		/// Concrete reader; all behaviour comes from the base class.
+		/// </summary>
+		public gp_schemaDefaults_SelectAllDataReader()
+		{
+		}
+	}
+}

@@ -1,0 +1,17 @@
+namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers
+{
+	using System.Data.OleDb;
+	using System.Data.SqlClient;
+	using global::RAD.AppFramework.Data;
+	using global::RAD.AppFramework.QueryObjects;
+	using CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base;
+		
+	
+	
+	/// <summary>
+	/// Reader for gp_tblReport_SelectAll rows with no members beyond the base.
+	/// </summary>
+	public class gp_tblReport_SelectAllDataReader : gp_tblReport_SelectAllDataReaderBase
+	{
+	}
+}

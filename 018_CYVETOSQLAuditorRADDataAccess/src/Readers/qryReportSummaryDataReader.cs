@@ -1,0 +1,26 @@
+namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers
+{
+    using System.Data.OleDb;
+    using System.Web;
+    using RAD.AppFramework.Data;
+    using RAD.AppFramework.Util;
+    using RAD.AppFramework.UIProcess;
+    using RAD.AppFramework.QueryObjects;
+    using CYVETO.SQLAuditor.RAD.Common;
+    using CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base;
+
+    /// <summary>
+    /// DataReader class for qryReportSummaryDataReader methods and properties
+    /// object that represents the qryReportSummary query.
+    /// </summary>
+    public class qryReportSummaryDataReader : qryReportSummaryDataReaderBase
+    {
+        /// <summary>
+        ///  Constructor that will create a DatabaseAccessObjectFactory and
+        /// Connection object.
+        /// </summary>
+        public qryReportSummaryDataReader() : base()
+        {
+        }
+    }
+}

@@ -1,0 +1,23 @@
+using System.Data.OleDb;
+using RAD.AppFramework;
+using RAD.AppFramework.QueryObjects;
+using RAD.AppFramework.QueryObjects.ExpressionObjects;
+using RAD.AppFramework.Data;
+using CYVETO.SQLAuditor.RAD.Common;
+using CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base;
+using CYVETO.SQLAuditor.RAD.DataAccess.Readers;
+
+namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers
+{
+  /// <summary>
+  /// Empty subclass of the base reader. Custom members belong here, so they stay separate from the
+  /// base class.
+  /// </summary>
+  public class qryValidateColumnNameDataReader : CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base.qryValidateColumnNameDataReaderBase
+  {
+                                                          
+  	public qryValidateColumnNameDataReader() : base()
+	{
+	}
+  }
+}

@@ -1,0 +1,55 @@
+using System.Data.OleDb;
+
+using RAD.AppFramework;
+using RAD.AppFramework.Data;
+using RAD.AppFramework.QueryObjects;
+
+using CYVETO.SQLAuditor.RAD.Common;
+using CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base;
+
+namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers
+{
+    /// <summary>
+    /// This class is a concrete DataReader for the viewtblOptionStandardDescriptions view.
+    /// Meta description for the viewtblOptionStandardDescriptions view: 
+    /// 
+    /// </summary>
+    /// <remarks>
+    /// This is a concrete Reader object that inherits from the leveled abstract one.
+    /// We place the concrete one separately in the project so that the user can customize the existing base methods
+    /// if needed without worrying abour regeneration changes over that version.
+    /// </remarks>
+    /// <example>
+    /// The following example illustrates the use of the Reader object.
+    /// <code>
+    /// // Use this object to loop through all the records inside
+    /// // the viewtblOptionStandardDescriptions view.
+    /// 
+    /// viewtblOptionStandardDescriptionsDataReader objViewtblOptionStandardDescriptionsDataReader = new viewtblOptionStandardDescriptionsDataReader();
+    /// objViewtblOptionStandardDescriptionsDataReader.SelectAll();
+    /// while (objViewtblOptionStandardDescriptionsDataReader.Read())
+    /// {
+    /// // Use the properties to access each column
+    /// // within this row...
+    /// 
+    /// // Example:
+    /// if (objViewtblOptionStandardDescriptionsDataReader.ID == "My Value")
+    /// {
+    /// //...
+    /// }
+    /// 
+    /// //...
+    /// } // while() loop ends here
+    /// </code>
+    /// <para>Visit http://www.mygeneration.com for more</para>
+    /// </example>
+    public class viewtblOptionStandardDescriptionsDataReader : viewtblOptionStandardDescriptionsDataReaderBase 
+	{	
+		/// <summary>
+		/// Default constructor.
+		/// </summary>
+		public viewtblOptionStandardDescriptionsDataReader()
+		{
+		}
+	} //End viewtblOptionStandardDescriptionsDataReader 
+} //End namespace
