@@ -508,12 +508,16 @@ namespace CYVETO.Framework.WindowsUI.Controls
         TTM_TRACKPOSITION = WM_USER + 18,
 
 
+        SWP_NOSIZE = 0x0001,
+        SWP_NOMOVE = 0x0002,
+        SWP_NOACTIVATE = 0x0010,
+
         TTS_BALLOON = 0x40;
 
         /// <summary>
         /// Window class name used when creating the native tooltip window.
         /// </summary>
-        public const string TOOLTIP_CLASS = "tooltips_class32";
+        public const string TOOLTIPS_CLASS = "tooltips_class32";
 
         public const int WM_KEYUP = 0x0101,
         WM_LBUTTONDOWN = 0x0201,

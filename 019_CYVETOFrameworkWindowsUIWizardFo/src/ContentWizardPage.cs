@@ -7,7 +7,6 @@ using System.Drawing.Drawing2D;
 using System.Runtime.InteropServices;
 using CYVETO.Framework.WindowsUI.Controls;
 using FuelAdvance.Components.Windows.Wizards;
-using CYVETO.Framework.WindowsUI.Exceptions;
 #endregion
 namespace CYVETO.Framework.WindowsUI.WizardForms
 {
