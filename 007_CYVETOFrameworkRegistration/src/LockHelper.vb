@@ -82,11 +82,11 @@ Friend Class LockHelper
             sVolParsed = sVolParsed.Substring(sVolParsed.Length - 4)
         End If
 
-        ' Pick up the system date and use the month and day (mmdd) together
+        ' Pick up the system date and use the day and month (ddmm) together
         Dim sSystemDate As String
 
         Try
-            sSystemDate = systemDate.ToString("MMdd")
+            sSystemDate = systemDate.ToString("ddMM")
         Catch
             sSystemDate = "0101"
         End Try

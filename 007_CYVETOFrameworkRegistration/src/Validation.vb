@@ -4,7 +4,7 @@ Module Validation
 
     'checks for an internet email address
     Public Function ValidEmail(ByVal Email As String) As Boolean
-        Return Regex.IsMatch(Email, "^([\w-\.]+)@((\[[0-9]{1,3}\.[0-9]{1,3}\.[0-9]{1,3}\.)|(([\w-]+\.)+))([a-zA-Z]{2,4}|[0-9]{1,3})(\]?)$")
+        Return Regex.IsMatch(Email, "^([\w-\.]+)@((\[[0-9]{1,3}\.[0-9]{1,3}\.[0-9]{1,3}\.)|(([\w-]+\.)+))([a-zA-Z]{2,}|[0-9]{1,3})(\]?)$")
     End Function
 
     'checks for a MM/YY format date

@@ -39,7 +39,12 @@ namespace CYVETO.Framework.WindowsUI
 
 		public static DialogResult ShowError(IWin32Window owner, string text)
 		{
-			return MessageBox.Show(owner, text, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error);
+			return ShowError(owner, text, MessageBoxButtons.OK);
+		}
+
+		public static DialogResult ShowError(IWin32Window owner, string text, MessageBoxButtons buttons)
+		{
+			return MessageBox.Show(owner, text, Application.ProductName, buttons, MessageBoxIcon.Error);
 		}
 
 		public static DialogResult ShowQuestion(IWin32Window owner, string text, MessageBoxButtons buttons)

@@ -9,6 +9,11 @@ using CYVETO.Framework.WindowsUI.Threading;
 namespace CYVETO.Framework.WindowsUI.Threading
 {
 	/// <summary>
+	/// Handler signature for an event that reports completion of several tasks.
+	/// </summary>
+	public delegate void MultiTasksCompletedEventHandler(object sender, MultiTasksCompletedEventArgs e);
+
+	/// <summary>
 	/// Summary description for ProgressControl.
 	/// </summary>
 	public class MultiProgressControl : System.Windows.Forms.UserControl

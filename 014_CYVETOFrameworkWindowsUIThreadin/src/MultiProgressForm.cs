@@ -290,12 +290,6 @@ namespace CYVETO.Framework.WindowsUI.Threading {
 		#endregion Windows Form Designer Generated Code
 		#region Event Handling
 		/// <summary>
-		/// <p>Represents the handler for event invocation for multiple tasks completed events.</p>
-		/// </summary>
-		/// <param name="sender">The sender of this method invocation.</param>
-		/// <param name="e">The <see cref="MultiTasksCompletedEventArgs"/> defining the event arguments.</param>
-		public delegate void MultiTasksCompletedEventHandler(object sender, MultiTasksCompletedEventArgs e);
-		/// <summary>
 		/// <p>Represents the event to be raised when multiple task completion occurs.</p>
 		/// </summary>
 		public event MultiTasksCompletedEventHandler MultiTasksCompleted;

@@ -13,7 +13,7 @@ namespace CYVETO.Framework.WindowsUI.Threading
 
 	public enum TaskState
 	{
-		NotRun,
+		NotStarted,
 		InProgress,
 		Completed,
 		Cancelled, 

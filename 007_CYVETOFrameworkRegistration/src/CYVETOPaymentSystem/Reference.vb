@@ -623,4 +623,32 @@ Namespace CYVETOPaymentSystem
             End Get
         End Property
     End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.42"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Enum CreditCardType
+        VISA
+    End Enum
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.42"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Enum CurrencyType
+        AUD
+    End Enum
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "2.0.50727.42"),  _
+     System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Enum PaymentStatusEnum
+        Declined
+        Approved
+    End Enum
+    
+    Public Delegate Sub SubmitPaymentCompletedEventHandler(ByVal sender As Object, ByVal e As SubmitPaymentCompletedEventArgs)
+    
+    Public Delegate Sub IsCreditCardValidCompletedEventHandler(ByVal sender As Object, ByVal e As IsCreditCardValidCompletedEventArgs)
+    
+    Public Delegate Sub TestSubmitPaymentCompletedEventHandler(ByVal sender As Object, ByVal e As TestSubmitPaymentCompletedEventArgs)
 End Namespace

@@ -871,4 +871,30 @@ Namespace CYVETOWebService
             End Get
         End Property
     End Class
+    
+    Public Delegate Sub IsWebserviceAliveCompletedEventHandler(ByVal sender As Object, ByVal e As IsWebserviceAliveCompletedEventArgs)
+    
+    Public Delegate Sub SelectProductsCompletedEventHandler(ByVal sender As Object, ByVal e As SelectProductsCompletedEventArgs)
+    
+    Public Delegate Sub ProdRegistrationInfoCompletedEventHandler(ByVal sender As Object, ByVal e As ProdRegistrationInfoCompletedEventArgs)
+    
+    Public Delegate Sub ClientDetailCompletedEventHandler(ByVal sender As Object, ByVal e As ClientDetailCompletedEventArgs)
+    
+    Public Delegate Sub ClientUpdateCompletedEventHandler(ByVal sender As Object, ByVal e As ClientUpdateCompletedEventArgs)
+    
+    Public Delegate Sub ClientContactLoginSelectCompletedEventHandler(ByVal sender As Object, ByVal e As ClientContactLoginSelectCompletedEventArgs)
+    
+    Public Delegate Sub ClientEmailExistSelectCompletedEventHandler(ByVal sender As Object, ByVal e As ClientEmailExistSelectCompletedEventArgs)
+    
+    Public Delegate Sub ClientSubmitOrder2CompletedEventHandler(ByVal sender As Object, ByVal e As ClientSubmitOrder2CompletedEventArgs)
+    
+    Public Delegate Sub CurrencySelectCompletedEventHandler(ByVal sender As Object, ByVal e As CurrencySelectCompletedEventArgs)
+    
+    Public Delegate Sub ClientOrderConfirmationEmail2CompletedEventHandler(ByVal sender As Object, ByVal e As ClientOrderConfirmationEmail2CompletedEventArgs)
+    
+    Public Delegate Sub RemoveClientExtedTrialAbilityCompletedEventHandler(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+    
+    Public Delegate Sub ClientDiaryInsertWithClientTimeCompletedEventHandler(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+    
+    Public Delegate Sub zzDummyCompletedEventHandler(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
 End Namespace

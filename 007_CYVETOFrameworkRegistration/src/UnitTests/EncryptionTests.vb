@@ -4,7 +4,7 @@ Imports NUnit.Framework
 
 Namespace UnitTests
 
-    <TestFixture()> _
+    <TestFixture(), Category("NeedsServer")> _
     Public Class EncryptionTests
 
         <Test()> _

@@ -52,7 +52,7 @@ Namespace UnitTests
 
         End Sub
 
-        <Test()> _
+        <Test(), Category("NeedsServer")> _
         Public Sub CheckProductURL()
 
             Dim value As HttpStatusCode = GetWebPageStatusCode("http://www.vendor.example/Products/ProdCategory.aspx?CategoryID=CODAUD")
@@ -61,7 +61,7 @@ Namespace UnitTests
 
         End Sub
 
-        <Test()> _
+        <Test(), Category("NeedsServer")> _
         Public Sub CheckPrivacyPageURL()
 
             Dim value As HttpStatusCode = GetWebPageStatusCode("http://www.vendor.example/company/privacy.aspx")
@@ -105,13 +105,13 @@ Namespace UnitTests
         End Sub
 
 
-        <Test()> _
+        <Test(), Category("NeedsServer")> _
         Public Sub IsConnected()
 
             Assert.IsTrue(InternetHelper.IsConnected, "")
         End Sub
 
-        <Test()> _
+        <Test(), Category("NeedsServer")> _
         Public Sub IsWebserviceAlive()
 
             Assert.IsTrue(InternetHelper.IsWebserviceAlive, "")

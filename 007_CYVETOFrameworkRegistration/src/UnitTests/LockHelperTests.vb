@@ -30,7 +30,7 @@ Namespace UnitTests
 
         End Sub
 
-        <Test()> _
+        <Test(), Ignore("Prints an unlock key for this machine; the licence check gets no key")> _
         Public Sub ShowUnlockKey()
 
             Dim productName As String = "CYVETO Code Auditor"

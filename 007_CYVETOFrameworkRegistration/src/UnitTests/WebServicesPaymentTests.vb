@@ -4,7 +4,7 @@ Imports NUnit.Framework
 
 Namespace UnitTests
 
-    <TestFixture()> _
+    <TestFixture(), Category("NeedsServer")> _
     Public Class WebServicesPaymentTests
 
         ' private member variables kept private (unless used by more than 1 test) and prefixed with m_

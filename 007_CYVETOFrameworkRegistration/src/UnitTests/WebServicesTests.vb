@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 
 Namespace UnitTests
 
-    <TestFixture()> _
+    <TestFixture(), Category("NeedsServer")> _
     Public Class WebServicesTests
 
 
@@ -86,7 +86,7 @@ Namespace UnitTests
         <Test()> _
         Public Sub SelectProducts()
 
-            Dim products() As CYVETOWebService.clsPriceDetails = m_webs.SelectProducts(m_ProductName, "AUD")
+            Dim products() As CYVETOWebService.Product = m_webs.SelectProducts(m_ProductName, "AUD")
 
             If products.Length < 1 Then
                 Assert.Fail("No products were returned for this product type")

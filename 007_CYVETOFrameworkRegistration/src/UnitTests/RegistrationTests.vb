@@ -1,0 +1,54 @@
+Imports NUnit.Framework
+
+Namespace UnitTests
+
+    ''' <summary>
+    ''' The licence check on this machine: the settings file beside the part and the registry key, both
+    ''' cleared before and after each test.
+    ''' </summary>
+    <TestFixture()> _
+    Public Class RegistrationTests
+
+        Private Function NewRegistration(ByVal trialUses As Integer) As Registration
+            Return New Registration(enumRegisterType.Uses, trialUses, "RegistrationTests", New Version(1, 0), "", "", "")
+        End Function
+
+        <SetUp(), TearDown()> _
+        Public Sub CleanSetting()
+            NewRegistration(1).CleanSetting()
+        End Sub
+
+        <Test()> _
+        Public Sub FirstRunIsTrialAndUsesOneUse()
+            Dim reg As Registration = NewRegistration(10)
+            reg.IsRegistered(True)
+
+            Assert.AreEqual(RegistrationStatus.Trialling, reg.RegistrationStatus)
+            Assert.AreEqual(9, NewRegistration(10).Setting.UsesRemaining)
+        End Sub
+
+        <Test()> _
+        Public Sub UsedUpTrialEndsUnregistered()
+            NewRegistration(1).IsRegistered(True)
+
+            Dim reg As Registration = NewRegistration(1)
+            reg.IsRegistered(True)
+
+            Assert.AreEqual(RegistrationStatus.Unregistered, reg.RegistrationStatus)
+        End Sub
+
+        <Test()> _
+        Public Sub WizardWalksFromIntroToMethodAndBack()
+            Using wizard As New WizardForm(NewRegistration(10))
+                wizard.PushPage(New ctl00Intro)
+                wizard.MoveNext()
+                Assert.IsInstanceOf(GetType(ctl02Method), wizard.CurrentPage)
+
+                wizard.MovePrev()
+                Assert.IsInstanceOf(GetType(ctl00Intro), wizard.CurrentPage)
+            End Using
+        End Sub
+
+    End Class
+
+End Namespace

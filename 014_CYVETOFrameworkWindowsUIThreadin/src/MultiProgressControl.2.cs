@@ -1,8 +1,0 @@
-namespace CYVETO.Framework.WindowsUI.Threading
-{
-	/// <summary>
-	/// Handler signature for an event that reports completion of several tasks.
-	/// </summary>
-	public delegate void MultiTasksCompletedEventHandler(object sender, MultiTasksCompletedEventArgs e);
-
-}

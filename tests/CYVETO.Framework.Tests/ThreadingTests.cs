@@ -1,0 +1,51 @@
+using System.Windows.Forms;
+using CYVETO.Framework.WindowsUI.Controls;
+using CYVETO.Framework.WindowsUI.Threading;
+using NUnit.Framework;
+
+namespace CYVETO.Framework.Tests
+{
+    [TestFixture]
+    public class ThreadingTests
+    {
+        private class CountingWorker : ProgressWorker
+        {
+            public int Steps;
+
+            public override bool Run()
+            {
+                for (int i = 1; i <= 4; i++)
+                {
+                    Steps = i;
+                    OnProgressChanged(new ProgressChangedEventArgs("Step " + i, i * 25));
+                }
+                return true;
+            }
+        }
+
+        [Test, Timeout(60000)]
+        public void ProgressForm_RunsWorkerToItsEndAndCloses()
+        {
+            CountingWorker worker = new CountingWorker();
+            using (ProgressForm form = new ProgressForm(worker, true, true))
+            {
+                Assert.AreEqual(DialogResult.OK, form.ShowDialog());
+            }
+            Assert.AreEqual(4, worker.Steps);
+        }
+
+        [Test]
+        public void ValidateTextBox_MustEntryRejectsBlankTextUnlessWhiteSpaceIsKept()
+        {
+            using (ValidateTextBox box = new ValidateTextBox())
+            {
+                box.Text = "   ";
+                Assert.IsTrue(box.Verify());
+                box.MustEntry = true;
+                Assert.IsFalse(box.Verify());
+                box.TrimWhiteSpace = false;
+                Assert.IsTrue(box.Verify());
+            }
+        }
+    }
+}
