@@ -265,7 +265,6 @@ Friend Class MS_SQL_2000
             Case 4096
                 ConvertObjectType = 8
         End Select
-        Return ObjectType
     End Function
 
     ''' <summary>

@@ -9,9 +9,15 @@ Public Enum ESQLDMOTester
     UseSMOConnectToSQLServer2005
     ConnectTimeout
     LoginFailed
-    ProtocolRequired
+    ConnectionNeedProtocolsNotEnabled
     Unknown
-    OK
+    TestSucceeded
+    MSSQLSaveDatabaseNeedPasswordNotReady
+    UserHasCancelled
+    DMONotRegister = SQLDMONotRegister
+    Win2003 = UseSMOConnectToSQLServer2005
+    ProtocolRequired = ConnectionNeedProtocolsNotEnabled
+    OK = TestSucceeded
 End Enum
 
 Public Module SQLDMOWorker
@@ -99,7 +105,7 @@ Public Module SQLDMOWorker
             End If
 
             If ex.Message.IndexOf("[DBNETLIB]ConnectionOpen (Connect())") > 0 Then
-                retVal = ESQLDMOTester.ProtocolRequired
+                retVal = ESQLDMOTester.ConnectionNeedProtocolsNotEnabled
                 GoTo BailOutFromFunction
             End If
 
@@ -111,7 +117,7 @@ Public Module SQLDMOWorker
         End Try
 
         'Everying is ok...
-        retVal = ESQLDMOTester.OK
+        retVal = ESQLDMOTester.TestSucceeded
 
 BailOutFromFunction:
         '- Return Value

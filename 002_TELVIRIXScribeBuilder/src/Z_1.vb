@@ -12,7 +12,7 @@ Imports CYVETO.SQLAuditor.Common
 ''' object, connects through SQL-DMO, and passes the filling to a worker chosen by the
 ''' database's compatibility level.
 ''' </summary>
-Friend Class Z_1
+Friend Class SchemaQuery
 
 #Region " BuildDataSet Function "
     ''<Summary>

@@ -1,5 +1,6 @@
 using System;
 using System.Collections;
+using System.Configuration;
 using System.Data;
 using System.Net;
 using System.Runtime.InteropServices;
@@ -159,7 +160,8 @@ namespace CYVETO.Framework.UsageLogging
 
                 LogWebService ws = new LogWebService();
                 ws.PreAuthenticate = true;
-                ws.Url = Web_Service_Url;
+                ws.Url = ConfigurationManager.AppSettings["CYVETO.UsageLogging.WebService"] ?? Web_Service_Url;
+                Console.WriteLine("URL [" + ws.Url + "]");
                 CredentialCache Creds = new CredentialCache();
                 Creds.Add(new Uri(ws.Url), "Negotiate", new NetworkCredential(Web_Service_User, Web_Service_User_Password, Web_Service_User_Domain));
                 ws.Credentials = Creds;

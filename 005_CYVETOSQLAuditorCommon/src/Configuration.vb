@@ -66,6 +66,40 @@ Public Class Configuration
     Public Const RegexExpGroupNameForOnwer As String = "owner"
     Public Const RegexExpGroupNameForObjectName As String = "procname"
 
+    ''' <summary>
+    ''' The data files NorreTorData2002.mdb and NorreTorAppInfo2002.mdb lie beside the program.
+    ''' </summary>
+    Shared Sub New()
+        SAMPLES_DB_NAME = "SQLAuditorSample"
+        ApplicationAccessFileNames = New String() {"NorreTorData2002.mdb", "NorreTorAppInfo2002.mdb"}
+        Dim programDirectory As String = AppDomain.CurrentDomain.BaseDirectory
+        CnnStringForNorreTorData2002 = CYVETO.Framework.Data.ConnectionStringMaker.GetOleDbAccessConnectionString(IO.Path.Combine(programDirectory, ApplicationAccessFileNames(0)))
+        CnnStrAccessAppInfo = CYVETO.Framework.Data.ConnectionStringMaker.GetOleDbAccessConnectionString(IO.Path.Combine(programDirectory, ApplicationAccessFileNames(1)))
+
+        ConnectionStringDefaultValue = "Data Source=" & ServerNameDefaultValue & ";Integrated Security=SSPI"
+        SampleConnectionStringDefaultValue = "Data Source=" & ServerNameDefaultValue & ";Initial Catalog=" & SAMPLES_DB_NAME & ";Integrated Security=SSPI"
+        DatabaseCollationUSADefaultValue = "SQL_Latin1_General_CP1_CI_AS"
+        DatabaseCollationNonUSADefaultValue = "Latin1_General_CI_AS"
+
+        ' The SQL Server datetime limits; the defaults are the narrower smalldatetime ones.
+        MinValueOfDateTime = New DateTime(1753, 1, 1, 0, 0, 0, 0)
+        MaxValueOfDateTime = New DateTime(9999, 12, 31, 23, 59, 59, 0)
+        DateFromDefaultValue = MinValueOfSmallDateTime.ToShortDateString
+        DateToDefaultValue = MaxValueOfSmallDateTime.ToShortDateString
+
+        TimestampColumnNameDefaultValue = "CYVETOTimestamp"
+        LastModifiedColumnNameDefaultValue = "DateUpdated"
+        LastReportPathDefaultValue = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        StandardProcDescriptionDefaultValue = "/* Description: */"
+        StandardProcDescriptionRegexDefaultValue = "/\*\s*Description:"
+        RuleDefinitionDirectoryDefaultValue = IO.Path.Combine(programDirectory, "Rules")
+        StoredProcedureSystemPrefixDefaultValue = "sp_"
+        StoredProcedureExcludedPrefixDefaultValue = "dt_"
+        ExWordsEndWithIdDefaultValue = New ArrayList
+
+        m_schemaDatabaseTimeCostDic = New CommonStringDictionary(ServerDatabaseRefreshSchemaTimeCost, ";"c)
+    End Sub
+
 #Region " Configuration Properties "
     ''' <summary>
     ''' Falls back to SAMPLES_DB_NAME, a shared field, so the default is whatever that field holds

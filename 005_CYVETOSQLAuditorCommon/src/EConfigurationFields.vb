@@ -43,4 +43,5 @@ Public Enum EConfigurationFields
     CYVETOContactID
     CYVETOContactName
     IsAnonymousVote
+    ServerAndDatabaseName
 End Enum

@@ -7,4 +7,5 @@ Public Enum EDatabaseObject
   Trigger
   StroeProcedure
   Index
+  StoredProcedure = StroeProcedure
 End Enum

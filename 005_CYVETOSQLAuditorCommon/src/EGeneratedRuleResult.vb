@@ -5,4 +5,7 @@ Public Enum EGeneratedRuleResult
   SQL = 0
   Wizard = 1
   Information = 2
+  Report = 3
+  ScriptWithoutBackup = 4
+  Script = SQL
 End Enum

@@ -9,4 +9,7 @@ Public Enum ERuleAgreement
   TooHardToImplent = 2
   Ignore = 3
   DontUnderstand = 9
+  NotCurrentlyImplemented = 4
+  NoVote = Unknown
+  TooHardToImplement = TooHardToImplent
 End Enum

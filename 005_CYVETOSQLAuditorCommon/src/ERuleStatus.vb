@@ -7,4 +7,7 @@ Public Enum ERuleStatus
     GreenTick = 1
     Skipped = 2
     Disabled = 3
+    Disagree = RedCross
+    Agree = GreenTick
+    NotSelected = Disabled
 End Enum

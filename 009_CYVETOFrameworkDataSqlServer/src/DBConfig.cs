@@ -9,7 +9,7 @@ namespace CYVETO.Framework.Data.SqlServer
     public class DBConfig
     {
         /// <summary>
-        /// The step of a run that a worker should perform; All runs every step.
+        /// The step of a run that a worker should perform; All runs every step, None runs none.
         /// </summary>
         public enum RunTask
         {
@@ -20,7 +20,8 @@ namespace CYVETO.Framework.Data.SqlServer
             PostCreate,
             PreUpgrade,
             Upgrade,
-            PostUpgrade
+            PostUpgrade,
+            None
         }
 
         /// <summary>

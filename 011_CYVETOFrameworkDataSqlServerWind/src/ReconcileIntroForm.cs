@@ -5,7 +5,6 @@ using System.Reflection;
 using CYVETO.Framework.Utilities;
 using CYVETO.Framework.WindowsUI;
 using CYVETO.Framework.Data.SqlServer;
-using CYVETO.Framework.Data.SqlServer.Utilities;
 using System.IO;
 
 namespace CYVETO.Framework.Data.SqlServer.WindowsUI

@@ -2,7 +2,6 @@ using System.Windows.Forms;
 using System.Data.SqlClient;
 using Microsoft.ApplicationBlocks.Data;
 
-using CYVETO.Framework.Data.SqlClient;
 using CYVETO.Framework.WindowsUI.Threading;
 using ADODB;
 
@@ -87,7 +86,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
                 // Each step gets its own clone of the configuration with its own Task set, so no
                 // worker changes the shared Configuration or another step's settings.
                 DBConfig myConfig = Configuration.Clone();
-                myConfig.Task = DBConfig.RunTask.Current;
+                myConfig.Task = DBConfig.RunTask.Reconcile;
 
                 workers.Add(new SqlDeployWorkerWin(myConfig));
 
@@ -103,7 +102,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
             if (Configuration.IsNew)
             {
                 DBConfig myConfig = Configuration.Clone();
-                myConfig.Task = DBConfig.RunTask.New;
+                myConfig.Task = DBConfig.RunTask.Create;
 
                 workers.Add(new SqlDeployWorkerWin(myConfig));
 
@@ -118,7 +117,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
             if (Configuration.IsNew && Configuration.SampleScriptsPath.Length > 0 && Configuration.ShouldCreateSamples)
             {
                 DBConfig myConfig = Configuration.Clone();
-                myConfig.Task = DBConfig.RunTask.New_Samples;
+                myConfig.Task = DBConfig.RunTask.SampleData;
 
                 workers.Add(new SqlDeployWorkerWin(myConfig));
             }
@@ -127,7 +126,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
             if (Configuration.IsNew && Configuration.PostCreateScriptsPath.Length > 0)
             {
                 DBConfig myConfig = Configuration.Clone();
-                myConfig.Task = DBConfig.RunTask.New_Post;
+                myConfig.Task = DBConfig.RunTask.PostCreate;
 
                 workers.Add(new SqlDeployWorkerWin(myConfig));
             }
@@ -138,7 +137,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
             if (Configuration.IsUpgrade && Configuration.PreUpgradeScriptsPath.Length > 0)
             {
                 DBConfig myConfig = Configuration.Clone();
-                myConfig.Task = DBConfig.RunTask.Upgrade_Pre;
+                myConfig.Task = DBConfig.RunTask.PreUpgrade;
 
                 workers.Add(new SqlDeployWorkerWin(myConfig));
             }
@@ -159,7 +158,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
             if (Configuration.IsUpgrade && Configuration.PostUpgradeScriptsPath.Length > 0)
             {
                 DBConfig myConfig = Configuration.Clone();
-                myConfig.Task = DBConfig.RunTask.Upgrade_Post;
+                myConfig.Task = DBConfig.RunTask.PostUpgrade;
 
                 workers.Add(new SqlDeployWorkerWin(myConfig));
             }

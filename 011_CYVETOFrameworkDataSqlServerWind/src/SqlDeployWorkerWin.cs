@@ -35,11 +35,11 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
                 switch (Configuration.Task)
                 {
                     case DBConfig.RunTask.Create: return "Create Database";
-                    case DBConfig.RunTask.DataCreate: return "Post Create Scripts";
-                    case DBConfig.RunTask.DataUpgrade: return "Post Upgrade Scripts";
+                    case DBConfig.RunTask.PostCreate: return "Post Create Scripts";
+                    case DBConfig.RunTask.PostUpgrade: return "Post Upgrade Scripts";
                     case DBConfig.RunTask.PreUpgrade: return "Pre Upgrade Scripts";
                     case DBConfig.RunTask.Reconcile: return "Reconcile Database";
-                    case DBConfig.RunTask.Sample: return "Create Sample Data";
+                    case DBConfig.RunTask.SampleData: return "Create Sample Data";
                     case DBConfig.RunTask.Upgrade: return "Update Database";
                     // For any other task, including All, the label comes from the configuration
                     // flags in the order new, upgrade, reconcile.
@@ -58,11 +58,11 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
             {
                 case DBConfig.RunTask.All: return RunAll();
                 case DBConfig.RunTask.Create: return RunCreate();
-                case DBConfig.RunTask.DataCreate: return RunPostCreate();
-                case DBConfig.RunTask.DataUpgrade: return RunPostUpgrade();
+                case DBConfig.RunTask.PostCreate: return RunPostCreate();
+                case DBConfig.RunTask.PostUpgrade: return RunPostUpgrade();
                 case DBConfig.RunTask.PreUpgrade: return RunPreUpgrade();
                 case DBConfig.RunTask.Reconcile: return RunReconcile();
-                case DBConfig.RunTask.Sample: return RunCreateSample();
+                case DBConfig.RunTask.SampleData: return RunCreateSample();
                 case DBConfig.RunTask.Upgrade: return RunUpgrade();
                 // An unknown task runs nothing and reports failure.
                 default: return false;

@@ -11,6 +11,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
     public partial class _zsVersionService : _zsVersionServiceBase
     {
+        private static _zsVersionService m_Instance;
 
         #region _zsVersionService()
         /// <summary>

@@ -13,6 +13,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class gp_qryMenuLevel2_SelectAllService : gp_qryMenuLevel2_SelectAllServiceBase
 	{
+		private static gp_qryMenuLevel2_SelectAllService m_Instance;
 		/// <summary>
 		/// Initializes a new instance of the gp_qryMenuLevel2_SelectAllService class.
 		/// </summary>

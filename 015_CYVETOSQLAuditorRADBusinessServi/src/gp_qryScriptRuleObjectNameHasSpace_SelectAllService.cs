@@ -5,6 +5,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class gp_qryScriptRuleObjectNameHasSpace_SelectAllService : Base.gp_qryScriptRuleObjectNameHasSpace_SelectAllServiceBase
 	{
+        private static gp_qryScriptRuleObjectNameHasSpace_SelectAllService m_Instance;
         /// <summary>
         /// Static method to get an instance of the gp_qryScriptRuleObjectNameHasSpace_SelectAll object.
         /// </summary>
@@ -31,7 +32,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 		/// Builds a separate instance bound to the caller's connection and transaction, for use
 		/// when this data must join an ongoing transaction.
 		/// </summary>
-		public gp_qryScriptRuleObjectNameHasSpace_SelectAllService(RAD.AppFramework.Data.DatabaseConnection connection) : base(connection)
+		public gp_qryScriptRuleObjectNameHasSpace_SelectAllService(global::RAD.AppFramework.Data.DatabaseConnection connection) : base(connection)
 		{
 		}	
 	}

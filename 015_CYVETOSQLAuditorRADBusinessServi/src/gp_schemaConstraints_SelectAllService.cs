@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
   /// </summary>
   public partial class gp_schemaConstraints_SelectAllService : gp_schemaConstraints_SelectAllServiceBase
   {
+    private static gp_schemaConstraints_SelectAllService m_Instance;
     /// <summary>
     /// An instance built here gets its own new connection, apart from Instance.
     /// </summary>

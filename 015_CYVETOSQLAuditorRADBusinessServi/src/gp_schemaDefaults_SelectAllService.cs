@@ -10,6 +10,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class gp_schemaDefaults_SelectAllService : gp_schemaDefaults_SelectAllServiceBase
 	{
+		private static gp_schemaDefaults_SelectAllService m_Instance;
 		#region Constructors
 		/// <summary>
 		/// The default constructor gives this service its own connection.

@@ -10,6 +10,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class gp_schemaExtendedProperties_SelectAllService : gp_schemaExtendedProperties_SelectAllServiceBase
 	{
+		private static gp_schemaExtendedProperties_SelectAllService m_Instance;
 		#region Constructors
 		/// <summary>
 		/// Uses the base constructor, which opens a private connection.

@@ -5,6 +5,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class gp_schemaRules_SelectAllService : Base.gp_schemaRules_SelectAllServiceBase
 	{
+        private static gp_schemaRules_SelectAllService m_Instance;
         /// <summary>
         /// Static method to get an instance of the gp_schemaRules_SelectAll object.
         /// </summary>
@@ -31,7 +32,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 		/// Pass a connection here when the work must run inside an existing transaction rather than
 		/// on the shared instance's own connection.
 		/// </summary>
-		public gp_schemaRules_SelectAllService(RAD.AppFramework.Data.DatabaseConnection connection) : base(connection)
+		public gp_schemaRules_SelectAllService(global::RAD.AppFramework.Data.DatabaseConnection connection) : base(connection)
 		{
 		}	
 	}

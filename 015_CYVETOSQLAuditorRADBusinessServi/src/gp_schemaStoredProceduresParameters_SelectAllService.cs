@@ -13,6 +13,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class gp_schemaStoredProceduresParameters_SelectAllService : gp_schemaStoredProceduresParameters_SelectAllServiceBase
 	{
+		private static gp_schemaStoredProceduresParameters_SelectAllService m_Instance;
 		/// <summary>
 		/// Initializes a new instance of the gp_schemaStoredProceduresParameters_SelectAllService class.
 		/// </summary>

@@ -1,6 +1,5 @@
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.SecurityObjects;
 using CYVETO.SQLAuditor.RAD.Data;
 using CYVETO.SQLAuditor.RAD.BusinessService.Base;
 using CYVETO.SQLAuditor.RAD.Common;
@@ -14,6 +13,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class gp_schemaTriggers_SelectAllService : gp_schemaTriggers_SelectAllServiceBase
 	{
+  private static gp_schemaTriggers_SelectAllService m_Instance;
 
   #region Constructors
 		/// <summary>

@@ -8,7 +8,8 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// Class gp_schemaUserDataTypes_SelectAllService. Defines operations related to to gp_schemaUserDataTypes_SelectAll table.
 	/// </summary>
 	public partial class gp_schemaUserDataTypes_SelectAllService : gp_schemaUserDataTypes_SelectAllServiceBase
-	{				
+	{
+		private static gp_schemaUserDataTypes_SelectAllService m_Instance;				
 		/// <summary>
 		/// Uses the base constructor that creates a private connection.
 		/// </summary>

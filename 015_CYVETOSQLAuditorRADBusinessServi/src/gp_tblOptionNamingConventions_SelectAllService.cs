@@ -10,6 +10,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class gp_tblOptionNamingConventions_SelectAllService : gp_tblOptionNamingConventions_SelectAllServiceBase
 	{
+		private static gp_tblOptionNamingConventions_SelectAllService m_Instance;
 		#region Constructors
 		/// <summary>
 		/// The default constructor gives this service its own connection.

@@ -4,7 +4,6 @@ using System.Data.SqlClient;
 
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Serialization;
 
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.DataAccess;
@@ -19,6 +18,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
     /// </summary>
     public partial class gp_tblOptionStandardColumns_SelectAllService : gp_tblOptionStandardColumns_SelectAllServiceBase
     {
+		private static gp_tblOptionStandardColumns_SelectAllService m_Instance;
 		/// <summary>Initializes a new instance of the <see cref="gp_tblOptionStandardColumns_SelectAllService"/> class.</summary>
         public gp_tblOptionStandardColumns_SelectAllService()
         {

@@ -5,6 +5,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	////<regionDescription>Contains methods that represent unique business service operations. It contains a singleton instance of itself that can be accessed by the static property Instance. Business service operations are defined here by calling methods of its super class.</regionDescription>
 	public partial class gp_tblOptionStandardDescriptions_SelectAllService : gp_tblOptionStandardDescriptions_SelectAllServiceBase
 	{
+		private static gp_tblOptionStandardDescriptions_SelectAllService m_Instance;
 
 		/// <summary>
 		/// Opens its own connection. This is the constructor used to build the shared Instance.

@@ -8,7 +8,8 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// Class gp_tblReport_SelectAllService. Defines operations related to to gp_tblReport_SelectAll table.
 	/// </summary>
 	public partial class gp_tblReport_SelectAllService : gp_tblReport_SelectAllServiceBase
-	{				
+	{
+		private static gp_tblReport_SelectAllService m_Instance;				
 		/// <summary>
 		/// Uses the base class's parameterless constructor.
 		/// </summary>

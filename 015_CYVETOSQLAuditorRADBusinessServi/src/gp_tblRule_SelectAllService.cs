@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
   /// </summary>
   public partial class gp_tblRule_SelectAllService : gp_tblRule_SelectAllServiceBase
   {
+    private static gp_tblRule_SelectAllService m_Instance;
     /// <summary>
     /// An instance built here gets its own new connection, apart from Instance.
     /// </summary>

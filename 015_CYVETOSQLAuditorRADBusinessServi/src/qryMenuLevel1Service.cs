@@ -8,7 +8,8 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// Class qryMenuLevel1Service. Defines operations related to to qryMenuLevel1 table.
 	/// </summary>
 	public partial class qryMenuLevel1Service : qryMenuLevel1ServiceBase
-	{				
+	{
+		private static qryMenuLevel1Service m_Instance;				
 		/// <summary>
 		/// Uses the base class's parameterless constructor.
 		/// </summary>

@@ -5,6 +5,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	////<regionDescription>Contains methods that represent unique business service operations. It contains a singleton instance of itself that can be accessed by the static property Instance. Business service operations are defined here by calling methods of its super class.</regionDescription>
 	public partial class qryMenuLevel2Service : qryMenuLevel2ServiceBase
 	{
+		private static qryMenuLevel2Service m_Instance;
 
 		/// <summary>
 		/// Creates the service with its own new connection. The shared Instance uses this

@@ -4,7 +4,6 @@ using System.Data.SqlClient;
 
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Serialization;
 
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.DataAccess;
@@ -19,6 +18,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
     /// </summary>
     public partial class qryReportRuleDateDataViolatesUserSettingsService : qryReportRuleDateDataViolatesUserSettingsServiceBase
     {
+		private static qryReportRuleDateDataViolatesUserSettingsService m_Instance;
 		/// <summary>Initializes a new instance of the <see cref="qryReportRuleDateDataViolatesUserSettingsService"/> class.</summary>
         public qryReportRuleDateDataViolatesUserSettingsService()
         {

@@ -13,6 +13,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class qryReportSummaryService : qryReportSummaryServiceBase
 	{
+		private static qryReportSummaryService m_Instance;
 		/// <summary>
 		/// Initializes a new instance of the qryReportSummaryService class.
 		/// </summary>

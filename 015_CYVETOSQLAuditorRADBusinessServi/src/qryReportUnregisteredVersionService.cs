@@ -11,6 +11,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
     public partial class qryReportUnregisteredVersionService : qryReportUnregisteredVersionServiceBase
     {
+        private static qryReportUnregisteredVersionService m_Instance;
 
         #region qryReportUnregisteredVersionService()
         /// <summary>

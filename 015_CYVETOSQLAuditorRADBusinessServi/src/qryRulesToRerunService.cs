@@ -10,6 +10,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class qryRulesToRerunService : qryRulesToRerunServiceBase
 	{
+		private static qryRulesToRerunService m_Instance;
 		#region Constructors
 		/// <summary>
 		/// The default constructor gives this service its own connection.

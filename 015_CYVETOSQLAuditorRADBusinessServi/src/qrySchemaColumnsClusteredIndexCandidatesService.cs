@@ -1,10 +1,8 @@
 using RAD.AppFramework;
 using RAD.AppFramework.QueryObjects;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Validatation;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 using DataAccess = CYVETO.SQLAuditor.RAD.DataAccess;
-using Entities = CYVETO.SQLAuditor.RAD.Entity;
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.Data;
 
@@ -15,6 +13,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class qrySchemaColumnsClusteredIndexCandidatesService : Base.qrySchemaColumnsClusteredIndexCandidatesServiceBase
 	{
+		private static qrySchemaColumnsClusteredIndexCandidatesService m_Instance;
 		
 		/// <summary>
 		/// Relies on the base default connection.

@@ -8,7 +8,8 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// Class qrySchemaColumnsClusteredIndexCandidatesStatsService. Defines operations related to to qrySchemaColumnsClusteredIndexCandidatesStats table.
 	/// </summary>
 	public partial class qrySchemaColumnsClusteredIndexCandidatesStatsService : qrySchemaColumnsClusteredIndexCandidatesStatsServiceBase
-	{				
+	{
+		private static qrySchemaColumnsClusteredIndexCandidatesStatsService m_Instance;				
 		/// <summary>
 		/// Falls through to the base constructor, which is not shown here.
 		/// </summary>

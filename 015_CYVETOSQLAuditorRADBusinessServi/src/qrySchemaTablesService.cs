@@ -4,6 +4,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
 	public partial class qrySchemaTablesService : Base.qrySchemaTablesServiceBase
 	{
+		private static qrySchemaTablesService m_Instance;
 		/// <summary>
 		/// Creates the shared instance once, on its own connection, before Instance is first read.
 		/// </summary>

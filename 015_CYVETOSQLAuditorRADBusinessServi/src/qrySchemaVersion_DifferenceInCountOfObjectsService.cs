@@ -4,6 +4,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
 	public partial class qrySchemaVersion_DifferenceInCountOfObjectsService : Base.qrySchemaVersion_DifferenceInCountOfObjectsServiceBase
 	{
+		private static qrySchemaVersion_DifferenceInCountOfObjectsService m_Instance;
 		/// <summary>
 		/// The type initializer creates the single shared instance, which holds its own connection.
 		/// </summary>

@@ -10,6 +10,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class qryScriptRuleDataHasEmptyStringInsteadOfNullService : qryScriptRuleDataHasEmptyStringInsteadOfNullServiceBase
 	{
+		private static qryScriptRuleDataHasEmptyStringInsteadOfNullService m_Instance;
 		#region Constructors
 		/// <summary>
 		/// The default constructor gives this service its own connection.

@@ -11,6 +11,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
     public partial class qryScriptRuleDataStartsWithEmptyLineService : qryScriptRuleDataStartsWithEmptyLineServiceBase
     {
+        private static qryScriptRuleDataStartsWithEmptyLineService m_Instance;
 
         #region qryScriptRuleDataStartsWithEmptyLineService()
         /// <summary>

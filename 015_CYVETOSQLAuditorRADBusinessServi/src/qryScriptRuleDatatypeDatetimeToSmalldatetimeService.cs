@@ -4,6 +4,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
 	public partial class qryScriptRuleDatatypeDatetimeToSmalldatetimeService : Base.qryScriptRuleDatatypeDatetimeToSmalldatetimeServiceBase
 	{
+		private static qryScriptRuleDatatypeDatetimeToSmalldatetimeService m_Instance;
 		/// <summary>
 		/// The shared instance is built once by the type initializer, on a connection of its own.
 		/// </summary>

@@ -8,7 +8,8 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// Class qryValidateColumnNameService. Defines operations related to to qryValidateColumnName table.
 	/// </summary>
 	public partial class qryValidateColumnNameService : qryValidateColumnNameServiceBase
-	{				
+	{
+		private static qryValidateColumnNameService m_Instance;				
 		/// <summary>
 		/// Takes the base constructor that creates a private connection.
 		/// </summary>

@@ -11,6 +11,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
     public partial class qryValidateStoredProcedureNameService : qryValidateStoredProcedureNameServiceBase
     {
+        private static qryValidateStoredProcedureNameService m_Instance;
 
         #region qryValidateStoredProcedureNameService()
         /// <summary>

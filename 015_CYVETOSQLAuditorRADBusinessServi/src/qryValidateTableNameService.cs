@@ -4,6 +4,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
 	public partial class qryValidateTableNameService : Base.qryValidateTableNameServiceBase
 	{
+		private static qryValidateTableNameService m_Instance;
 		/// <summary>
 		/// One shared instance is created in the type initializer; it owns its own connection, not
 		/// a caller's.

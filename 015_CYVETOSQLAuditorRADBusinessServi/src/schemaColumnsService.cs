@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
   /// </summary>
   public partial class schemaColumnsService : schemaColumnsServiceBase
   {
+    private static schemaColumnsService m_Instance;
     /// <summary>
     /// An instance built here gets its own new connection, apart from Instance.
     /// </summary>

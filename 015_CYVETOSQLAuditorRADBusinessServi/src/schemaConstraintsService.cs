@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
   /// </summary>
   public partial class schemaConstraintsService : schemaConstraintsServiceBase
   {
+    private static schemaConstraintsService m_Instance;
     /// <summary>
     /// An instance built here opens its own new connection, apart from Instance.
     /// </summary>

@@ -8,7 +8,8 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// Class schemaDatabasesService. Defines operations related to to schemaDatabases table.
 	/// </summary>
 	public partial class schemaDatabasesService : schemaDatabasesServiceBase
-	{				
+	{
+		private static schemaDatabasesService m_Instance;				
 		/// <summary>
 		/// Uses the base constructor that creates a private connection.
 		/// </summary>

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class schemaRulesService : schemaRulesServiceBase
 	{
+		private static schemaRulesService m_Instance;
 		#region Constructors
     	/// <summary>
     	/// The base default constructor gives this instance its own connection.

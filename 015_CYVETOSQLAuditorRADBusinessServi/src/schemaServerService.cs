@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class schemaServerService : schemaServerServiceBase
 	{
+		private static schemaServerService m_Instance;
 		#region Constructors
     	/// <summary>
     	/// Through the base default constructor, this instance gets its own connection.

@@ -11,6 +11,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
     public partial class schemaStoredProceduresParametersService : schemaStoredProceduresParametersServiceBase
     {
+        private static schemaStoredProceduresParametersService m_Instance;
 
         #region schemaStoredProceduresParametersService()
         /// <summary>

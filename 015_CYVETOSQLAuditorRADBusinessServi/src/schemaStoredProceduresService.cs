@@ -8,7 +8,8 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// Class schemaStoredProceduresService. Defines operations related to to schemaStoredProcedures table.
 	/// </summary>
 	public partial class schemaStoredProceduresService : schemaStoredProceduresServiceBase
-	{				
+	{
+		private static schemaStoredProceduresService m_Instance;				
 		/// <summary>
 		/// Creates a private connection through the base constructor.
 		/// </summary>

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
 	public partial class schemaTablesService : schemaTablesServiceBase
 	{
+		private static schemaTablesService m_Instance;
 		public schemaTablesService() : base()
 		{
 		}

@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
   /// </summary>
   public partial class schemaTriggersService : schemaTriggersServiceBase
   {
+    private static schemaTriggersService m_Instance;
     /// <summary>
     /// An instance built here gets its own new connection, apart from Instance.
     /// </summary>

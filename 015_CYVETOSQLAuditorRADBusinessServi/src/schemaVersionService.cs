@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
 	public partial class schemaVersionService : schemaVersionServiceBase
 	{
+		private static schemaVersionService m_Instance;
 		public schemaVersionService() : base()
 		{
 		}

@@ -8,7 +8,8 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// Class schemaViewsService. Defines operations related to to schemaViews table.
 	/// </summary>
 	public partial class schemaViewsService : schemaViewsServiceBase
-	{				
+	{
+		private static schemaViewsService m_Instance;				
 		/// <summary>
 		/// Uses the base constructor that creates its own connection.
 		/// </summary>

@@ -11,6 +11,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
     public partial class tblOptionStandardDescriptionsService : tblOptionStandardDescriptionsServiceBase
     {
+        private static tblOptionStandardDescriptionsService m_Instance;
 
         #region tblOptionStandardDescriptionsService()
         /// <summary>

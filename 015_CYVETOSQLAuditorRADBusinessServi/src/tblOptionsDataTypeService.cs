@@ -10,6 +10,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class tblOptionsDataTypeService : tblOptionsDataTypeServiceBase
 	{
+		private static tblOptionsDataTypeService m_Instance;
 		#region Constructors
 		/// <summary>
 		/// The default constructor gives this service its own connection.

@@ -11,6 +11,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
     public partial class tblOptionsService : tblOptionsServiceBase
     {
+        private static tblOptionsService m_Instance;
 
         #region tblOptionsService()
         /// <summary>

@@ -11,6 +11,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
     public partial class tblReservedWordSourceService : tblReservedWordSourceServiceBase
     {
+        private static tblReservedWordSourceService m_Instance;
 
         #region tblReservedWordSourceService()
         /// <summary>

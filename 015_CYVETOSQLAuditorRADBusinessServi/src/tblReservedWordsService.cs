@@ -1,19 +1,18 @@
 namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
 	using System.Data.SqlClient;
-	using RAD.AppFramework;
-	using RAD.AppFramework.Log;
-	using RAD.AppFramework.AppConfig;
-	using RAD.AppFramework.Data;
+	using global::RAD.AppFramework;
+	using global::RAD.AppFramework.Data;
 	using CYVETO.SQLAuditor.RAD.Data;
 	using CYVETO.SQLAuditor.RAD.BusinessService.Base;
-	using RAD.AppFramework.QueryObjects;
+	using global::RAD.AppFramework.QueryObjects;
 
 	/// <summary>
 	/// Represents the Business Logic for a service that generates its queries using System.Data.SqlClient.SqlCommands
 	/// </summary>
 	public partial class tblReservedWordsService : tblReservedWordsServiceBase
 	{
+		private static tblReservedWordsService m_Instance;
 		#region Constructors
 		
 		/// <summary>

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class tblRuleCategoryService : tblRuleCategoryServiceBase
 	{
+		private static tblRuleCategoryService m_Instance;
 		#region Constructors
     	/// <summary>
     	/// Inherits the base default constructor, which gives the instance its own connection.

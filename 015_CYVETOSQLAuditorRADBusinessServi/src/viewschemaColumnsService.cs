@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class viewschemaColumnsService : viewschemaColumnsServiceBase
 	{
+		private static viewschemaColumnsService m_Instance;
 		#region Constructors
     	/// <summary>
     	/// Uses the base default constructor, so the instance gets its own connection.

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class viewschemaConstraintsService : viewschemaConstraintsServiceBase
 	{
+		private static viewschemaConstraintsService m_Instance;
 		#region Constructors
     	/// <summary>
     	/// Uses the base default constructor, so the instance gets its own connection.

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
 	public partial class viewschemaExtendedPropertiesService : viewschemaExtendedPropertiesServiceBase
 	{
+		private static viewschemaExtendedPropertiesService m_Instance;
 		public viewschemaExtendedPropertiesService() : base()
 		{
 		}

@@ -8,7 +8,8 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// Class viewschemaServerService. Defines operations related to to viewschemaServer table.
 	/// </summary>
 	public partial class viewschemaServerService : viewschemaServerServiceBase
-	{				
+	{
+		private static viewschemaServerService m_Instance;				
 		/// <summary>
 		/// Takes the base constructor that creates a private connection.
 		/// </summary>

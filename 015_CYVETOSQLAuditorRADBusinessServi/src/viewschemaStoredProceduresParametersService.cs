@@ -1,7 +1,5 @@
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Business.Rules.ObjectRulesEngine;
-using RAD.AppFramework.Security;
 using CYVETO.SQLAuditor.RAD.Data;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 using CYVETO.SQLAuditor.RAD.Common;
@@ -14,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </Summary>
 	public partial class viewschemaStoredProceduresParametersService : CYVETO.SQLAuditor.RAD.BusinessService.Base.viewschemaStoredProceduresParametersServiceBase
 	{
+		private static viewschemaStoredProceduresParametersService m_Instance;
 	
 		/// <Summary>
 		/// Constructor for the service

@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
   /// </summary>
   public partial class viewschemaTriggersService : viewschemaTriggersServiceBase
   {
+    private static viewschemaTriggersService m_Instance;
     /// <summary>
     /// Each instance built here gets its own new connection, apart from Instance.
     /// </summary>

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
 	public partial class viewschemaUserDefinedFunctionsService : viewschemaUserDefinedFunctionsServiceBase
 	{
+		private static viewschemaUserDefinedFunctionsService m_Instance;
 		public viewschemaUserDefinedFunctionsService() : base()
 		{
 		}

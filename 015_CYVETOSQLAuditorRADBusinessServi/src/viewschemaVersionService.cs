@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
 	public partial class viewschemaVersionService : viewschemaVersionServiceBase
 	{
+		private static viewschemaVersionService m_Instance;
 		public viewschemaVersionService() : base()
 		{
 		}

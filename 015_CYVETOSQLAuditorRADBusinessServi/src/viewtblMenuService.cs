@@ -6,6 +6,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
 	public partial class viewtblMenuService : viewtblMenuServiceBase
 	{
+		private static viewtblMenuService m_Instance;
 		/// <summary>
 		/// The static constructor runs once, on first use of the type. It creates the shared
 		/// instance on its own new connection.

@@ -4,6 +4,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
 	public partial class viewtblOptionNamingConventionsService : Base.viewtblOptionNamingConventionsServiceBase
 	{
+		private static viewtblOptionNamingConventionsService m_Instance;
 		/// <summary>
 		/// The type initializer builds one shared instance on its own connection before Instance is
 		/// first read.

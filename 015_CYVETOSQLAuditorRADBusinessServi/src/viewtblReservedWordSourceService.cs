@@ -1,11 +1,8 @@
 using System;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Validation;
 
 using CYVETO.SQLAuditor.RAD.Common;
-using CYVETO.SQLAuditor.RAD.Common.Exceptions;
-using CYVETO.SQLAuditor.RAD.Common.Validation;
 using CYVETO.SQLAuditor.RAD.Data;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 
@@ -14,6 +11,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
     // Service Object generated from viewtblReservedWordSource
     public partial class viewtblReservedWordSourceService : Base.viewtblReservedWordSourceServiceBase
     {
+        private static viewtblReservedWordSourceService m_Instance;
         #region constructors
         /// <summary>
         /// The default constructor uses the configured connection, and the shared Instance is built

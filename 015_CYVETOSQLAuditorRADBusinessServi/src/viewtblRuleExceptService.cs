@@ -6,6 +6,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 {
 	public partial class viewtblRuleExceptService : viewtblRuleExceptServiceBase
 	{
+		private static viewtblRuleExceptService m_Instance;
 		/// <summary>
 		/// The static constructor runs once, before the first use of the type. It builds the single
 		/// shared instance on a new connection of its own.

@@ -1,9 +1,5 @@
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Common;
-using RAD.AppFramework.Common.Exceptions;
-using RAD.AppFramework.BusinessRules;
-using RAD.AppFramework.SecurityModel;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 using CYVETO.SQLAuditor.RAD.Data;
@@ -18,6 +14,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService
 	/// </summary>
 	public partial class viewtblRuleSQLService : viewtblRuleSQLServiceBase
 	{
+		private static viewtblRuleSQLService m_Instance;
 		/// <summary>
 		/// The viewtblRuleSQLService constructor based on the viewtblRuleSQLServiceBase constructor.
 		/// </summary>

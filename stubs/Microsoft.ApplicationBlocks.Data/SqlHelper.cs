@@ -4,8 +4,10 @@ using System;
 using System.Collections;
 using System.Data;
 using System.Data.Common;
-using System.Data.Sql;
 using System.Data.SqlClient;
+using System.Net;
+using System.Net.Sockets;
+using System.Text;
 
 namespace Microsoft.ApplicationBlocks.Data
 {
@@ -76,15 +78,35 @@ namespace Microsoft.ApplicationBlocks.Data
 			}
 		}
 
-		// The SQL Server instances that answer on the network, as "server" or "server\instance".
+		// The SQL Server instances that answer on the network, as "server" or "server\instance". SqlClient's
+		// enumerator is not implemented under Mono, so this asks the SQL Server Browser service itself:
+		// a broadcast of the resolution protocol's request to UDP port 1434, reading replies for two seconds.
 		public static ArrayList ListAvailableSQLServers(bool refresh)
 		{
 			ArrayList servers = new ArrayList();
-			foreach (DataRow row in SqlDataSourceEnumerator.Instance.GetDataSources().Rows)
+			using (UdpClient client = new UdpClient())
 			{
-				string instance = Convert.ToString(row["InstanceName"]);
-				servers.Add(instance.Length == 0 ? row["ServerName"] : row["ServerName"] + "\\" + instance);
+				client.EnableBroadcast = true;
+				client.Client.ReceiveTimeout = 2000;
+				client.Send(new byte[] { 2 }, 1, new IPEndPoint(IPAddress.Broadcast, 1434));
+				IPEndPoint sender = null;
+				try
+				{
+					while (true)
+					{
+						byte[] reply = client.Receive(ref sender);
+						string[] fields = Encoding.ASCII.GetString(reply, 3, reply.Length - 3).Split(';');
+						for (int i = 0; i + 3 < fields.Length; i++)
+						{
+							if (fields[i] != "ServerName") continue;
+							string name = fields[i + 3] == "MSSQLSERVER" ? fields[i + 1] : fields[i + 1] + "\\" + fields[i + 3];
+							if (!servers.Contains(name)) servers.Add(name);
+						}
+					}
+				}
+				catch (SocketException) {}
 			}
+			servers.Sort();
 			return servers;
 		}
 

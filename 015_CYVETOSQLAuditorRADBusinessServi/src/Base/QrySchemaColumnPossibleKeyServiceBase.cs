@@ -11,6 +11,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
   /// </summary>
   public abstract partial class QrySchemaColumnPossibleKeyServiceBase : BusinessServiceObject
   {
+    protected QrySchemaColumnPossibleKeyDataAdapter m_QrySchemaColumnPossibleKeyAdapter;
     /// <summary>
     /// Wraps a new factory connection and gives it to the adapter, so both share it.
     /// </summary>

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class QryTablePrimaryKeySummaryServiceBase : BusinessServiceObject
 	{
+		protected QryTablePrimaryKeySummaryDataAdapter m_QryTablePrimaryKeySummaryAdapter;
 		public QryTablePrimaryKeySummaryServiceBase() : base()
 		{
 			this.DbConnection = new DatabaseConnection(this.DataObjectFactory.CreateConnection());
@@ -46,7 +47,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			return m_QryTablePrimaryKeySummaryAdapter.Fill(dataSetFill);
 		}
 		
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_QryTablePrimaryKeySummaryAdapter.UseConnectionAndTransaction(this.DbConnection);
 			return m_QryTablePrimaryKeySummaryAdapter.FillByQuery(dataSetFill, queryDefinition);

@@ -3,14 +3,11 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	using System;
 	using System.Data;
 	using System.Data.SqlClient;
-	using RAD.AppFramework;
-	using RAD.AppFramework.Log;
-	using RAD.AppFramework.AppConfig;
-	using RAD.AppFramework.Data;
-	using RAD.AppFramework.QueryObjects;
+	using global::RAD.AppFramework;
+	using global::RAD.AppFramework.Data;
+	using global::RAD.AppFramework.QueryObjects;
 	using CYVETO.SQLAuditor.RAD.Data;
 	using CYVETO.SQLAuditor.RAD.DataAccess.Adapters ;
-	using CYVETO.SQLAuditor.RAD.DataAccess.QueryBuilders ;
 	using CYVETO.SQLAuditor.RAD.Common ;
 
 	/// <summary>
@@ -18,6 +15,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class _schemaColumnsServiceBase : BusinessServiceObject
 	{
+		protected _schemaColumnsDataAdapter m__schemaColumnsAdapter;
 		#region Constructor
 
 		/// <summary>
@@ -26,7 +24,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		public _schemaColumnsServiceBase() : base()
 		{
 			// Instances built this way each hold a separate connection created by the factory.
-			this.DbConnection = new RAD.AppFramework.Data.DatabaseConnection(base.DataObjectFactory.CreateConnection());
+			this.DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(base.DataObjectFactory.CreateConnection());
 
 			// The adapter starts on the same connection object as the service.
 			this.m__schemaColumnsAdapter = new _schemaColumnsDataAdapter(this.DbConnection);

@@ -6,7 +6,6 @@ using System;
 using System.Data;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Persistance;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.Data;
@@ -22,6 +21,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
     /// 
     public abstract partial class _zsVersionServiceBase : BusinessServiceObject
     {
+        protected _zsVersionDataAdapter m__zsVersionAdapter;
         #region _zsVersionService()
         /// <summary>
         /// Constructor

@@ -8,17 +8,18 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// The base class for <see cref="gp_qryMenuLevel1_SelectAllService"/> that
 	/// represents the Service object for the business entity gp_qryMenuLevel1_SelectAll.
 	/// </summary>
-	public abstract partial class gp_qryMenuLevel1_SelectAllServiceBase : RAD.AppFramework.BusinessServiceObject
+	public abstract partial class gp_qryMenuLevel1_SelectAllServiceBase : global::RAD.AppFramework.BusinessServiceObject
 	{
+		protected CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_qryMenuLevel1_SelectAllDataAdapter m_gp_qryMenuLevel1_SelectAllAdapter;
 		public gp_qryMenuLevel1_SelectAllServiceBase() : base()
 		{
 			// Creates a connection from the data object factory, and the adapter is built on that
 			// same connection.
-			DbConnection = new RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
+			DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
 			m_gp_qryMenuLevel1_SelectAllAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_qryMenuLevel1_SelectAllDataAdapter(DbConnection);
 		}
 
-		public gp_qryMenuLevel1_SelectAllServiceBase(RAD.AppFramework.Data.DatabaseConnection connection) : base()
+		public gp_qryMenuLevel1_SelectAllServiceBase(global::RAD.AppFramework.Data.DatabaseConnection connection) : base()
 		{
 			// Takes part in the caller's connection and transaction, so this service's work
 			// commits or rolls back together with the caller's.
@@ -26,7 +27,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			m_gp_qryMenuLevel1_SelectAllAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_qryMenuLevel1_SelectAllDataAdapter(connection);
 		}
 
-		protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+		protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CYVETO.SQLAuditor.RAD.Common.CommonFactory.CreateDataObjectFactory();
 		}
@@ -67,7 +68,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		/// <summary>
 		/// Retreieves all records from gp_qryMenuLevel1_SelectAll given a query and fills them in the dataset
 		/// </summary>
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_gp_qryMenuLevel1_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
 			// The query definition goes to the adapter unchanged, and the result fills whatever

@@ -17,6 +17,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class gp_qryMenuLevel2_SelectAllServiceBase : BusinessServiceObject
 	{
+		protected gp_qryMenuLevel2_SelectAllDataAdapter m_gp_qryMenuLevel2_SelectAllAdapter;
 		/// <summary>
 		/// Initializes a new instance of the gp_qryMenuLevel2_SelectAllServiceBase class.
 		/// </summary>

@@ -8,17 +8,18 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// The base class for <see cref="gp_qryScriptRuleObjectNameHasSpace_SelectAllService"/> that
 	/// represents the Service object for the business entity gp_qryScriptRuleObjectNameHasSpace_SelectAll.
 	/// </summary>
-	public abstract partial class gp_qryScriptRuleObjectNameHasSpace_SelectAllServiceBase : RAD.AppFramework.BusinessServiceObject
+	public abstract partial class gp_qryScriptRuleObjectNameHasSpace_SelectAllServiceBase : global::RAD.AppFramework.BusinessServiceObject
 	{
+		protected CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_qryScriptRuleObjectNameHasSpace_SelectAllDataAdapter m_gp_qryScriptRuleObjectNameHasSpace_SelectAllAdapter;
 		public gp_qryScriptRuleObjectNameHasSpace_SelectAllServiceBase() : base()
 		{
 			// Creates a connection of its own from the factory returned by
 			// CreateDataObjectFactory, and the adapter works on that same connection.
-			DbConnection = new RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
+			DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
 			m_gp_qryScriptRuleObjectNameHasSpace_SelectAllAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_qryScriptRuleObjectNameHasSpace_SelectAllDataAdapter(DbConnection);
 		}
 
-		public gp_qryScriptRuleObjectNameHasSpace_SelectAllServiceBase(RAD.AppFramework.Data.DatabaseConnection connection) : base()
+		public gp_qryScriptRuleObjectNameHasSpace_SelectAllServiceBase(global::RAD.AppFramework.Data.DatabaseConnection connection) : base()
 		{
 			// Joins the caller's connection and transaction, so reads and writes here take part in
 			// the caller's transaction.
@@ -26,7 +27,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			m_gp_qryScriptRuleObjectNameHasSpace_SelectAllAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_qryScriptRuleObjectNameHasSpace_SelectAllDataAdapter(connection);
 		}
 
-		protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+		protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CYVETO.SQLAuditor.RAD.Common.CommonFactory.CreateDataObjectFactory();
 		}
@@ -56,7 +57,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		/// <summary>
 		/// Retreieves all records from gp_qryScriptRuleObjectNameHasSpace_SelectAll given a query and fills them in the dataset
 		/// </summary>
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_gp_qryScriptRuleObjectNameHasSpace_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
 			// The query definition goes straight to the adapter, and its rows go into whatever

@@ -2,7 +2,6 @@ using System.Data;
 using CYVETO.SQLAuditor.RAD.DataAccess;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 using RAD.AppFramework;
-using RAD.AppFramework.Collections;
 using RAD.AppFramework.Data;
 using CYVETO.SQLAuditor.RAD.BusinessService;
 using CYVETO.SQLAuditor.RAD.Common;
@@ -14,6 +13,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base {
 	///A general service class used to Select table data from gp_schemaColumns
 	///</summary>
 	public abstract partial class gp_schemaColumns_SelectAllServiceBase : BusinessServiceObject {
+		protected gp_schemaColumns_SelectAllDataAdapter m_gp_schemaColumns_SelectAllAdapter;
 
 		///<summary>
 		///A default constructor that uses a newly created connection object.

@@ -8,17 +8,18 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// The base class for <see cref="gp_schemaDefaults_SelectAllService"/> that
 	/// represents the Service object for the business entity gp_schemaDefaults_SelectAll.
 	/// </summary>
-	public abstract partial class gp_schemaDefaults_SelectAllServiceBase : RAD.AppFramework.BusinessServiceObject
+	public abstract partial class gp_schemaDefaults_SelectAllServiceBase : global::RAD.AppFramework.BusinessServiceObject
 	{
+		protected CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_schemaDefaults_SelectAllDataAdapter m_gp_schemaDefaults_SelectAllAdapter;
 		public gp_schemaDefaults_SelectAllServiceBase() : base()
 		{
 			// Creates this service's own connection through the factory and passes the same
 			// instance to the adapter, so both share one connection.
-			DbConnection = new RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
+			DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
 			m_gp_schemaDefaults_SelectAllAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_schemaDefaults_SelectAllDataAdapter(DbConnection);
 		}
 
-		public gp_schemaDefaults_SelectAllServiceBase(RAD.AppFramework.Data.DatabaseConnection connection) : base()
+		public gp_schemaDefaults_SelectAllServiceBase(global::RAD.AppFramework.Data.DatabaseConnection connection) : base()
 		{
 			// Joins the caller's connection and transaction, so a rollback by the caller also
 			// undoes changes saved through this service.
@@ -26,7 +27,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			m_gp_schemaDefaults_SelectAllAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_schemaDefaults_SelectAllDataAdapter(connection);
 		}
 
-		protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+		protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CYVETO.SQLAuditor.RAD.Common.CommonFactory.CreateDataObjectFactory();
 		}
@@ -67,7 +68,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		/// <summary>
 		/// Retreieves all records from gp_schemaDefaults_SelectAll given a query and fills them in the dataset
 		/// </summary>
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_gp_schemaDefaults_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
 			// The query definition is passed to the adapter unchanged, and the target can be any

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </Summary>
 	public abstract partial class gp_schemaDependants_SelectAllServiceBase : BusinessServiceObject
 	{
+		protected gp_schemaDependants_SelectAllDataAdapter m_gp_schemaDependants_SelectAllAdapter;
 		/// <Summary>
 		/// Constructor for the service class
 		/// </Summary>

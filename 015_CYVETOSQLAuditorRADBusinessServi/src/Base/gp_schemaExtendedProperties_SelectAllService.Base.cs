@@ -15,6 +15,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class gp_schemaExtendedProperties_SelectAllServiceBase : BusinessServiceObject
 	{
+		protected gp_schemaExtendedProperties_SelectAllDataAdapter m_gp_schemaExtendedProperties_SelectAllAdapter;
 		#region Constructors
 		/// <summary>
 		/// Builds a private connection from this service's own data object factory, so the service

@@ -8,17 +8,18 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// The base class for <see cref="gp_schemaRules_SelectAllService"/> that
 	/// represents the Service object for the business entity gp_schemaRules_SelectAll.
 	/// </summary>
-	public abstract partial class gp_schemaRules_SelectAllServiceBase : RAD.AppFramework.BusinessServiceObject
+	public abstract partial class gp_schemaRules_SelectAllServiceBase : global::RAD.AppFramework.BusinessServiceObject
 	{
+		protected CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_schemaRules_SelectAllDataAdapter m_gp_schemaRules_SelectAllAdapter;
 		public gp_schemaRules_SelectAllServiceBase() : base()
 		{
 			// Creates a private connection from the factory and gives the adapter that same
 			// instance.
-			DbConnection = new RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
+			DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
 			m_gp_schemaRules_SelectAllAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_schemaRules_SelectAllDataAdapter(DbConnection);
 		}
 
-		public gp_schemaRules_SelectAllServiceBase(RAD.AppFramework.Data.DatabaseConnection connection) : base()
+		public gp_schemaRules_SelectAllServiceBase(global::RAD.AppFramework.Data.DatabaseConnection connection) : base()
 		{
 			// Shares the caller's connection and transaction, so saves made here belong to the
 			// caller's unit of work.
@@ -26,7 +27,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			m_gp_schemaRules_SelectAllAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_schemaRules_SelectAllDataAdapter(connection);
 		}
 
-		protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+		protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CYVETO.SQLAuditor.RAD.Common.CommonFactory.CreateDataObjectFactory();
 		}
@@ -67,7 +68,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		/// <summary>
 		/// Retreieves all records from gp_schemaRules_SelectAll given a query and fills them in the dataset
 		/// </summary>
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_gp_schemaRules_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
 			// The query definition is passed straight to the adapter, and any DataSet can be

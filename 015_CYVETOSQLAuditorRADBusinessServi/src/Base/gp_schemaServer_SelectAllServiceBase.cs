@@ -8,17 +8,18 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// The base class for <see cref="gp_schemaServer_SelectAllService"/> that
 	/// represents the Service object for the business entity gp_schemaServer_SelectAll.
 	/// </summary>
-	public abstract partial class gp_schemaServer_SelectAllServiceBase : RAD.AppFramework.BusinessServiceObject
+	public abstract partial class gp_schemaServer_SelectAllServiceBase : global::RAD.AppFramework.BusinessServiceObject
 	{
+		protected CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_schemaServer_SelectAllDataAdapter m_gp_schemaServer_SelectAllAdapter;
 		public gp_schemaServer_SelectAllServiceBase() : base()
 		{
 			// Creates a private connection from the data object factory, and the adapter gets that
 			// same connection instance.
-			DbConnection = new RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
+			DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
 			m_gp_schemaServer_SelectAllAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_schemaServer_SelectAllDataAdapter(DbConnection);
 		}
 
-		public gp_schemaServer_SelectAllServiceBase(RAD.AppFramework.Data.DatabaseConnection connection) : base()
+		public gp_schemaServer_SelectAllServiceBase(global::RAD.AppFramework.Data.DatabaseConnection connection) : base()
 		{
 			// Uses the supplied connection and its transaction, so this service's reads and writes
 			// happen inside the caller's unit of work.
@@ -26,7 +27,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			m_gp_schemaServer_SelectAllAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_schemaServer_SelectAllDataAdapter(connection);
 		}
 
-		protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+		protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CYVETO.SQLAuditor.RAD.Common.CommonFactory.CreateDataObjectFactory();
 		}
@@ -67,7 +68,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		/// <summary>
 		/// Retreieves all records from gp_schemaServer_SelectAll given a query and fills them in the dataset
 		/// </summary>
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_gp_schemaServer_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
 			// The query definition goes to the adapter unchanged, and any DataSet may receive the

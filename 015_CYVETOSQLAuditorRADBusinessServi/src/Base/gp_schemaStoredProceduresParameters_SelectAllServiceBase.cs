@@ -17,6 +17,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class gp_schemaStoredProceduresParameters_SelectAllServiceBase : BusinessServiceObject
 	{
+		protected gp_schemaStoredProceduresParameters_SelectAllDataAdapter m_gp_schemaStoredProceduresParameters_SelectAllAdapter;
 		/// <summary>
 		/// Initializes a new instance of the gp_schemaStoredProceduresParameters_SelectAllServiceBase class.
 		/// </summary>

@@ -2,14 +2,11 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	using System.Data;
 	using System.Data.SqlClient;
-	using RAD.AppFramework;
-	using RAD.AppFramework.Log;
-	using RAD.AppFramework.AppConfig;
-	using RAD.AppFramework.Data;
-	using RAD.AppFramework.QueryObjects;
+	using global::RAD.AppFramework;
+	using global::RAD.AppFramework.Data;
+	using global::RAD.AppFramework.QueryObjects;
 	using CYVETO.SQLAuditor.RAD.Data;
 	using CYVETO.SQLAuditor.RAD.DataAccess.Adapters ;
-	using CYVETO.SQLAuditor.RAD.DataAccess.QueryBuilders ;
 	using CYVETO.SQLAuditor.RAD.Common ;
 
 	/// <summary>
@@ -17,6 +14,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class gp_schemaVersionTemp_SelectAllServiceBase : BusinessServiceObject
 	{
+		protected gp_schemaVersionTemp_SelectAllDataAdapter m_gp_schemaVersionTemp_SelectAllAdapter;
 		#region Constructor
 
 		/// <summary>
@@ -25,7 +23,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		public gp_schemaVersionTemp_SelectAllServiceBase() : base()
 		{
 			// Each instance built this way creates and holds its own connection from the factory.
-			this.DbConnection = new RAD.AppFramework.Data.DatabaseConnection(base.DataObjectFactory.CreateConnection());
+			this.DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(base.DataObjectFactory.CreateConnection());
 
 			// Adapter and service start on the same connection object.
 			this.m_gp_schemaVersionTemp_SelectAllAdapter = new gp_schemaVersionTemp_SelectAllDataAdapter(this.DbConnection);

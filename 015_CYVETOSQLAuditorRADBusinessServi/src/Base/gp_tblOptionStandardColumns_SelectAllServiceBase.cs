@@ -7,11 +7,9 @@ using System.Data.SqlClient;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
-using RAD.AppFramework.Serialization;
 
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.DataAccess;
-using CYVETO.SQLAuditor.RAD.DataAccess.Base;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
 using CYVETO.SQLAuditor.RAD.Data;
@@ -32,6 +30,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
     /// </remarks>
     public abstract partial class gp_tblOptionStandardColumns_SelectAllServiceBase : BusinessServiceObject
     {
+        protected gp_tblOptionStandardColumns_SelectAllDataAdapter m_gp_tblOptionStandardColumns_SelectAllAdapter;
         #region Constructor
         /// <summary>
         /// Creates a private connection from the factory, so a service built this way never shares

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class gp_tblOptionStandardDescriptions_SelectAllServiceBase : BusinessServiceObject
 	{
+		protected gp_tblOptionStandardDescriptions_SelectAllDataAdapter m_gp_tblOptionStandardDescriptions_SelectAllAdapter;
 		public gp_tblOptionStandardDescriptions_SelectAllServiceBase() : base()
 		{
 			this.DbConnection = new DatabaseConnection(this.DataObjectFactory.CreateConnection());
@@ -56,7 +57,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			return ((gp_tblOptionStandardDescriptions_SelectAllDataAdapterBase)m_gp_tblOptionStandardDescriptions_SelectAllAdapter).FillByID(dataSetFill, ID);
 		}
 		
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_gp_tblOptionStandardDescriptions_SelectAllAdapter.UseConnectionAndTransaction(this.DbConnection);
 			return m_gp_tblOptionStandardDescriptions_SelectAllAdapter.FillByQuery(dataSetFill, queryDefinition);

@@ -13,6 +13,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </Summary>
 	public abstract partial class gp_tblOptionsDataType_SelectAllServiceBase : BusinessServiceObject
 	{
+		protected gp_tblOptionsDataType_SelectAllDataAdapter m_gp_tblOptionsDataType_SelectAllAdapter;
 		/// <Summary>
 		/// Constructor for the service class
 		/// </Summary>

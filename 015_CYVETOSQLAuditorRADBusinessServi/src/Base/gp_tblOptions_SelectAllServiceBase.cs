@@ -8,17 +8,18 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// The base class for <see cref="gp_tblOptions_SelectAllService"/> that
 	/// represents the Service object for the business entity gp_tblOptions_SelectAll.
 	/// </summary>
-	public abstract partial class gp_tblOptions_SelectAllServiceBase : RAD.AppFramework.BusinessServiceObject
+	public abstract partial class gp_tblOptions_SelectAllServiceBase : global::RAD.AppFramework.BusinessServiceObject
 	{
+		protected CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_tblOptions_SelectAllDataAdapter m_gp_tblOptions_SelectAllAdapter;
 		public gp_tblOptions_SelectAllServiceBase() : base()
 		{
 			// Creates this service's own connection from the factory that CreateDataObjectFactory
 			// returns, and shares it with the adapter.
-			DbConnection = new RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
+			DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
 			m_gp_tblOptions_SelectAllAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_tblOptions_SelectAllDataAdapter(DbConnection);
 		}
 
-		public gp_tblOptions_SelectAllServiceBase(RAD.AppFramework.Data.DatabaseConnection connection) : base()
+		public gp_tblOptions_SelectAllServiceBase(global::RAD.AppFramework.Data.DatabaseConnection connection) : base()
 		{
 			// Shares the caller's connection and transaction, so updates made here are part of the
 			// caller's transaction rather than a separate one.
@@ -26,7 +27,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			m_gp_tblOptions_SelectAllAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.gp_tblOptions_SelectAllDataAdapter(connection);
 		}
 
-		protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+		protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CYVETO.SQLAuditor.RAD.Common.CommonFactory.CreateDataObjectFactory();
 		}
@@ -67,7 +68,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		/// <summary>
 		/// Retreieves all records from gp_tblOptions_SelectAll given a query and fills them in the dataset
 		/// </summary>
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_gp_tblOptions_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
 			// The query definition goes straight to the adapter, and the rows go into any DataSet

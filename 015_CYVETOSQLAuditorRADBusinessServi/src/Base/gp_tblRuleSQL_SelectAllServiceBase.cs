@@ -1,10 +1,6 @@
 using System.Data;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Common;
-using RAD.AppFramework.Common.Exceptions;
-using RAD.AppFramework.BusinessRules;
-using RAD.AppFramework.SecurityModel;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 using CYVETO.SQLAuditor.RAD.Data;
@@ -17,6 +13,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class gp_tblRuleSQL_SelectAllServiceBase : BusinessServiceObject
 	{
+		protected gp_tblRuleSQL_SelectAllDataAdapter m_gp_tblRuleSQL_SelectAllAdapter;
 		/// <summary>
 		/// The constructor for the gp_tblRuleSQL_SelectAllServiceBase Business Service class.
 		/// </summary>
@@ -128,7 +125,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		/// </param><returns>
 		/// Returns the number of elements found.
 		/// </returns>
-		public virtual int GetByQuery(DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_gp_tblRuleSQL_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
 			

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
   /// </summary>
   public abstract partial class gp_tblRule_SelectAllServiceBase : BusinessServiceObject
   {
+    protected gp_tblRule_SelectAllDataAdapter m_gp_tblRule_SelectAllAdapter;
     /// <summary>
     /// Wraps a new factory connection and gives it to the adapter, so both share it.
     /// </summary>

@@ -6,11 +6,9 @@ using System.Data.SqlClient;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
-using RAD.AppFramework.Serialization;
 
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.DataAccess;
-using CYVETO.SQLAuditor.RAD.DataAccess.Base;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
 using CYVETO.SQLAuditor.RAD.Data;
@@ -31,6 +29,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
     /// </remarks>
     public abstract partial class qryReportRuleDateDataViolatesUserSettingsServiceBase : BusinessServiceObject
     {
+        protected qryReportRuleDateDataViolatesUserSettingsDataAdapter m_qryReportRuleDateDataViolatesUserSettingsAdapter;
         #region Constructor
         /// <summary>
         /// Creates a private connection from the factory, so a service built this way never shares

@@ -17,6 +17,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class qryReportSummaryServiceBase : BusinessServiceObject
 	{
+		protected qryReportSummaryDataAdapter m_qryReportSummaryAdapter;
 		/// <summary>
 		/// Initializes a new instance of the qryReportSummaryServiceBase class.
 		/// </summary>

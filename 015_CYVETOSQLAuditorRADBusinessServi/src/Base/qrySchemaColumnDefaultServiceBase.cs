@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class qrySchemaColumnDefaultServiceBase : BusinessServiceObject
 	{
+		protected qrySchemaColumnDefaultDataAdapter m_qrySchemaColumnDefaultAdapter;
 		/// <summary>
 		/// Builds its own connection from the factory and passes it to the adapter, keeping both on
 		/// one connection.

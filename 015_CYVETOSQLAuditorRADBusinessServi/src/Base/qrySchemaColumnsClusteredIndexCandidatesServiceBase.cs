@@ -8,17 +8,18 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// The base class for <see cref="qrySchemaColumnsClusteredIndexCandidatesService"/> that
 	/// represents the Service object for the business entity qrySchemaColumnsClusteredIndexCandidates.
 	/// </summary>
-	public abstract partial class qrySchemaColumnsClusteredIndexCandidatesServiceBase : RAD.AppFramework.BusinessServiceObject
+	public abstract partial class qrySchemaColumnsClusteredIndexCandidatesServiceBase : global::RAD.AppFramework.BusinessServiceObject
 	{
+		protected CYVETO.SQLAuditor.RAD.DataAccess.Adapters.qrySchemaColumnsClusteredIndexCandidatesDataAdapter m_qrySchemaColumnsClusteredIndexCandidatesAdapter;
 		public qrySchemaColumnsClusteredIndexCandidatesServiceBase() : base()
 		{
 			// With no connection supplied, the service creates one from its data object factory
 			// and gives the adapter that same connection.
-			DbConnection = new RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
+			DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
 			m_qrySchemaColumnsClusteredIndexCandidatesAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.qrySchemaColumnsClusteredIndexCandidatesDataAdapter(DbConnection);
 		}
 
-		public qrySchemaColumnsClusteredIndexCandidatesServiceBase(RAD.AppFramework.Data.DatabaseConnection connection) : base()
+		public qrySchemaColumnsClusteredIndexCandidatesServiceBase(global::RAD.AppFramework.Data.DatabaseConnection connection) : base()
 		{
 			// Uses the caller's connection and transaction, so this service takes part in the
 			// caller's unit of work and commits or rolls back with it.
@@ -26,7 +27,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			m_qrySchemaColumnsClusteredIndexCandidatesAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.qrySchemaColumnsClusteredIndexCandidatesDataAdapter(connection);
 		}
 
-		protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+		protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CYVETO.SQLAuditor.RAD.Common.CommonFactory.CreateDataObjectFactory();
 		}
@@ -55,7 +56,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		/// <summary>
 		/// Retreieves all records from qrySchemaColumnsClusteredIndexCandidates given a query and fills them in the dataset
 		/// </summary>
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_qrySchemaColumnsClusteredIndexCandidatesAdapter.UseConnectionAndTransaction(DbConnection);
 			// The query definition is passed straight to the adapter, and the result may be any

@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class qrySchemaColumnsClusteredIndexCandidatesStatsServiceBase : BusinessServiceObject
 	{
+		protected qrySchemaColumnsClusteredIndexCandidatesStatsDataAdapter m_qrySchemaColumnsClusteredIndexCandidatesStatsAdapter;
 		/// <summary>
 		/// Creates a dedicated connection through the data object factory; the adapter is built on
 		/// it so reads and saves share it.

@@ -15,6 +15,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class qrySchemaIndexesUniqueColumnsServiceBase : BusinessServiceObject
 	{
+		protected qrySchemaIndexesUniqueColumnsDataAdapter m_qrySchemaIndexesUniqueColumnsAdapter;
 		#region Constructors
 		/// <summary>
 		/// Builds a private connection, so work through this service is kept apart from other

@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class qrySchemaTablesServiceBase : BusinessServiceObject
 	{
+		protected qrySchemaTablesDataAdapter m_qrySchemaTablesAdapter;
 		/// <summary>
 		/// Opens a dedicated connection through the factory and builds the adapter on it.
 		/// </summary>

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </Summary>
 	public abstract partial class qrySchemaTablesWithoutTimestampColumnServiceBase : BusinessServiceObject
 	{
+		protected qrySchemaTablesWithoutTimestampColumnDataAdapter m_qrySchemaTablesWithoutTimestampColumnAdapter;
 		/// <Summary>
 		/// Constructor for the service class
 		/// </Summary>

@@ -2,14 +2,11 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	using System.Data;
 	using System.Data.SqlClient;
-	using RAD.AppFramework;
-	using RAD.AppFramework.Log;
-	using RAD.AppFramework.AppConfig;
-	using RAD.AppFramework.Data;
-	using RAD.AppFramework.QueryObjects;
+	using global::RAD.AppFramework;
+	using global::RAD.AppFramework.Data;
+	using global::RAD.AppFramework.QueryObjects;
 	using CYVETO.SQLAuditor.RAD.Data;
 	using CYVETO.SQLAuditor.RAD.DataAccess.Adapters ;
-	using CYVETO.SQLAuditor.RAD.DataAccess.QueryBuilders ;
 	using CYVETO.SQLAuditor.RAD.Common ;
 
 	/// <summary>
@@ -17,6 +14,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class qrySchemaVersion_CountOfAddedModifiedObjectsServiceBase : BusinessServiceObject
 	{
+		protected qrySchemaVersion_CountOfAddedModifiedObjectsDataAdapter m_qrySchemaVersion_CountOfAddedModifiedObjectsAdapter;
 		#region Constructor
 
 		/// <summary>
@@ -26,7 +24,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		{
 			// Instances built this way each create and hold a separate connection from the
 			// factory.
-			this.DbConnection = new RAD.AppFramework.Data.DatabaseConnection(base.DataObjectFactory.CreateConnection());
+			this.DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(base.DataObjectFactory.CreateConnection());
 
 			// Adapter and service begin on the same connection object.
 			this.m_qrySchemaVersion_CountOfAddedModifiedObjectsAdapter = new qrySchemaVersion_CountOfAddedModifiedObjectsDataAdapter(this.DbConnection);

@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class qrySchemaVersion_DifferenceInCountOfObjectsServiceBase : BusinessServiceObject
 	{
+		protected qrySchemaVersion_DifferenceInCountOfObjectsDataAdapter m_qrySchemaVersion_DifferenceInCountOfObjectsAdapter;
 		/// <summary>
 		/// Builds its own connection from the factory and gives the adapter that same connection.
 		/// </summary>

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </Summary>
 	public abstract partial class qryScriptRuleDataStartsWithSpaceServiceBase : BusinessServiceObject
 	{
+		protected qryScriptRuleDataStartsWithSpaceDataAdapter m_qryScriptRuleDataStartsWithSpaceAdapter;
 		/// <Summary>
 		/// Constructor for the service class
 		/// </Summary>

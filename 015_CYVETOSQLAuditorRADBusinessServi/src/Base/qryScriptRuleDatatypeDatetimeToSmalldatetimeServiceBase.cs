@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class qryScriptRuleDatatypeDatetimeToSmalldatetimeServiceBase : BusinessServiceObject
 	{
+		protected qryScriptRuleDatatypeDatetimeToSmalldatetimeDataAdapter m_qryScriptRuleDatatypeDatetimeToSmalldatetimeAdapter;
 		/// <summary>
 		/// Creates its own connection through the factory and passes it to the adapter so both use
 		/// one connection.

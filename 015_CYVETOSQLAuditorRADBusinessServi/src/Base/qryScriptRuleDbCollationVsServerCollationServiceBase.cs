@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class qryScriptRuleDbCollationVsServerCollationServiceBase : BusinessServiceObject
 	{
+		protected qryScriptRuleDbCollationVsServerCollationDataAdapter m_qryScriptRuleDbCollationVsServerCollationAdapter;
 		#region Constructors
 		/// <summary>
 		/// Creates a private connection from the common factory, and the adapter is bound to that

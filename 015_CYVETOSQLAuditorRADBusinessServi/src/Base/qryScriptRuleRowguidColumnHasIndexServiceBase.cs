@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class qryScriptRuleRowguidColumnHasIndexServiceBase : BusinessServiceObject
 	{
+		protected qryScriptRuleRowguidColumnHasIndexDataAdapter m_qryScriptRuleRowguidColumnHasIndexAdapter;
 		/// <summary>
 		/// Opens a private connection from the factory and gives it to the adapter; the two stay
 		/// bound to one connection.

@@ -2,10 +2,8 @@ using System.Data;
 using RAD.AppFramework;
 using RAD.AppFramework.QueryObjects;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Validatation;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 using DataAccess = CYVETO.SQLAuditor.RAD.DataAccess;
-using Entities = CYVETO.SQLAuditor.RAD.Entity;
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.Data;
 
@@ -17,6 +15,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class qryScriptRuleTableMissingStandardColumnsServiceBase : BusinessServiceObject
 	{
+		protected qryScriptRuleTableMissingStandardColumnsDataAdapter m_qryScriptRuleTableMissingStandardColumnsAdapter;
 		/// <summary>
 		/// Builds a connection of its own; work done here is not part of any caller's transaction.
 		/// </summary>

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class qryValidateConstraintNameServiceBase : BusinessServiceObject
 	{
+		protected qryValidateConstraintNameDataAdapter m_qryValidateConstraintNameAdapter;
 		public qryValidateConstraintNameServiceBase() : base()
 		{
 			this.DbConnection = new DatabaseConnection(this.DataObjectFactory.CreateConnection());
@@ -46,7 +47,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			return m_qryValidateConstraintNameAdapter.Fill(dataSetFill);
 		}
 		
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_qryValidateConstraintNameAdapter.UseConnectionAndTransaction(this.DbConnection);
 			return m_qryValidateConstraintNameAdapter.FillByQuery(dataSetFill, queryDefinition);

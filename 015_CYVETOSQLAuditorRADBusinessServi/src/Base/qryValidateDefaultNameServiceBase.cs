@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </Summary>
 	public abstract partial class qryValidateDefaultNameServiceBase : BusinessServiceObject
 	{
+		protected qryValidateDefaultNameDataAdapter m_qryValidateDefaultNameAdapter;
 		/// <Summary>
 		/// Constructor for the service class
 		/// </Summary>

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class qryValidateForeignKeyNameServiceBase : BusinessServiceObject
 	{
+		protected qryValidateForeignKeyNameDataAdapter m_qryValidateForeignKeyNameAdapter;
 		#region Constructors
 		/// <summary>
 		/// Builds a private connection from the common factory and hands the adapter that same

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </Summary>
 	public abstract partial class qryValidateIndexNameServiceBase : BusinessServiceObject
 	{
+		protected qryValidateIndexNameDataAdapter m_qryValidateIndexNameAdapter;
 		/// <Summary>
 		/// Constructor for the service class
 		/// </Summary>

@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class qryValidateRuleNameServiceBase : BusinessServiceObject
 	{
+		protected qryValidateRuleNameDataAdapter m_qryValidateRuleNameAdapter;
 		/// <summary>
 		/// Default constructor: the service opens its own connection from the data object factory
 		/// and hands that same connection to its adapter, so both work on one connection.

@@ -5,7 +5,6 @@
 using System.Data;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Persistance;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.Data;
@@ -21,6 +20,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
     /// 
     public abstract partial class qryValidateStoredProcedureNameServiceBase : BusinessServiceObject
     {
+        protected qryValidateStoredProcedureNameDataAdapter m_qryValidateStoredProcedureNameAdapter;
         #region qryValidateStoredProcedureNameService()
         /// <summary>
         /// Constructor

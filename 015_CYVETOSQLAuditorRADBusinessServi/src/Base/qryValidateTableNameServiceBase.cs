@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class qryValidateTableNameServiceBase : BusinessServiceObject
 	{
+		protected qryValidateTableNameDataAdapter m_qryValidateTableNameAdapter;
 		/// <summary>
 		/// Opens a private connection from the factory and builds the adapter on it.
 		/// </summary>

@@ -17,6 +17,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class qryValidateUserDefinedFunctionNameServiceBase : BusinessServiceObject
 	{
+		protected qryValidateUserDefinedFunctionNameDataAdapter m_qryValidateUserDefinedFunctionNameAdapter;
 		/// <summary>
 		/// Initializes a new instance of the qryValidateUserDefinedFunctionNameServiceBase class.
 		/// </summary>

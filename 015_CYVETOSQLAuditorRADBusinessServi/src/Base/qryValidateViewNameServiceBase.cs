@@ -8,18 +8,19 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// The base class for <see cref="qryValidateViewNameService"/> that
 	/// represents the Service object for the business entity qryValidateViewName.
 	/// </summary>
-	public abstract partial class qryValidateViewNameServiceBase : RAD.AppFramework.BusinessServiceObject
+	public abstract partial class qryValidateViewNameServiceBase : global::RAD.AppFramework.BusinessServiceObject
 	{
+		protected CYVETO.SQLAuditor.RAD.DataAccess.Adapters.qryValidateViewNameDataAdapter m_qryValidateViewNameAdapter;
 		public qryValidateViewNameServiceBase() : base()
 		{
 			// Creates a connection of its own from the factory returned by
 			// CreateDataObjectFactory, and hands that same connection to the adapter so both work
 			// on one connection.
-			DbConnection = new RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
+			DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
 			m_qryValidateViewNameAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.qryValidateViewNameDataAdapter(DbConnection);
 		}
 
-		public qryValidateViewNameServiceBase(RAD.AppFramework.Data.DatabaseConnection connection) : base()
+		public qryValidateViewNameServiceBase(global::RAD.AppFramework.Data.DatabaseConnection connection) : base()
 		{
 			// Joins the caller's connection and transaction, so work done here commits or rolls
 			// back together with the caller's other services.
@@ -27,7 +28,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			m_qryValidateViewNameAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.qryValidateViewNameDataAdapter(connection);
 		}
 
-		protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+		protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CYVETO.SQLAuditor.RAD.Common.CommonFactory.CreateDataObjectFactory();
 		}
@@ -58,7 +59,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		/// <summary>
 		/// Retreieves all records from qryValidateViewName given a query and fills them in the dataset
 		/// </summary>
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_qryValidateViewNameAdapter.UseConnectionAndTransaction(DbConnection);
 			return m_qryValidateViewNameAdapter.FillByQuery(dataSetFill, queryDefinition);

@@ -11,6 +11,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
   /// </summary>
   public abstract partial class schemaColumnsServiceBase : BusinessServiceObject
   {
+    protected schemaColumnsDataAdapter m_schemaColumnsAdapter;
     /// <summary>
     /// Wraps a new factory connection and gives it to the adapter, so both share it.
     /// </summary>

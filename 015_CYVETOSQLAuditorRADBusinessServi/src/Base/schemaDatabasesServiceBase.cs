@@ -3,7 +3,6 @@ using System.Data;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
-using RAD.AppFramework.Security;
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.Data;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
@@ -14,6 +13,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// Base class BusinessServiceObject which defines business service operations for schemaDatabases table.
 	/// </summary>
 	public abstract partial class schemaDatabasesServiceBase : BusinessServiceObject  {
+		protected schemaDatabasesDataAdapter m_schemaDatabasesAdapter;
 
 		/// <summary>
 		/// Creates a dedicated connection from the factory, and the adapter is built on the same

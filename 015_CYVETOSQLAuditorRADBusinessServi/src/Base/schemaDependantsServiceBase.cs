@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class schemaDependantsServiceBase : BusinessServiceObject
 	{
+		protected schemaDependantsDataAdapter m_schemaDependantsAdapter;
 		public schemaDependantsServiceBase() : base()
 		{
 			this.DbConnection = new DatabaseConnection(this.DataObjectFactory.CreateConnection());
@@ -46,7 +47,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			return m_schemaDependantsAdapter.Fill(dataSetFill);
 		}
 		
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_schemaDependantsAdapter.UseConnectionAndTransaction(this.DbConnection);
 			return m_schemaDependantsAdapter.FillByQuery(dataSetFill, queryDefinition);

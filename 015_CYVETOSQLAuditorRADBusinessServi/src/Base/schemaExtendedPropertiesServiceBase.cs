@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class schemaExtendedPropertiesServiceBase : BusinessServiceObject
 	{
+		protected schemaExtendedPropertiesDataAdapter m_schemaExtendedPropertiesAdapter;
 		#region Constructors
 		/// <summary>
 		/// Creates a private connection from the common factory, and the adapter is bound to that

@@ -3,14 +3,11 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	using System;
 	using System.Data;
 	using System.Data.SqlClient;
-	using RAD.AppFramework;
-	using RAD.AppFramework.Log;
-	using RAD.AppFramework.AppConfig;
-	using RAD.AppFramework.Data;
-	using RAD.AppFramework.QueryObjects;
+	using global::RAD.AppFramework;
+	using global::RAD.AppFramework.Data;
+	using global::RAD.AppFramework.QueryObjects;
 	using CYVETO.SQLAuditor.RAD.Data;
 	using CYVETO.SQLAuditor.RAD.DataAccess.Adapters ;
-	using CYVETO.SQLAuditor.RAD.DataAccess.QueryBuilders ;
 	using CYVETO.SQLAuditor.RAD.Common ;
 
 	/// <summary>
@@ -18,6 +15,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class schemaIndexesServiceBase : BusinessServiceObject
 	{
+		protected schemaIndexesDataAdapter m_schemaIndexesAdapter;
 		#region Constructor
 
 		/// <summary>
@@ -26,7 +24,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		public schemaIndexesServiceBase() : base()
 		{
 			// Instances built this way each create and keep their own connection from the factory.
-			this.DbConnection = new RAD.AppFramework.Data.DatabaseConnection(base.DataObjectFactory.CreateConnection());
+			this.DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(base.DataObjectFactory.CreateConnection());
 
 			// Service and adapter start on the same connection object.
 			this.m_schemaIndexesAdapter = new schemaIndexesDataAdapter(this.DbConnection);

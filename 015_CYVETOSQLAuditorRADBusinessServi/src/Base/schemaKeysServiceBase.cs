@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class schemaKeysServiceBase : BusinessServiceObject
 	{
+		protected schemaKeysDataAdapter m_schemaKeysAdapter;
 		public schemaKeysServiceBase() : base()
 		{
 			this.DbConnection = new DatabaseConnection(this.DataObjectFactory.CreateConnection());
@@ -56,7 +57,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			return ((schemaKeysDataAdapterBase)m_schemaKeysAdapter).FillByObjectOwnerAndObjectNameAndNameAndKeyColumnAndReferencedTableOwnerAndReferencedTableNameAndReferencedColumnAndOrder(dataSetFill, ObjectOwner, ObjectName, Name, KeyColumn, ReferencedTableOwner, ReferencedTableName, ReferencedColumn, Order);
 		}
 		
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_schemaKeysAdapter.UseConnectionAndTransaction(this.DbConnection);
 			return m_schemaKeysAdapter.FillByQuery(dataSetFill, queryDefinition);

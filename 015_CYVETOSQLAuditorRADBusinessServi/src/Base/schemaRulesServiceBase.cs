@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class schemaRulesServiceBase : BusinessServiceObject
 	{
+		protected schemaRulesDataAdapter m_schemaRulesAdapter;
 		#region Constructors
 		/// <summary>
 		/// Builds its own connection from the common factory and binds the adapter to that same

@@ -17,6 +17,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class schemaTablesServiceBase : BusinessServiceObject
 	{
+		protected schemaTablesDataAdapter m_schemaTablesAdapter;
 		/// <summary>
 		/// Initializes a new instance of the schemaTablesServiceBase class.
 		/// </summary>

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
   /// </summary>
   public abstract partial class schemaTriggersServiceBase : BusinessServiceObject
   {
+    protected schemaTriggersDataAdapter m_schemaTriggersAdapter;
     /// <summary>
     /// Wraps a new connection from the factory and passes it to the adapter, so service and adapter
     /// share it.

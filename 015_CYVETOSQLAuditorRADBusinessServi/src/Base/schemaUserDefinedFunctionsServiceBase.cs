@@ -17,6 +17,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class schemaUserDefinedFunctionsServiceBase : BusinessServiceObject
 	{
+		protected schemaUserDefinedFunctionsDataAdapter m_schemaUserDefinedFunctionsAdapter;
 		/// <summary>
 		/// Initializes a new instance of the schemaUserDefinedFunctionsServiceBase class.
 		/// </summary>

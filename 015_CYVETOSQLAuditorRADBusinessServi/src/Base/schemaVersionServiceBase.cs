@@ -2,7 +2,6 @@ using System.Data;
 using CYVETO.SQLAuditor.RAD.DataAccess;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 using RAD.AppFramework;
-using RAD.AppFramework.Collections;
 using RAD.AppFramework.Data;
 using CYVETO.SQLAuditor.RAD.BusinessService;
 using CYVETO.SQLAuditor.RAD.Common;
@@ -11,6 +10,7 @@ using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 
 namespace CYVETO.SQLAuditor.RAD.BusinessService.Base {
 	public abstract partial class schemaVersionServiceBase : BusinessServiceObject {
+		protected schemaVersionDataAdapter m_schemaVersionAdapter;
 
 		///<summary>
 		///A default constructor that uses a newly created connection object.

@@ -8,9 +8,6 @@ using CYVETO.SQLAuditor.RAD.Data;
 
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Threading;
-using RAD.AppFramework.Utilities;
-using RAD.AppFramework.Validation;
 using RAD.AppFramework.QueryObjects;
 
 namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
@@ -18,6 +15,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	////<regionDescription>Base class that contains definitions of methods that represent business service operations.</regionDescription>
 	public abstract partial class schemaVersionTempServiceBase : BusinessServiceObject
 	{
+		protected CYVETO.SQLAuditor.RAD.DataAccess.Adapters.schemaVersionTempDataAdapter m_schemaVersionTempAdapter;
 
 		////<regionDescription>Constructs instance with new connection and creates a new adapter with that connection.</regionDescription>
 		public schemaVersionTempServiceBase() : base()

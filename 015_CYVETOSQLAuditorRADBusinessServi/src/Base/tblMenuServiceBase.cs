@@ -17,6 +17,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class tblMenuServiceBase : BusinessServiceObject
 	{
+		protected tblMenuDataAdapter m_tblMenuAdapter;
 		/// <summary>
 		/// Initializes a new instance of the tblMenuServiceBase class.
 		/// </summary>

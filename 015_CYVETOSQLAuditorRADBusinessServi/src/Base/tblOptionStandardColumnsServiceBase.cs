@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class tblOptionStandardColumnsServiceBase : BusinessServiceObject
 	{
+		protected tblOptionStandardColumnsDataAdapter m_tblOptionStandardColumnsAdapter;
 		#region Constructors
 		/// <summary>
 		/// Creates a private connection from the common factory, and the adapter is bound to that

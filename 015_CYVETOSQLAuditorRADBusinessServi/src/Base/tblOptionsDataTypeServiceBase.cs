@@ -3,14 +3,11 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	using System;
 	using System.Data;
 	using System.Data.SqlClient;
-	using RAD.AppFramework;
-	using RAD.AppFramework.Log;
-	using RAD.AppFramework.AppConfig;
-	using RAD.AppFramework.Data;
-	using RAD.AppFramework.QueryObjects;
+	using global::RAD.AppFramework;
+	using global::RAD.AppFramework.Data;
+	using global::RAD.AppFramework.QueryObjects;
 	using CYVETO.SQLAuditor.RAD.Data;
 	using CYVETO.SQLAuditor.RAD.DataAccess.Adapters ;
-	using CYVETO.SQLAuditor.RAD.DataAccess.QueryBuilders ;
 	using CYVETO.SQLAuditor.RAD.Common ;
 
 	/// <summary>
@@ -18,6 +15,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class tblOptionsDataTypeServiceBase : BusinessServiceObject
 	{
+		protected tblOptionsDataTypeDataAdapter m_tblOptionsDataTypeAdapter;
 		#region Constructor
 
 		/// <summary>
@@ -28,7 +26,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			// The default constructor builds its own connection from the factory returned by
 			// CreateDataObjectFactory, so every instance made this way holds a separate connection
 			// unless one is passed in.
-			this.DbConnection = new RAD.AppFramework.Data.DatabaseConnection(base.DataObjectFactory.CreateConnection());
+			this.DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(base.DataObjectFactory.CreateConnection());
 
 			// The adapter is bound to the same connection object the service holds, so both start
 			// on one connection.

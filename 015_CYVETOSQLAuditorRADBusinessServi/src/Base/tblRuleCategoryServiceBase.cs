@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class tblRuleCategoryServiceBase : BusinessServiceObject
 	{
+		protected tblRuleCategoryDataAdapter m_tblRuleCategoryAdapter;
 		#region Constructors
 		/// <summary>
 		/// Builds a private connection from the common factory and gives the adapter that same

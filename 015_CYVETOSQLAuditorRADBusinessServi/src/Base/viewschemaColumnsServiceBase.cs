@@ -17,6 +17,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class viewschemaColumnsServiceBase : BusinessServiceObject
 	{
+		protected viewschemaColumnsDataAdapter m_viewschemaColumnsAdapter;
 		/// <summary>
 		/// Initializes a new instance of the viewschemaColumnsServiceBase class.
 		/// </summary>

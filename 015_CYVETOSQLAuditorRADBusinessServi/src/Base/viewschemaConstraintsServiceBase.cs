@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class viewschemaConstraintsServiceBase : BusinessServiceObject
 	{
+		protected viewschemaConstraintsDataAdapter m_viewschemaConstraintsAdapter;
 		#region Constructors
 		/// <summary>
 		/// Opens nothing itself. It builds a private connection from the factory that

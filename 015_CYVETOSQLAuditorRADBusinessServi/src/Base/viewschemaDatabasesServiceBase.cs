@@ -13,6 +13,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </Summary>
 	public abstract partial class viewschemaDatabasesServiceBase : BusinessServiceObject
 	{
+		protected viewschemaDatabasesDataAdapter m_viewschemaDatabasesAdapter;
 		/// <Summary>
 		/// Constructor for the service class
 		/// </Summary>

@@ -3,12 +3,9 @@ using System;
 using System.Data;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Validation;
 using RAD.AppFramework.QueryObjects;
 
 using CYVETO.SQLAuditor.RAD.Common;
-using CYVETO.SQLAuditor.RAD.Common.Exceptions;
-using CYVETO.SQLAuditor.RAD.Common.Validation;
 using CYVETO.SQLAuditor.RAD.Data;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 
@@ -17,6 +14,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
     // Service Object generated from viewschemaDefaults
     public abstract partial class viewschemaDefaultsServiceBase : BusinessServiceObject
     {
+        protected viewschemaDefaultsDataAdapter m_viewschemaDefaultsAdapter;
         #region constructor logic
         /// <summary>
         /// Default path: the service owns a connection made from the factory, and the adapter

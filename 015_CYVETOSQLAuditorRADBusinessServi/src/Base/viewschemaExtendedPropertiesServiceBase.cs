@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class viewschemaExtendedPropertiesServiceBase : BusinessServiceObject
 	{
+		protected viewschemaExtendedPropertiesDataAdapter m_viewschemaExtendedPropertiesAdapter;
 		public viewschemaExtendedPropertiesServiceBase() : base()
 		{
 			this.DbConnection = new DatabaseConnection(this.DataObjectFactory.CreateConnection());
@@ -57,7 +58,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			return ((viewschemaExtendedPropertiesDataAdapterBase)m_viewschemaExtendedPropertiesAdapter).FillByLevel0TypeAndLevel0NameAndLevel1TypeAndLevel1NameAndLevel2TypeAndLevel2NameAndName(dataSetFill, Level0Type, Level0Name, Level1Type, Level1Name, Level2Type, Level2Name, Name);
 		}
 		
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_viewschemaExtendedPropertiesAdapter.UseConnectionAndTransaction(this.DbConnection);
 			return m_viewschemaExtendedPropertiesAdapter.FillByQuery(dataSetFill, queryDefinition);

@@ -17,6 +17,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class viewschemaRulesServiceBase : BusinessServiceObject
 	{
+		protected viewschemaRulesDataAdapter m_viewschemaRulesAdapter;
 		/// <summary>
 		/// Initializes a new instance of the viewschemaRulesServiceBase class.
 		/// </summary>

@@ -13,6 +13,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </Summary>
 	public abstract partial class viewschemaStoredProceduresParametersServiceBase : BusinessServiceObject
 	{
+		protected viewschemaStoredProceduresParametersDataAdapter m_viewschemaStoredProceduresParametersAdapter;
 		/// <Summary>
 		/// Constructor for the service class
 		/// </Summary>

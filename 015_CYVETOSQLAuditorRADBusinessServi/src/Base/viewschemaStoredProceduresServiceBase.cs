@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class viewschemaStoredProceduresServiceBase : BusinessServiceObject
 	{
+		protected viewschemaStoredProceduresDataAdapter m_viewschemaStoredProceduresAdapter;
 		public viewschemaStoredProceduresServiceBase() : base()
 		{
 			this.DbConnection = new DatabaseConnection(this.DataObjectFactory.CreateConnection());
@@ -56,7 +57,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			return ((viewschemaStoredProceduresDataAdapterBase)m_viewschemaStoredProceduresAdapter).FillByID(dataSetFill, ID);
 		}
 		
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_viewschemaStoredProceduresAdapter.UseConnectionAndTransaction(this.DbConnection);
 			return m_viewschemaStoredProceduresAdapter.FillByQuery(dataSetFill, queryDefinition);

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class viewschemaTablesServiceBase : BusinessServiceObject
 	{
+		protected viewschemaTablesDataAdapter m_viewschemaTablesAdapter;
 		#region Constructors
 		/// <summary>
 		/// Builds a private connection from the common factory and binds the adapter to that same

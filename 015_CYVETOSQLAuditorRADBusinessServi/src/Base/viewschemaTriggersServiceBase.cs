@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
   /// </summary>
   public abstract partial class viewschemaTriggersServiceBase : BusinessServiceObject
   {
+    protected viewschemaTriggersDataAdapter m_viewschemaTriggersAdapter;
     /// <summary>
     /// Opens no connection itself. It wraps a new one from the data object factory and hands it to
     /// the adapter, so service and adapter share it.

@@ -2,7 +2,6 @@ using System.Data;
 using System.Data.SqlClient;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.SecurityObjects;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
@@ -16,8 +15,9 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// This service is used to create, read, update and delete records in the
 	/// viewschemaUserDataTypes table.
 	/// </summary>
-	public abstract partial class viewschemaUserDataTypesServiceBase : RAD.AppFramework.BusinessServiceObject
+	public abstract partial class viewschemaUserDataTypesServiceBase : global::RAD.AppFramework.BusinessServiceObject
 	{
+  protected viewschemaUserDataTypesDataAdapter m_viewschemaUserDataTypesAdapter;
   #region Constructors
 		/// <summary>
 		/// Default Constructor.
@@ -113,7 +113,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		/// <param name="dataSetFill">A Dataset object to retrieve the records.</param>
 		/// <param name="queryDefinition">A Query object that is to be executed.</param>
 		/// <returns>Returns number of rows affected.</returns>
-		public virtual int GetByQuery(DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			// The query object runs on the service connection and transaction, like the typed
 			// getters.

@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class viewschemaUserDefinedFunctionsServiceBase : BusinessServiceObject
 	{
+		protected viewschemaUserDefinedFunctionsDataAdapter m_viewschemaUserDefinedFunctionsAdapter;
 		public viewschemaUserDefinedFunctionsServiceBase() : base()
 		{
 			this.DbConnection = new DatabaseConnection(this.DataObjectFactory.CreateConnection());
@@ -55,7 +56,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			return ((viewschemaUserDefinedFunctionsDataAdapterBase)m_viewschemaUserDefinedFunctionsAdapter).FillByID(dataSetFill, ID);
 		}
 		
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_viewschemaUserDefinedFunctionsAdapter.UseConnectionAndTransaction(this.DbConnection);
 			return m_viewschemaUserDefinedFunctionsAdapter.FillByQuery(dataSetFill, queryDefinition);

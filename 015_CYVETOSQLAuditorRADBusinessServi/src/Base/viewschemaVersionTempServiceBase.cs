@@ -8,17 +8,18 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// The base class for <see cref="viewschemaVersionTempService"/> that
 	/// represents the Service object for the business entity viewschemaVersionTemp.
 	/// </summary>
-	public abstract partial class viewschemaVersionTempServiceBase : RAD.AppFramework.BusinessServiceObject
+	public abstract partial class viewschemaVersionTempServiceBase : global::RAD.AppFramework.BusinessServiceObject
 	{
+		protected CYVETO.SQLAuditor.RAD.DataAccess.Adapters.viewschemaVersionTempDataAdapter m_viewschemaVersionTempAdapter;
 		public viewschemaVersionTempServiceBase() : base()
 		{
 			// Creates its own connection through the data object factory and gives the adapter
 			// that same instance.
-			DbConnection = new RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
+			DbConnection = new global::RAD.AppFramework.Data.DatabaseConnection(DataObjectFactory.CreateConnection());
 			m_viewschemaVersionTempAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.viewschemaVersionTempDataAdapter(DbConnection);
 		}
 
-		public viewschemaVersionTempServiceBase(RAD.AppFramework.Data.DatabaseConnection connection) : base()
+		public viewschemaVersionTempServiceBase(global::RAD.AppFramework.Data.DatabaseConnection connection) : base()
 		{
 			// Takes part in the supplied connection and transaction, so its changes commit or roll
 			// back together with the caller's.
@@ -26,7 +27,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 			m_viewschemaVersionTempAdapter = new CYVETO.SQLAuditor.RAD.DataAccess.Adapters.viewschemaVersionTempDataAdapter(connection);
 		}
 
-		protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+		protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CYVETO.SQLAuditor.RAD.Common.CommonFactory.CreateDataObjectFactory();
 		}
@@ -67,7 +68,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		/// <summary>
 		/// Retreieves all records from viewschemaVersionTemp given a query and fills them in the dataset
 		/// </summary>
-		public virtual int GetByQuery(System.Data.DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			m_viewschemaVersionTempAdapter.UseConnectionAndTransaction(DbConnection);
 			// The query definition goes to the adapter unchanged, and any DataSet may receive the

@@ -9,6 +9,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 {
 	public abstract partial class viewtblOptionNamingConventionsServiceBase : BusinessServiceObject
 	{
+		protected viewtblOptionNamingConventionsDataAdapter m_viewtblOptionNamingConventionsAdapter;
 		/// <summary>
 		/// Opens its own connection through the factory; the adapter shares it so reads and saves
 		/// go through one connection.

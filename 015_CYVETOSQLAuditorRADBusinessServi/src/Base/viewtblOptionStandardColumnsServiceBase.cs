@@ -13,6 +13,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </Summary>
 	public abstract partial class viewtblOptionStandardColumnsServiceBase : BusinessServiceObject
 	{
+		protected viewtblOptionStandardColumnsDataAdapter m_viewtblOptionStandardColumnsAdapter;
 		/// <Summary>
 		/// Constructor for the service class
 		/// </Summary>

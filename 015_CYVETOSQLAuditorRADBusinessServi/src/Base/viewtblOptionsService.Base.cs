@@ -15,6 +15,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 	/// </summary>
 	public abstract partial class viewtblOptionsServiceBase : BusinessServiceObject
 	{
+		protected viewtblOptionsDataAdapter m_viewtblOptionsAdapter;
 		#region Constructors
 		/// <summary>
 		/// Builds a private connection from CommonFactory's data object factory.

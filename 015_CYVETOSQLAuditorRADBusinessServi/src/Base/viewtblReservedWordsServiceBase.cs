@@ -12,6 +12,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
   /// </summary>
   public abstract partial class viewtblReservedWordsServiceBase : BusinessServiceObject
   {
+    protected viewtblReservedWordsDataAdapter m_viewtblReservedWordsAdapter;
     /// <summary>
     /// Wraps a new factory connection and gives it to the adapter, so both share it.
     /// </summary>

@@ -8,10 +8,5 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 	/// <summary>
 	/// Handler for single for the data adapter events.
 	/// </summary>
-	public delegate void RowUpdatedEventHandler(object sender, RowUpdatedEventArgs e);
-
-	/// <summary>
-	/// Handler for single for the data adapter events.
-	/// </summary>
 	public delegate void RowUpdatingEventHandler(object sender, RowUpdatingEventArgs e);
 }

@@ -1,16 +1,12 @@
 using System.Data.OleDb;
 using System.Data.SqlClient;
 using RAD.AppFramework;
-using RAD.AppFramework.Common;
 using RAD.AppFramework.QueryObjects;
 using RAD.AppFramework.Data;
 
 using CYVETO.SQLAuditor.RAD.DataAccess;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
 using CYVETO.SQLAuditor.RAD.Common;
-using CYVETO.SQLAuditor.RAD.Common.Validation;
-using CYVETO.SQLAuditor.RAD.Common.DataObjects;
-using CYVETO.SQLAuditor.RAD.Common.DataRelationObjects;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 {

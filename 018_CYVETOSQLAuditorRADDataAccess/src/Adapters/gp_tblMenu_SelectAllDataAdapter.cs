@@ -4,7 +4,6 @@ using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
-using CYVETO.SQLAuditor.RAD.DataAccess.Entities;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 {

@@ -7,7 +7,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 	{
 		private	static	gp_tblOptionStandardDescriptions_SelectAllDataAdapter	m_Instance;
 
-		public	gp_tblOptionStandardDescriptions_SelectAllDataAdapter(RAD.AppFramework.Data.DatabaseConnection dbconnection) : base(dbconnection)
+		public	gp_tblOptionStandardDescriptions_SelectAllDataAdapter(global::RAD.AppFramework.Data.DatabaseConnection dbconnection) : base(dbconnection)
 		{
 		}
 	

@@ -7,7 +7,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 	{
 		private	static	qryReportSummaryDataAdapter	m_Instance;
 
-		public	qryReportSummaryDataAdapter(RAD.AppFramework.Data.DatabaseConnection dbconnection) : base(dbconnection)
+		public	qryReportSummaryDataAdapter(global::RAD.AppFramework.Data.DatabaseConnection dbconnection) : base(dbconnection)
 		{
 		}
 	

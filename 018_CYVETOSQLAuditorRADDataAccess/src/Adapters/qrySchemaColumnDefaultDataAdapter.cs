@@ -7,7 +7,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 	{
 		private	static	qrySchemaColumnDefaultDataAdapter	m_Instance;
 
-		public	qrySchemaColumnDefaultDataAdapter(RAD.AppFramework.Data.DatabaseConnection dbconnection) : base(dbconnection)
+		public	qrySchemaColumnDefaultDataAdapter(global::RAD.AppFramework.Data.DatabaseConnection dbconnection) : base(dbconnection)
 		{
 		}
 	

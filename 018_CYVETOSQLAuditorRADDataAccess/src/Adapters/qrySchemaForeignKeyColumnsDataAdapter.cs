@@ -3,7 +3,6 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 	using System.Data.OleDb;
 	using global::RAD.AppFramework.Data;
 	using global::RAD.AppFramework.QueryObjects;
-	using CYVETO.SQLAuditor.RAD.DataAccess.DataObjects;
 	using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
 	
     /// <summary>

@@ -4,13 +4,9 @@ using System.Data.OleDb;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
-using RAD.AppFramework.ConfigurationInfo;
 
 using CYVETO.SQLAuditor.RAD.Common;
-using CYVETO.SQLAuditor.RAD.DataAccess.DataSets;
-using CYVETO.SQLAuditor.RAD.Common.Interfaces;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
-using CYVETO.SQLAuditor.RAD.DataAccess.Configuration;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 {

@@ -3,7 +3,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
     using System.Data.Common;
     using System.Data.SqlClient;
 
-    using RAD.AppFramework.Data;
+    using global::RAD.AppFramework.Data;
 
 	using CYVETO.SQLAuditor.RAD.Common;
 

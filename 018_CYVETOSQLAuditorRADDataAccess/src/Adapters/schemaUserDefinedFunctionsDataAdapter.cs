@@ -5,7 +5,6 @@ using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.DataAccess;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
-using CYVETO.SQLAuditor.RAD.DataAccess.Extenders;
 
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters

@@ -1,7 +1,6 @@
 using System.Data.OleDb;
 using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
-using RAD.AppFramework.Utility;
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
 

@@ -1,8 +1,5 @@
 using System.Data.OleDb;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Exceptions;
-using RAD.AppFramework.Utility;
-using RAD.AppFramework.Configuration;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
 

@@ -1,4 +1,3 @@
-using CUSTOM_AFG = RAD.AppFramework.Globalization;
 using CUSTOM_AF = RAD.AppFramework;
 using CUSTOM_AFD = RAD.AppFramework.Data;
 

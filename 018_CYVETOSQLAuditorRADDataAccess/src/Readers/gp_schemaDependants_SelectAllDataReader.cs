@@ -1,7 +1,6 @@
 #region Using Statements
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Exceptions;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base;
 using CYVETO.SQLAuditor.RAD.DataAccess;

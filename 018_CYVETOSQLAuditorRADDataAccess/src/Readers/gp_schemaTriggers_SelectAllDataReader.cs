@@ -2,7 +2,6 @@ using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.DataAccess;
-using Q = CYVETO.SQLAuditor.RAD.DataAccess.QueryObject;
 using CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers

@@ -1,9 +1,6 @@
-using RAD.AppFramework.Common;
 
 using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
-using RAD.AppFramework.Security;
-using RAD.AppFramework.Transactions;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers
 {

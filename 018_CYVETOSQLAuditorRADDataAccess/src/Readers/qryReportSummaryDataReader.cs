@@ -2,10 +2,8 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers
 {
     using System.Data.OleDb;
     using System.Web;
-    using RAD.AppFramework.Data;
-    using RAD.AppFramework.Util;
-    using RAD.AppFramework.UIProcess;
-    using RAD.AppFramework.QueryObjects;
+    using global::RAD.AppFramework.Data;
+    using global::RAD.AppFramework.QueryObjects;
     using CYVETO.SQLAuditor.RAD.Common;
     using CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base;
 

@@ -1,6 +1,4 @@
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Security;
-using RAD.AppFramework.Security.SecurityFilters;
 using RAD.AppFramework.QueryObjects;
 
 using CYVETO.SQLAuditor.RAD.Common;

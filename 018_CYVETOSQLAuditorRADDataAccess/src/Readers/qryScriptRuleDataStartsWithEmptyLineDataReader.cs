@@ -1,7 +1,6 @@
 using System.Data.OleDb;
 using RAD.AppFramework;
 using RAD.AppFramework.QueryObjects;
-using RAD.AppFramework.QueryObjects.ExpressionObjects;
 using RAD.AppFramework.Data;
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base;

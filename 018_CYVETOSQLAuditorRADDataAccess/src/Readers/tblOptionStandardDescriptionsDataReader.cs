@@ -3,7 +3,6 @@ using System.Data.OleDb;
 
 
 using RAD.AppFramework.Data;
-using RAD.AppFramework.DataObjects;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.DataAccess;
 using CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base;

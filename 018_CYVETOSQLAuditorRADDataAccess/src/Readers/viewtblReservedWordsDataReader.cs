@@ -1,6 +1,5 @@
 using System;
 using System.Data.OleDb;
-using RAD.AppFramework.Configuration;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base;
 

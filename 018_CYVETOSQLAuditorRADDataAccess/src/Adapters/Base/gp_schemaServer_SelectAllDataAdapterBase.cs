@@ -2,7 +2,6 @@ using System;
 using System.Data;
 using System.Data.OleDb;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Configuration;
 using RAD.AppFramework.QueryObjects;
 // Import the required namespaces
 using CYVETO.SQLAuditor.RAD.Common;

@@ -5,9 +5,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 	using System.Data.OleDb;
 	using System.Data.SqlClient;
 
-	using RAD.AppFramework;
-	using RAD.AppFramework.Data;
-	using RAD.AppFramework.QueryObjects;
+	using global::RAD.AppFramework;
+	using global::RAD.AppFramework.Data;
+	using global::RAD.AppFramework.QueryObjects;
 
 	using CYVETO.SQLAuditor.RAD.DataAccess;
 	using CYVETO.SQLAuditor.RAD.DataAccess.Readers;

@@ -62,7 +62,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
             }
         }
 
-        protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+        protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
         {
             return CommonFactory.CreateDataObjectFactory();
         }

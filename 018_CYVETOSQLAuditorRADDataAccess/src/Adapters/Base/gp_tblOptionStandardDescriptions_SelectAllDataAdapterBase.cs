@@ -10,9 +10,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 	/// Data access for option standard descriptions. After each insert it reads back the identity
 	/// value the server assigned and stores it in the row's ID column.
 	/// </summary>
-	public abstract class gp_tblOptionStandardDescriptions_SelectAllDataAdapterBase : RAD.AppFramework.Data.DataAccessObject
+	public abstract class gp_tblOptionStandardDescriptions_SelectAllDataAdapterBase : global::RAD.AppFramework.Data.DataAccessObject
 	{
-		protected gp_tblOptionStandardDescriptions_SelectAllDataAdapterBase(RAD.AppFramework.Data.DatabaseConnection dbconnection) : this()
+		protected gp_tblOptionStandardDescriptions_SelectAllDataAdapterBase(global::RAD.AppFramework.Data.DatabaseConnection dbconnection) : this()
 		{
 			this.UseConnectionAndTransaction(dbconnection);
 		}
@@ -43,7 +43,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			m_GetIdentityCommand.CommandText = "SELECT @@IDENTITY";
 			
 			// Lets the adapter fill in the new ID after each inserted row.
-			this.RowUpdated += new System.Data.Common.RowUpdatedEventHandler( Adapter_RowUpdated );
+			this.RowUpdated += new global::RAD.AppFramework.Data.RowUpdatedEventHandler( Adapter_RowUpdated );
 			
 		}
 
@@ -65,7 +65,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 
 		}
 		
-		protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+		protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CYVETO.SQLAuditor.RAD.Common.CommonFactory.CreateDataObjectFactory();
 		}
@@ -171,7 +171,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			return baseResult + this.LoadFromCommand(dataSetFill, selectAllCommand);
 		}
 		
-		public override int FillByQuery(DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public override int FillByQuery(DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			if(queryDefinition == null)
 			{

@@ -36,7 +36,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
             this.Adapter.TableMappings.Add("Table", "gp_tblRuleExcept_SelectAll");
         }
 
-        protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+        protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
         {
             return CommonFactory.CreateDataObjectFactory();
         }

@@ -3,11 +3,8 @@ using System;
 using System.Data;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.BusinessRules;
-using RAD.AppFramework.QueryBuilderObjects;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.DataAccess;
-using CYVETO.SQLAuditor.RAD.Common.Enumerations;
 using CYVETO.SQLAuditor.RAD.DataAccess.Readers;
 using CYVETO.SQLAuditor.RAD.Common;
 #endregion

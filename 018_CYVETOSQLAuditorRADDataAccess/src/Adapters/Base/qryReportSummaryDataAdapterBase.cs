@@ -10,13 +10,13 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 	/// Data access for the qryReportSummary record set, which holds summaries of audit rule results
 	/// for reports. Reads and writes go through the gp_qryReportSummary stored procedures.
 	/// </summary>
-	public abstract class qryReportSummaryDataAdapterBase : RAD.AppFramework.Data.DataAccessObject
+	public abstract class qryReportSummaryDataAdapterBase : global::RAD.AppFramework.Data.DataAccessObject
 	{
 		/// <summary>
 		/// Runs the parameterless constructor first so the command names and table mapping exist
 		/// before the connection and transaction are attached.
 		/// </summary>
-		protected qryReportSummaryDataAdapterBase(RAD.AppFramework.Data.DatabaseConnection dbconnection) : this()
+		protected qryReportSummaryDataAdapterBase(global::RAD.AppFramework.Data.DatabaseConnection dbconnection) : this()
 		{
 			this.UseConnectionAndTransaction(dbconnection);
 		}
@@ -39,7 +39,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			
 		}
 		
-		protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+		protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CYVETO.SQLAuditor.RAD.Common.CommonFactory.CreateDataObjectFactory();
 		}
@@ -186,7 +186,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			return baseResult + this.LoadFromCommand(dataSetFill, selectAllCommand);
 		}
 		
-		public override int FillByQuery(DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public override int FillByQuery(DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			if(queryDefinition == null)
 			{

@@ -6,7 +6,6 @@ using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.Common;
 using RAD.AppFramework;
-using RAD.AppFramework.Configuration;
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 {
 	/// <summary>

@@ -11,13 +11,13 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 	/// gp_qrySchemaColumnDefault stored procedures, and the rows land in a DataSet table of the
 	/// same name.
 	/// </summary>
-	public abstract class qrySchemaColumnDefaultDataAdapterBase : RAD.AppFramework.Data.DataAccessObject
+	public abstract class qrySchemaColumnDefaultDataAdapterBase : global::RAD.AppFramework.Data.DataAccessObject
 	{
 		/// <summary>
 		/// Runs the parameterless constructor first, so the command names and table mapping are in
 		/// place before the shared connection and transaction are attached.
 		/// </summary>
-		protected qrySchemaColumnDefaultDataAdapterBase(RAD.AppFramework.Data.DatabaseConnection dbconnection) : this()
+		protected qrySchemaColumnDefaultDataAdapterBase(global::RAD.AppFramework.Data.DatabaseConnection dbconnection) : this()
 		{
 			this.UseConnectionAndTransaction(dbconnection);
 		}
@@ -40,7 +40,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			
 		}
 		
-		protected override RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
+		protected override global::RAD.AppFramework.Data.DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CYVETO.SQLAuditor.RAD.Common.CommonFactory.CreateDataObjectFactory();
 		}
@@ -176,7 +176,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			return baseResult + this.LoadFromCommand(dataSetFill, selectAllCommand);
 		}
 		
-		public override int FillByQuery(DataSet dataSetFill, RAD.AppFramework.QueryObjects.Query queryDefinition)
+		public override int FillByQuery(DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)
 		{
 			if(queryDefinition == null)
 			{

@@ -8,7 +8,6 @@ using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
 
 using CYVETO.SQLAuditor.RAD.Common;
-using CYVETO.SQLAuditor.RAD.DataAccess.DataSets;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 {

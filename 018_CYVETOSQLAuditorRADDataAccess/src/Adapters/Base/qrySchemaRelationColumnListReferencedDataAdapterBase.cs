@@ -6,8 +6,6 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 	using System.Data.SqlClient;
 	using global::RAD.AppFramework.Data;
 	using global::RAD.AppFramework.QueryObjects;
-	using global::RAD.AppFramework.DataAccessObject;
-	using CYVETO.SQLAuditor.RAD.DataAccess.DataObjects;
 	using CYVETO.SQLAuditor.RAD.Common;
 
     /// <summary>

@@ -6,10 +6,8 @@ using System.Data.OleDb;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
-using RAD.AppFramework.ConfigurationInfo;
 
 using CYVETO.SQLAuditor.RAD.Common;
-using CYVETO.SQLAuditor.RAD.DataAccess.DataSets;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 {

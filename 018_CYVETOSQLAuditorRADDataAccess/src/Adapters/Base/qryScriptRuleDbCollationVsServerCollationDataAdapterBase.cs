@@ -12,7 +12,6 @@ using System.Data;
 using RAD.AppFramework.Data;
 using RAD.AppFramework;
 using RAD.AppFramework.QueryObjects;
-using RAD.AppFramework.ReadWriteDataManagers;
 using CYVETO.SQLAuditor.RAD.DataAccess;
 using CYVETO.SQLAuditor.RAD.Common;
 using System.Data.OleDb;

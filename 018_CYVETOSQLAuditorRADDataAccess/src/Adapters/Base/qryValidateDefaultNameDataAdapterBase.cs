@@ -8,10 +8,8 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 	using System.Data.SqlClient;
 	using System.Data.Common;
 
-	using RAD.AppFramework.Data;
-	using RAD.AppFramework.Util;
-	using RAD.AppFramework.ErrorHandling;
-	using RAD.AppFramework.QueryObjects;
+	using global::RAD.AppFramework.Data;
+	using global::RAD.AppFramework.QueryObjects;
 	
 	using CYVETO.SQLAuditor.RAD.Common;
 	

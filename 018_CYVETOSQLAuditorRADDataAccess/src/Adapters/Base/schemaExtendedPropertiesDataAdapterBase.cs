@@ -2,11 +2,7 @@ using System;
 using System.Data;
 using System.Data.OleDb;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Exceptions;
-using RAD.AppFramework.Utility;
-using RAD.AppFramework.Configuration;
 using RAD.AppFramework.QueryObjects;
-using RAD.AppFramework.DataExceptions;
 using CYVETO.SQLAuditor.RAD.Common;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base

@@ -4,19 +4,10 @@ using System.Data.OleDb;
 using System.Xml.Schema;
 using System.Xml.Serialization;
 using RAD.AppFramework;
-using RAD.AppFramework.BusinessRules;
-using RAD.AppFramework.BusinessRules.RuleSetCommands;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.RulesEngine;
-using RAD.AppFramework.ServerAdapter;
-using RAD.AppFramework.ServerAdapter.Sink;
-using RAD.AppFramework.SmartClient;
-using RAD.AppFramework.XPath;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
-using CYVETO.SQLAuditor.RAD.Common.Entities;
-using CYVETO.SQLAuditor.RAD.Common.Entities.Base;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base

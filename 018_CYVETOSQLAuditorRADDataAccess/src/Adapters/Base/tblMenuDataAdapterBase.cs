@@ -6,7 +6,6 @@ using System;
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.DataAccess;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
-using CYVETO.SQLAuditor.RAD.DataAccess.Extenders;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 {   

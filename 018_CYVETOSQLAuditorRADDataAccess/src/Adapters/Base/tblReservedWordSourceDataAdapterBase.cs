@@ -4,11 +4,9 @@ using System.Data.OleDb;
 using System.Data.SqlClient;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Exceptions;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.Common;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
-using CYVETO.SQLAuditor.RAD.DataAccess.DataSets;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 {

@@ -4,12 +4,8 @@ using System.Data.OleDb;
 using System.Data.SqlClient;
 using System.Data.SqlTypes;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Logging;
 using RAD.AppFramework.QueryObjects;
-using RAD.AppFramework.Validation;
 using RAD.AppFramework;
-using RAD.AppFramework.Reporting;
-using RAD.AppFramework.Template;
 using Common = CYVETO.SQLAuditor.RAD.Common;
 using DataAccess = CYVETO.SQLAuditor.RAD.DataAccess;
 

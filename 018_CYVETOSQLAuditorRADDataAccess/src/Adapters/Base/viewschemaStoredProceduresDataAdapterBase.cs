@@ -5,7 +5,6 @@ using System.Data.OleDb;
 using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.Common;
-using CYVETO.SQLAuditor.RAD.DataAccess.Entities;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 {

@@ -1,6 +1,5 @@
 using System;
 using System.Data;
-using CUSTOM_AFG = RAD.AppFramework.Globalization;
 using CUSTOM_AF = RAD.AppFramework;
 using CUSTOM_AFD = RAD.AppFramework.Data;
 using CUSTOM_AFQO = RAD.AppFramework.QueryObjects;

@@ -3,7 +3,6 @@ using System.Data;
 using System.Data.OleDb;
 using System.Data.SqlClient;
 using RAD.AppFramework;
-using RAD.AppFramework.Common;
 using RAD.AppFramework.QueryObjects;
 using RAD.AppFramework.Data;
 

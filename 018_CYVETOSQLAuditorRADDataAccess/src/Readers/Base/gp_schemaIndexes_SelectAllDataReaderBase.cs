@@ -7,10 +7,8 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
 	using System.Data.SqlClient;
 	using System.Data.Common;
 
-	using RAD.AppFramework.Data;
-	using RAD.AppFramework.Util;
-	using RAD.AppFramework.ErrorHandling;
-	using RAD.AppFramework.QueryObjects;
+	using global::RAD.AppFramework.Data;
+	using global::RAD.AppFramework.QueryObjects;
 	
 	using CYVETO.SQLAuditor.RAD.Common;
 	
@@ -19,7 +17,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
 	/// connection. A Select method then runs the command and opens the reader, and the accessors
 	/// read the current row through the ordinals cached in SetColumnOrdinals.
 	/// </summary>
-	public class gp_schemaIndexes_SelectAllDataReaderBase : RAD.AppFramework.Data.StronglyTypedDataReader 
+	public class gp_schemaIndexes_SelectAllDataReaderBase : global::RAD.AppFramework.Data.StronglyTypedDataReader 
 	{
 		//Constructor
 		public gp_schemaIndexes_SelectAllDataReaderBase () 

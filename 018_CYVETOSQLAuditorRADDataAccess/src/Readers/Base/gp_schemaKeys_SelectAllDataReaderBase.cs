@@ -4,10 +4,8 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
     using System.Data;
     using System.Data.OleDb;
     using System.Web;
-    using RAD.AppFramework.Data;
-    using RAD.AppFramework.Util;
-    using RAD.AppFramework.UIProcess;
-    using RAD.AppFramework.QueryObjects;
+    using global::RAD.AppFramework.Data;
+    using global::RAD.AppFramework.QueryObjects;
     using CYVETO.SQLAuditor.RAD.Common;
 
     /// <summary>

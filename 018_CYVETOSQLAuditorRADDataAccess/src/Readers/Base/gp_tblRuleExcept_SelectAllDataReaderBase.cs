@@ -8,7 +8,6 @@ using System.Data.SqlClient;
 using System.Data.OleDb;
 using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
-using CYVETO.SQLAuditor.RAD.DataAccess.Interfaces;
 using CYVETO.SQLAuditor.RAD.Common;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base

@@ -2,12 +2,9 @@ using System;
 using System.Data;
 using System.Data.OleDb;
 
-using RAD.AppFramework.Common;
 
 using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
-using RAD.AppFramework.Security;
-using RAD.AppFramework.Transactions;
 using CYVETO.SQLAuditor.RAD.Common;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base

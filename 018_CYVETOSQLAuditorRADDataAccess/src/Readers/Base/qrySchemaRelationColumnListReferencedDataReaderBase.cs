@@ -2,8 +2,6 @@ using System;
 using System.Data;
 
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Security;
-using RAD.AppFramework.Security.SecurityFilters;
 using RAD.AppFramework.QueryObjects;
 
 using CYVETO.SQLAuditor.RAD.Common;

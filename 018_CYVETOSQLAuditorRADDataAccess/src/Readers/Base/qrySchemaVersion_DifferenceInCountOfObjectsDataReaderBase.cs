@@ -1,12 +1,12 @@
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
 {
     using System;
-    using RAD.AppFramework;
-    using RAD.AppFramework.Data;
+    using global::RAD.AppFramework;
+    using global::RAD.AppFramework.Data;
     using System.Data;
     using System.Data.OleDb;
     using CYVETO.SQLAuditor.RAD.Common;
-    using RAD.AppFramework.QueryObjects;
+    using global::RAD.AppFramework.QueryObjects;
 
     /// <summary>
     /// Typed reader exposing a single integer count difference between schema versions.

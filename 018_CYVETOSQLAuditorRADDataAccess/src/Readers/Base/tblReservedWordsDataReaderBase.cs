@@ -2,7 +2,6 @@ using System;
 using System.Data;
 using System.Data.OleDb;
 using RAD.AppFramework;
-using RAD.AppFramework.DataTypes;
 using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.Common;

@@ -5,13 +5,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
 {
     using global::RAD.AppFramework;
 using global::RAD.AppFramework.Data;
-using global::RAD.AppFramework.Utility;
-using global::RAD.AppFramework.Internationalization;
-using global::RAD.AppFramework.Logging;
-using global::RAD.AppFramework.ExceptionHandling;
 using global::RAD.AppFramework.QueryObjects;
-using global::RAD.AppFramework.Security;
-using global::RAD.AppFramework.Configuration;
 using CYVETO.SQLAuditor.RAD.Common;
     
     /// <summary>

@@ -1,7 +1,7 @@
 using System;
 using System.Data;
 using System.Data.OleDb;
-using RAD.AppFramework.Configuration;
+using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
 // Import the required namespaces
 using CYVETO.SQLAuditor.RAD.Common;

@@ -2,8 +2,6 @@ using System;
 using System.Data;
 
 using RAD.AppFramework;
-using RAD.AppFramework.BusinessEntity;
-using RAD.AppFramework.Configuration;
 using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
 

@@ -3,11 +3,7 @@ using System.Data;
 using System.Data.SqlTypes;
 using System.Data.OleDb;
 using System.EnterpriseServices;
-using RAD.AppFramework.BusinessEntity;
-using RAD.AppFramework.BusinessEntity.Rules;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.Data.SqlClient;
-using RAD.AppFramework.ExceptionHandling;
 using CYVETO.SQLAuditor.RAD.Common;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base

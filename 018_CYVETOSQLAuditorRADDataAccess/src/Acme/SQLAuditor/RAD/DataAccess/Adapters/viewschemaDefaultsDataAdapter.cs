@@ -1,9 +1,9 @@
-namespace Acme.SQLAuditor.RAD.DataAccess.Adapters
+namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 {
     /// <summary>
     /// Adds nothing to the generated base, so changes that must survive a regeneration belong here.
     /// </summary>
-    public class viewschemaDefaultsDataAdapter : Acme.SQLAuditor.RAD.DataAccess.Adapters.Base.viewschemaDefaultsDataAdapterBase
+    public class viewschemaDefaultsDataAdapter : CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base.viewschemaDefaultsDataAdapterBase
     {
         /// <summary>
         /// One shared adapter, built in the static constructor and returned by Instance.

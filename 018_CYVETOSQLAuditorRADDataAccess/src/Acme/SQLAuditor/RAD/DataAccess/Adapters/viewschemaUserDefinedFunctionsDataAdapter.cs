@@ -1,9 +1,9 @@
-namespace Acme.SQLAuditor.RAD.DataAccess.Adapters
+namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 {
     /// <summary>
     /// Adds nothing to the generated base, so changes that must survive a regeneration belong here.
     /// </summary>
-    public class viewschemaUserDefinedFunctionsDataAdapter : Acme.SQLAuditor.RAD.DataAccess.Adapters.Base.viewschemaUserDefinedFunctionsDataAdapterBase
+    public class viewschemaUserDefinedFunctionsDataAdapter : CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base.viewschemaUserDefinedFunctionsDataAdapterBase
     {
         /// <summary>
         /// One shared adapter, built in the static constructor and returned by Instance.

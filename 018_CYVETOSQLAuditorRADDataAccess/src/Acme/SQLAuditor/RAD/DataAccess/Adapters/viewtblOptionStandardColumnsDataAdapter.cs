@@ -1,10 +1,10 @@
-namespace Acme.SQLAuditor.RAD.DataAccess.Adapters
+namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 {
     /// <summary>
     /// Adds nothing to the base class, so code that extends it goes here and not in the generated
     /// base.
     /// </summary>
-    public class viewtblOptionStandardColumnsDataAdapter : Acme.SQLAuditor.RAD.DataAccess.Adapters.Base.viewtblOptionStandardColumnsDataAdapterBase
+    public class viewtblOptionStandardColumnsDataAdapter : CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base.viewtblOptionStandardColumnsDataAdapterBase
     {
         /// <summary>
         /// Built once in the static constructor, so every caller of Instance gets the same adapter

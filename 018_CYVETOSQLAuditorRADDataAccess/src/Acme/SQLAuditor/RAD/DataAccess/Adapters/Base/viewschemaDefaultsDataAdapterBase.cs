@@ -6,10 +6,10 @@ using System.Data.Common;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
 using RAD.AppFramework.QueryObjects;
-using Acme.SQLAuditor.RAD.DataAccess.Adapters;
-using Acme.SQLAuditor.RAD.Common;
+using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
+using CYVETO.SQLAuditor.RAD.Common;
 
-namespace Acme.SQLAuditor.RAD.DataAccess.Adapters.Base
+namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 {
     /// <summary>
     /// Base Data Adapter class for Table or View: viewschemaDefaults

@@ -1,0 +1,9 @@
+using System.Data;
+
+namespace CYVETO.SQLAuditor.RAD.Data
+{
+	public class gp_qryMenuLevel1_SelectAllDataSet : RadDataSet
+	{
+		public gp_qryMenuLevel1_SelectAllDataSet() : base(new RadDataTable("gp_qryMenuLevel1_SelectAll", "MenuID:Int32,MenuName:String,Category:String,ParentMenuID:Int32,Level:Int32,URL:String,Description:String,ImageListIndex:Int32,LastSelected:Boolean")) { }
+	}
+}

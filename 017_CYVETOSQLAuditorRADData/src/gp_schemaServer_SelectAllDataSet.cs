@@ -1,0 +1,9 @@
+using System.Data;
+
+namespace CYVETO.SQLAuditor.RAD.Data
+{
+	public class gp_schemaServer_SelectAllDataSet : RadDataSet
+	{
+		public gp_schemaServer_SelectAllDataSet() : base(new RadDataTable("gp_schemaServer_SelectAll", "ServerName:String,Edition:String,EngineEdition:Int32,ProductLevel:String,ProductVersion:String,MachineName:String,InstanceName:String,Collation:String,IsClustered:Boolean,IsFullTextInstalled:Boolean,IsIntegratedSecurityOnly:Boolean,IsSingleUser:Boolean,IsSyncWithBackup:Boolean,LicenseType:String,NumLicenses:Int32,ProcessID:Int32")) { }
+	}
+}

@@ -1,0 +1,45 @@
+using System.Data;
+
+namespace CYVETO.SQLAuditor.RAD.Data
+{
+	public class schemaDatabasesDataSet : RadDataSet
+	{
+		public schemaDatabasesDataSet() : base(new schemaDatabasesDataTable()) { }
+
+		public schemaDatabasesDataTable schemaDatabases { get { return (schemaDatabasesDataTable)Tables["schemaDatabases"]; } }
+
+		public class schemaDatabasesDataTable : RadDataTable
+		{
+			public schemaDatabasesDataTable() : base("schemaDatabases", "DatabaseServer:String,DatabaseName:String,DatabaseCurrent:Boolean,Version:String,Collation:String,TimesProcessed:Int32,SecondsAverage:Int32,LastProcessedDate:DateTime") { }
+
+			public schemaDatabasesRow this[int index] { get { return (schemaDatabasesRow)Rows[index]; } }
+			public schemaDatabasesRow NewschemaDatabasesRow() { return (schemaDatabasesRow)NewRow(); }
+			public void AddschemaDatabasesRow(schemaDatabasesRow row) { Rows.Add(row); }
+			protected override System.Type GetRowType() { return typeof(schemaDatabasesRow); }
+			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new schemaDatabasesRow(builder); }
+		}
+
+		public class schemaDatabasesRow : DataRow
+		{
+			internal schemaDatabasesRow(DataRowBuilder builder) : base(builder) { }
+
+			public string DatabaseServer { get { return (string)this["DatabaseServer"]; } set { this["DatabaseServer"] = value; } }
+			public string DatabaseName { get { return (string)this["DatabaseName"]; } set { this["DatabaseName"] = value; } }
+			public bool DatabaseCurrent { get { return (bool)this["DatabaseCurrent"]; } set { this["DatabaseCurrent"] = value; } }
+			public string Version { get { return (string)this["Version"]; } set { this["Version"] = value; } }
+			public string Collation { get { return (string)this["Collation"]; } set { this["Collation"] = value; } }
+			public int TimesProcessed { get { return (int)this["TimesProcessed"]; } set { this["TimesProcessed"] = value; } }
+			public int SecondsAverage { get { return (int)this["SecondsAverage"]; } set { this["SecondsAverage"] = value; } }
+			public System.DateTime LastProcessedDate { get { return (System.DateTime)this["LastProcessedDate"]; } set { this["LastProcessedDate"] = value; } }
+
+			public bool IsDatabaseServerNull() { return IsNull("DatabaseServer"); }
+			public bool IsDatabaseNameNull() { return IsNull("DatabaseName"); }
+			public bool IsDatabaseCurrentNull() { return IsNull("DatabaseCurrent"); }
+			public bool IsVersionNull() { return IsNull("Version"); }
+			public bool IsCollationNull() { return IsNull("Collation"); }
+			public bool IsTimesProcessedNull() { return IsNull("TimesProcessed"); }
+			public bool IsSecondsAverageNull() { return IsNull("SecondsAverage"); }
+			public bool IsLastProcessedDateNull() { return IsNull("LastProcessedDate"); }
+		}
+	}
+}
