@@ -69,7 +69,7 @@ Partial Class ConfigureSampleDatabaseForm
         DBConfig1.ShouldAutoDropDatabase = False
         DBConfig1.ShouldCreateSamples = False
         DBConfig1.ShouldUpdateVersionTable = True
-        DBConfig1.Task = CYVETO.Framework.Data.SqlServer.DBConfig.RunTask.CreateNew
+        DBConfig1.Task = CYVETO.Framework.Data.SqlServer.DBConfig.RunTask.Create
         DBConfig1.UpgradeScriptsPath = ""
         Me.ctlDatabaseSetup.Configuration = DBConfig1
         Me.ctlDatabaseSetup.Description = "Configure the SQL Database that you want to connect to."

@@ -1,4 +1,5 @@
 using System;
+using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
 
@@ -62,6 +63,46 @@ namespace CYVETO.Framework.WindowsUI
 		{
 			get { return m_cancelButton.Enabled; }
 			set { m_cancelButton.Enabled = value; }
+		}
+
+		/// <summary>
+		/// When the work fails: show the error and wait for the user (true), and throw it to the caller
+		/// of ShowDialog (ThrowExceptions).
+		/// </summary>
+		public bool ShowExceptionsAndPause { get; set; }
+		public bool ThrowExceptions { get; set; }
+		/// <summary>
+		/// Closes the form when the work ends without an error.
+		/// </summary>
+		public bool AutoClose { get; set; }
+
+		private Exception m_error;
+
+		/// <summary>
+		/// Runs the worker while the form shows its progress reports (a percentage and a message).
+		/// </summary>
+		public DialogResult ShowDialog(BackgroundWorker worker, string title, string message)
+		{
+			Text = title;
+			Message = message;
+			worker.ProgressChanged += delegate(object sender, ProgressChangedEventArgs e)
+			{
+				ProgressValue = Math.Max(0, Math.Min(100, e.ProgressPercentage));
+				if (e.UserState is string) Message = (string)e.UserState;
+			};
+			worker.RunWorkerCompleted += delegate(object sender, RunWorkerCompletedEventArgs e)
+			{
+				m_error = e.Error;
+				if (m_error != null && ShowExceptionsAndPause)
+					MessageBoxHelper.ShowError(this, m_error.Message);
+				// Setting the result closes the dialog; without AutoClose the user closes it.
+				if (m_error != null || AutoClose)
+					DialogResult = m_error == null ? DialogResult.OK : DialogResult.Abort;
+			};
+			Shown += delegate { worker.RunWorkerAsync(); };
+			DialogResult result = ShowDialog();
+			if (m_error != null && ThrowExceptions) throw m_error;
+			return result;
 		}
 
 		private void cancelButton_Click(object sender, EventArgs e)
