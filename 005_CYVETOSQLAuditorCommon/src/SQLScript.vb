@@ -49,8 +49,8 @@ Public Class SQLScript
         AppendLine("-- " & text)
     End Sub
 
-    Public Sub AppendPrintStatement(ByVal text As String)
-        AppendLine("PRINT '" & text.Replace("'", "''") & "'")
+    Public Sub AppendPrintStatement(ByVal text As String, Optional ByVal indent As Integer = 0)
+        AppendLine(New String(ControlChars.Tab, indent) & "PRINT '" & text.Replace("'", "''") & "'")
     End Sub
 
     Public Sub AppendHeader(ByVal title As String, ByVal description As String, _

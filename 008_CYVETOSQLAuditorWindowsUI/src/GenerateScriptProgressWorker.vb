@@ -20,7 +20,7 @@ Public Class GenerateScriptProgressWorker : Implements IProgressWorker
     End Get
   End Property
 
-  Public Sub Cancel()
+  Public Sub Cancel() Implements IProgressWorker.Cancel
     m_isCanceled = True
     If Not ProgressForm Is Nothing Then
       ' The button is disabled so cancelling cannot be requested twice.
@@ -54,7 +54,7 @@ Public Class GenerateScriptProgressWorker : Implements IProgressWorker
       ' Skipped rules are counted too, so the percentage tracks position in the whole list.
       ' Example: rule 3 of 8 gives 37.5, which rounds to even and shows 38.
       count += 1
-      If rule.GeneratedResultType = Common.EGeneratedRuleResult.None AndAlso rule.Status = Common.ERuleStatus.Ready Then
+      If rule.GeneratedResultType = Common.EGeneratedRuleResult.Script AndAlso rule.Status = Common.ERuleStatus.RedCross Then
         ChangeProgress(String.Format("{0}% completed - Generating script for [{1}]...", Math.Round(count * 100 / Rules.Count, 0), rule.RuleTitle), CInt(Math.Round((count * 100) / Rules.Count, 0)))
 
         ' IDs below 10 get a leading zero, so 7 becomes "07". Using 30 dashes here and 32 in the

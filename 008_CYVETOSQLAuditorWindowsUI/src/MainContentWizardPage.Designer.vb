@@ -1,7 +1,7 @@
 Imports CYVETO.Framework.WindowsUI.WizardForms
 
 Partial Public Class MainContentWizardPage
-    Inherits ContentWizardPage
+    Inherits Global.CYVETO.Framework.WindowsUI.WizardForms.ContentWizardPage
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer

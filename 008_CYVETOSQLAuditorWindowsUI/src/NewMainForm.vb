@@ -73,6 +73,47 @@ Public Class NewMainForm
 
     End Sub
 
+    ''' <summary>
+    ''' Fills the empty menuStrip1 with File, Wizards, Rules, Tools, Reports and Help, and wires the
+    ''' handlers that have no Handles clause.
+    ''' </summary>
+    Private Sub RestructMenuItems()
+        Dim mFile As New ToolStripMenuItem("&File")
+        mFileViewLastReport = New ToolStripMenuItem("&View Last Report", Me.ImageList1.Images(0))
+        mProcessAll = New ToolStripMenuItem("&Process All", Me.ImageList1.Images(9), New EventHandler(AddressOf ProcessAllMenuItem_Click))
+        mFile.DropDownItems.Add(mFileViewLastReport)
+        mFile.DropDownItems.Add(mProcessAll)
+        mFile.DropDownItems.Add(New ToolStripSeparator)
+        mFile.DropDownItems.Add(New ToolStripMenuItem("E&xit", Me.ImageList1.Images(18), New EventHandler(AddressOf Close_Form)))
+
+        mTools = New ToolStripMenuItem("&Tools")
+        mToolsOption = New ToolStripMenuItem("&Options...", Me.ImageList1.Images(8))
+        mTools.DropDownItems.Add(mToolsOption)
+        mTools.DropDownItems.Add(New ToolStripMenuItem("Run &Unit Tests", Me.ImageList1.Images(23), New EventHandler(AddressOf runUnitTestsMenuItem_Click)))
+
+        mReport = New ToolStripMenuItem("&Reports")
+        mReport01 = New ToolStripMenuItem("Rule Usage Report &1", Me.ImageList1.Images(10), New EventHandler(AddressOf GotoReport))
+        mReport02 = New ToolStripMenuItem("Rule Usage Report &2", Me.ImageList1.Images(10), New EventHandler(AddressOf GotoReport))
+        mReport.DropDownItems.Add(mReport01)
+        mReport.DropDownItems.Add(mReport02)
+
+        Dim mHelp As New ToolStripMenuItem("&Help")
+        mHelpOnlineUserGuide = New ToolStripMenuItem("Online &User Guide", Me.ImageList1.Images(19), New EventHandler(AddressOf mHelpOnlineUserGuide_Click))
+        mHelpMakeASuggestion = New ToolStripMenuItem("Make a &Suggestion", Me.ImageList1.Images(21), New EventHandler(AddressOf mHelpMakeASuggestion_Click))
+        mHelpReportABug = New ToolStripMenuItem("Report a &Bug", Me.ImageList1.Images(22), New EventHandler(AddressOf mHelpReportABug_Click))
+        mHelpAbouteXtremeEmail = New ToolStripMenuItem("&About", Me.ImageList1.Images(17), New EventHandler(AddressOf aboutMenuItem_Click))
+        mHelp.DropDownItems.Add(mHelpOnlineUserGuide)
+        mHelp.DropDownItems.Add(New ToolStripMenuItem("&Knowledge Base", Me.ImageList1.Images(20), New EventHandler(AddressOf OpenKnowledgeBase)))
+        mHelp.DropDownItems.Add(mHelpMakeASuggestion)
+        mHelp.DropDownItems.Add(mHelpReportABug)
+        mHelp.DropDownItems.Add(New ToolStripSeparator)
+        mHelp.DropDownItems.Add(mHelpAbouteXtremeEmail)
+
+        Me.menuStrip1.Items.AddRange(New ToolStripItem() {mFile, mTools, mReport, mHelp})
+        CreateWizardsMenu()
+        LoadLinks()
+    End Sub
+
 #Region "Create Wizards Menu and Links Menu"
 
     ''' <summary>

@@ -280,9 +280,9 @@ Partial Public Class NewOptionsForm
         ' Upper bound 2 means three slots, one each for Rule3, Rule4 and Rule5. All three rules
         ' must exist, because they are used without a check for Nothing.
         Dim dataTypeCheck() As RuleDatatypeCheck = New RuleDatatypeCheck(2) {}
-        dataTypeCheck(0) = RuleCollection.GetRule(ERuleID.Rule3)
-        dataTypeCheck(1) = RuleCollection.GetRule(ERuleID.Rule4)
-        dataTypeCheck(2) = RuleCollection.GetRule(ERuleID.Rule5)
+        dataTypeCheck(0) = RuleCollection.GetRule(ERuleID.RuleDatatypeNcharToChar)
+        dataTypeCheck(1) = RuleCollection.GetRule(ERuleID.RuleDatatypeNvarcharToVarchar)
+        dataTypeCheck(2) = RuleCollection.GetRule(ERuleID.RuleDatatypeNtextToText)
 
         ' The first rule's option drives the shared enable and character-set controls.
         Dim ruleoption As RuleDataTypeCheckOption = dataTypeCheck(0).RuleOption
@@ -316,7 +316,7 @@ Partial Public Class NewOptionsForm
     ''' Rule6 must exist, because its option is read without a check for Nothing.
     ''' </summary>
     Private Sub LoadRuleNumericDataTypeOptions()
-        Dim NumericRuleDataTypeCheck As RuleDatatypeCheck = RuleCollection.GetRule(ERuleID.Rule6)
+        Dim NumericRuleDataTypeCheck As RuleDatatypeCheck = RuleCollection.GetRule(ERuleID.RuleDatatypeBitToSmallInt)
 
         chkNumericDataTypeInt.Checked = NumericRuleDataTypeCheck.MyRuleOption.EnableToChangeBigintToInt
         chkNumericDataTypeSmallint.Checked = NumericRuleDataTypeCheck.MyRuleOption.EnableToChangeIntToSmallint
@@ -327,7 +327,7 @@ Partial Public Class NewOptionsForm
         LoadRuleObjectNameInvalidCharacters(True)
     End Sub
     Private Sub LoadRuleObjectNameInvalidCharacters(ByVal needHandleEvent As Boolean)
-        Dim ruleInvalidChar As RuleObjectNameInvalidCharacters = RuleCollection.GetRule(ERuleID.Rule40)
+        Dim ruleInvalidChar As RuleObjectNameInvalidCharacters = RuleCollection.GetRule(ERuleID.RuleObjectNameInvalidCharacters)
         Dim InvalidCharacterString As String = ruleInvalidChar.MyRuleOption.InvalidCharacterString
         Dim otherInvalidCharacterString As String = InvalidCharacterString
         Dim checked As Boolean = True
@@ -399,7 +399,7 @@ Partial Public Class NewOptionsForm
     Private Sub LoadRuleCheckInvalidCharInData()
 
         ' Get Rule
-        rule_CheckInvalidCharInData = CType(RuleCollection.GetRule(ERuleID.Rule33), RuleCheckInvalidCharactersInData)
+        rule_CheckInvalidCharInData = CType(RuleCollection.GetRule(ERuleID.RuleCheckInvalidCharactersInData), RuleCheckInvalidCharactersInData)
 
         ' Tag
         chkInvalidCharInDataUnrecognizedChar.Tag = "口"
@@ -416,7 +416,7 @@ Partial Public Class NewOptionsForm
     End Sub
 
     Private Sub LoadColumnPrimaryKeyAsRowGuid()
-        rule_PrimaryKeyColumnDataType = RuleCollection.GetRule(ERuleID.Rule42)
+        rule_PrimaryKeyColumnDataType = RuleCollection.GetRule(ERuleID.RuleColumnPrimaryKeyAsRowGuid)
 
         ' If the stored type is neither Int nor RowGuid, both buttons are left unchecked.
         radPKColumn_Int.Checked = rule_PrimaryKeyColumnDataType.MyRuleOption.ShouldBeDataType = RulePrimaryKeyColumnsOption.EPrimaryColumnDataType.Int
@@ -426,14 +426,14 @@ Partial Public Class NewOptionsForm
     End Sub
 
     Private Sub LoadReservedWordsOptions()
-        Dim rule_ObjectNameIsReservedWord As RuleObjectNameIsReservedWord = RuleCollection.GetRule(ERuleID.Rule2)
+        Dim rule_ObjectNameIsReservedWord As RuleObjectNameIsReservedWord = RuleCollection.GetRule(ERuleID.RuleObjectNameIsReservedWord)
         txtExcludedReservedWords.Text = rule_ObjectNameIsReservedWord.MyRuleOption.ExcludedreservedWords
         chkNamingFutureKeywords.Checked = rule_ObjectNameIsReservedWord.MyRuleOption.CheckFutureKeywords
     End Sub
 
     Private Sub LoadRuleConsistentColumnOptions()
 
-        Dim rule As RuleColumnConsistentPrimaryKey = RuleCollection.GetRule(ERuleID.Rule41)
+        Dim rule As RuleColumnConsistentPrimaryKey = RuleCollection.GetRule(ERuleID.RuleColumnConsistentPrimaryKey)
         ' With the default suffix, the suffix text box keeps whatever it already holds.
         If rule.MyRuleOption.IsDefaultSuffix Then
             radConsistentColumnDefaultSuffix.Checked = True
@@ -455,7 +455,7 @@ Partial Public Class NewOptionsForm
 
     Private Sub LoadRuleNamingConventionOptions()
 
-        Dim rule As RuleObjectPrefixViolatesConvention = RuleCollection.GetRule(ERuleID.Rule0)
+        Dim rule As RuleObjectPrefixViolatesConvention = RuleCollection.GetRule(ERuleID.RuleObjectPrefixViolatesConvention)
         chkNamingConventionColumnNameShouldnotBeTableName.Checked = rule.MyRuleOption.ColumnNameShouldNotSameWithTableName
         chkNamingConventionForeignConstraints.Checked = rule.MyRuleOption.ShouldHaveSameColumnNameInConstraint
         chkNamingConventionTableName.Checked = rule.MyRuleOption.ShouldCheckTableNameSingularOrPlural

@@ -296,7 +296,7 @@ Partial Public Class NewOptionsForm
         radCheckCollationAllDatabase.Checked = Configuration.IsCheckAllDatabaseCollation
         radCheckCollationCurrentDatabase.Checked = Not Configuration.IsCheckAllDatabaseCollation
 
-        Dim rule As Rules.RuleDbCollationVsUserDefinedCollation = DirectCast(CYVETOGeneral.RuleCollection.GetRule(ERuleID.DbCollationVsUserDefinedCollation), Rules.RuleDbCollationVsUserDefinedCollation)
+        Dim rule As Rules.RuleDbCollationVsUserDefinedCollation = DirectCast(CYVETOGeneral.RuleCollection.GetRule(ERuleID.RuleDbCollationVsUserDefinedCollation), Rules.RuleDbCollationVsUserDefinedCollation)
 
         chkCollationAllColumns.Checked = rule.MyRuleOption.CheckColumnCollation
         ' These replace the values set from Configuration at the top, so the rule option decides
@@ -448,7 +448,7 @@ Partial Public Class NewOptionsForm
 
     Private Sub ResetCollation()
         radDefaultUSA.Checked = True
-        Dim rule As Rules.RuleDbCollationVsUserDefinedCollation = DirectCast(CYVETOGeneral.RuleCollection.GetRule(ERuleID.DbCollationVsUserDefinedCollation), Rules.RuleDbCollationVsUserDefinedCollation)
+        Dim rule As Rules.RuleDbCollationVsUserDefinedCollation = DirectCast(CYVETOGeneral.RuleCollection.GetRule(ERuleID.RuleDbCollationVsUserDefinedCollation), Rules.RuleDbCollationVsUserDefinedCollation)
         ' The rule resets its own options first, and the controls are then read back from them.
         rule.ResetRuleOptions()
 
@@ -477,7 +477,7 @@ Partial Public Class NewOptionsForm
             Dim rule As Rules.RuleObjectPrefixViolatesConvention
             ' The rule options are reset after the rows, and the reload afterwards shows both on
             ' screen.
-            rule = DirectCast(CYVETOGeneral.RuleCollection.GetRule(ERuleID.TBO35Insert), Rules.RuleObjectPrefixViolatesConvention)
+            rule = DirectCast(CYVETOGeneral.RuleCollection.GetRule(ERuleID.RuleObjectPrefixViolatesConvention), Rules.RuleObjectPrefixViolatesConvention)
             rule.ResetRuleOptions()
             LoadRuleNamingConventionOptions()
         End If

@@ -32,7 +32,7 @@ Partial Public Class NewOptionsForm
         End If
 
 
-            Dim cr As Rules.RuleDbCollationVsUserDefinedCollation = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.DatabaseCollationVsUserDefinedCollation), Rules.RuleDbCollationVsUserDefinedCollation)
+            Dim cr As Rules.RuleDbCollationVsUserDefinedCollation = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.RuleDbCollationVsUserDefinedCollation), Rules.RuleDbCollationVsUserDefinedCollation)
             cr.MyRuleOption.CheckColumnCollation = Me.chkCollationAllColumns.Checked
             cr.MyRuleOption.IsCheckAllDatabase = Me.radCheckCollationAllDatabase.Checked
 
@@ -89,7 +89,7 @@ Partial Public Class NewOptionsForm
     End Sub
 
     Private Sub SaveRuleOptions()
-            Dim ro As Rules.RuleObjectPrefixViolatesConvention = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.ObjectPrefixViolatesConvention), Rules.RuleObjectPrefixViolatesConvention)
+            Dim ro As Rules.RuleObjectPrefixViolatesConvention = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.RuleObjectPrefixViolatesConvention), Rules.RuleObjectPrefixViolatesConvention)
         ro.MyRuleOption.ColumnNameShouldNotSameWithTableName = chkNamingConventionColumnNameShouldnotBeTableName.Checked
         ro.MyRuleOption.ShouldHaveSameColumnNameInConstraint = chkNamingConventionForeignConstraints.Checked
 
@@ -135,13 +135,13 @@ Partial Public Class NewOptionsForm
             Next
 
             'Numeric data type check
-            Dim vRuleDataTypeCheck As Rules.RuleDatatypeCheck = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.DataTypeCheck), Rules.RuleDatatypeCheck)
+            Dim vRuleDataTypeCheck As Rules.RuleDatatypeCheck = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.RuleDatatypeBitToSmallInt), Rules.RuleDatatypeCheck)
             vRuleDataTypeCheck.MyRuleOption.EnableToChangeBigintToInt = chkNumericDataTypeInt.Checked
             vRuleDataTypeCheck.MyRuleOption.EnableToChangeIntToSmallint = chkNumericDataTypeSmallint.Checked
             vRuleDataTypeCheck.MyRuleOption.EnableToChangeSmallintToTinyint = chkNumericDataTypeTinyint.Checked
 
         'Naming Convetion-Invalid characters
-            ruleObject = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.ObjectNameInvalidCharacters), RuleObjectNameInvalidCharacters)
+            ruleObject = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.RuleObjectNameInvalidCharacters), RuleObjectNameInvalidCharacters)
             ruleObject.MyRuleOption.IsColumnSelected = Me.chkInvalidCharacterColumns.Checked
         ruleObject.MyRuleOption.IsOnlyAlphanumericValid = Me.radNamingAlphanumeric.Checked
             ruleObject.MyRuleOption.InvalidCharacterString = Me.txtInvalidCharacters.Text
@@ -158,9 +158,9 @@ Partial Public Class NewOptionsForm
 
             'PK column type
             If Me.radPKColumn_Int.Checked Then
-                rule_PrimaryKeyColumnDataType.MyRuleOption.ShouldBeDataType = RulePrimaryKeyColumnsOption.EPrimaryColumnDataType.EInt
+                rule_PrimaryKeyColumnDataType.MyRuleOption.ShouldBeDataType = RulePrimaryKeyColumnsOption.EPrimaryColumnDataType.Int
             ElseIf Me.radPKColumn_RowGuid.Checked Then
-                rule_PrimaryKeyColumnDataType.MyRuleOption.ShouldBeDataType = RulePrimaryKeyColumnsOption.EPrimaryColumnDataType.ERowGuid
+                rule_PrimaryKeyColumnDataType.MyRuleOption.ShouldBeDataType = RulePrimaryKeyColumnsOption.EPrimaryColumnDataType.RowGuid
             End If
 
             Me.SaveReservedWordsOpotions()
@@ -212,7 +212,7 @@ Partial Public Class NewOptionsForm
             Next
         End If
 
-        RuleObject = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.ObjectNameIsReservedWord), Rules.RuleObjectNameIsReservedWord)
+        RuleObject = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.RuleObjectNameIsReservedWord), Rules.RuleObjectNameIsReservedWord)
             ' The rule option keeps the box text as typed (trimmed only), while tblReservedWords
             ' gets the split, quote-stripped words.
             RuleObject.MyRuleOption.ExcludedreservedWords = Me.txtExcludedReservedWords.Text.Trim()
@@ -222,7 +222,7 @@ Partial Public Class NewOptionsForm
     End Sub
 
     Private Sub SaveRuleConsistentColumnOptions()
-        Dim consistentPrimaryKeyRule As RuleColumnConsistentPrimaryKey = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.ColumnConsistentPrimaryKey), RuleColumnConsistentPrimaryKey)
+        Dim consistentPrimaryKeyRule As RuleColumnConsistentPrimaryKey = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.RuleColumnConsistentPrimaryKey), RuleColumnConsistentPrimaryKey)
 
         consistentPrimaryKeyRule.MyRuleOption.IsDefaultSuffix = Me.radConsistentColumnDefaultSuffix.Checked
         consistentPrimaryKeyRule.MyRuleOption.OtherSuffix = Me.txtConsistentColumnSuffix.Text
@@ -525,7 +525,7 @@ txtInvalidCharInDataOtherChar.TextChanged, chkInvalidCharacterColumns.CheckedCha
     End Sub
 
     Private Sub ResetInvalidCharacters(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim ro As RuleObjectNameInvalidCharacters = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.ObjectNameInvalidCharacters), RuleObjectNameInvalidCharacters)
+        Dim ro As RuleObjectNameInvalidCharacters = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.RuleObjectNameInvalidCharacters), RuleObjectNameInvalidCharacters)
         ' The order matters: reset the stored options, reload them into the rule, then refresh the
         ' controls from the rule.
         ro.ResetRuleOptions()
@@ -558,14 +558,14 @@ txtInvalidCharInDataOtherChar.TextChanged, chkInvalidCharacterColumns.CheckedCha
 
     Private Sub btnResetExcludedReservedWords_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetExcludedReservedWords.Click
         Dim RuleObject As Rules.RuleObjectNameIsReservedWord
-        RuleObject = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.ObjectNameIsReservedWord), Rules.RuleObjectNameIsReservedWord)
+        RuleObject = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.RuleObjectNameIsReservedWord), Rules.RuleObjectNameIsReservedWord)
 
         RuleObject.ResetRuleOptions()
         Me.LoadReservedWordsOptions()
     End Sub
 
     Private Sub btnResetConsistentColumn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetConsistentColumn.Click
-        Dim consistentPrimaryKeyRule As RuleColumnConsistentPrimaryKey = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.ColumnConsistentPrimaryKey), RuleColumnConsistentPrimaryKey)
+        Dim consistentPrimaryKeyRule As RuleColumnConsistentPrimaryKey = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.RuleColumnConsistentPrimaryKey), RuleColumnConsistentPrimaryKey)
 
 
         consistentPrimaryKeyRule.ResetRuleOptions()
@@ -578,7 +578,7 @@ txtInvalidCharInDataOtherChar.TextChanged, chkInvalidCharacterColumns.CheckedCha
     End Sub
 
     Private Sub btnResetNumericDataType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetNumericDataType.Click
-        Dim vRuleDataTypeCheck As Rules.RuleDatatypeCheck = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.DataTypeCheck), Rules.RuleDatatypeCheck)
+        Dim vRuleDataTypeCheck As Rules.RuleDatatypeCheck = CType(CYVETOGeneral.RuleCollection.GetRule(ERuleID.RuleDatatypeBitToSmallInt), Rules.RuleDatatypeCheck)
 
         vRuleDataTypeCheck.ResetRuleOptions()
         Me.LoadRuleNumericDataTypeOptions()

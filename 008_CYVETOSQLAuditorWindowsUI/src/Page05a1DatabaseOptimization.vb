@@ -287,7 +287,7 @@ Partial Public Class Page05a1DatabaseOptimization
             vote.ShowDialog()
             ' The bar cells are rewritten only once the rule has a defined agreement state.
             ' Otherwise they keep their current values.
-            If rule.RuleAgreementState <> Business.Rules.RuleAgreementState.Undefined Then
+            If rule.RuleAgreementState <> ERuleAgreement.NoVote Then
                 SetPopularityDetailState(e.RowIndex)
             End If
         End If
@@ -314,6 +314,23 @@ Partial Public Class Page05a1DatabaseOptimization
     Private Function Next_Init() As Boolean
         Startup.StartupForm.SetWizardsMenuState(True)
         Return True
+    End Function
+
+    ''' <summary>
+    ''' Proceed saves the ticked rules and runs them under the progress form; only a run that ends
+    ''' with Yes moves on. Skip keeps the results of the last run.
+    ''' </summary>
+    Private Function Next_Action(ByVal e As WizardButtonClickedEventArgs) As Boolean
+        m_Proceed = radProcess.Checked
+        If radSkip.Checked Then Return True
+
+        SaveRulesSelection()
+        m_isProcessingRule = True
+        Dim result As DialogResult = RefreshSchemaProcess.ShowProgressForm(Me.ParentForm, False, True)
+        m_isProcessingRule = False
+        isRuleCheckCanceled = (result = DialogResult.Cancel)
+        tblRules.AcceptChanges()
+        Return result = DialogResult.Yes
     End Function
 
 #End Region
@@ -657,7 +674,7 @@ Partial Public Class Page05a1DatabaseOptimization
                                 usageRow.ImplementTimes = rule.ImplementTimes
                             End If
 
-                            If rule.RuleAgreementState <> RuleAgreementState.Undefined Then
+                            If rule.RuleAgreementState <> ERuleAgreement.NoVote Then
                                 usageRow.ProcessPercent = rule.RuleAgreementPercent
                                 usageRow.ImplementPercent = rule.RuleImplementationPercent
                             End If
@@ -724,7 +741,7 @@ Partial Public Class Page05a1DatabaseOptimization
         dgvRule.Rows(rowIndex).Cells(m_agreementBarChartColumn.Index).Value = rule.RuleAgreementPercent
         dgvRule.Rows(rowIndex).Cells(m_implementationBarChartColumn.Index).Value = rule.RuleImplementationPercent
 
-        If rule.RuleAgreementState = RuleAgreementState.Undefined Then
+        If rule.RuleAgreementState = ERuleAgreement.NoVote Then
             dgvRule.Rows(rowIndex).Cells(m_agreementBarChartColumn.Index).ToolTipText = "Vote for stats"
             dgvRule.Rows(rowIndex).Cells(m_implementationBarChartColumn.Index).ToolTipText = "Vote for stats"
         Else
@@ -759,7 +776,7 @@ Partial Public Class Page05a1DatabaseOptimization
             Dim rule As Business.Rules.SQLAuditorRuleBase = _
             Business.CYVETOGeneral.RuleCollection.GetRule(dgvRule.Rows(rowIndex).Cells(colRuleID.Index).Value.ToString)
 
-            If rule.RuleAgreementState = RuleAgreementState.Undefined Then
+            If rule.RuleAgreementState = ERuleAgreement.NoVote Then
                 If e.ColumnIndex = m_agreementBarChartColumn.Index Then
                     e.ToolTipText = _
                         String.Format("Vote for agreement Stat.")

@@ -103,6 +103,7 @@ Partial Public Class Page05c3PrimaryKeyScript
                 End If
             End If
         Next
+        Return True
 
     End Function
 

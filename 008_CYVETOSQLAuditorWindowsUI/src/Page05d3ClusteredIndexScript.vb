@@ -94,6 +94,7 @@ Partial Public Class Page05d3ClusteredIndexScript
                 Exit For
             End If
         Next
+        Return True
 
     End Function
 

@@ -65,6 +65,9 @@ Friend Class QueryAnalysisForm
 
 		wizFrm.SetTimeTakenCaption(DateTime.Now.Subtract(start))
 
+		' The review goes on in the wizard's own pages, so the form's result is Yes only once it has
+		' been closed with Finish.
+		Return wizFrm.DialogResult
 	End Function
 
 	Public Shared Function ShowQueryAnalysis(ByVal frm As Form, ByVal script As String, ByVal confirmReloadSchema As Boolean, ByVal timeTaken As TimeSpan) As DialogResult
@@ -79,6 +82,9 @@ Friend Class QueryAnalysisForm
 		' The time spent here is added to the caller's earlier timeTaken.
 		wizFrm.SetTimeTakenCaption(DateTime.Now.Subtract(start).Add(timeTaken))
 
+		' The review goes on in the wizard's own pages, so the form's result is Yes only once it has
+		' been closed with Finish.
+		Return wizFrm.DialogResult
 	End Function
 
 #End Region

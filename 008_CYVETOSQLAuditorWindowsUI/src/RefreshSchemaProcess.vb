@@ -55,7 +55,7 @@ Public Class RefreshSchemaProcess
         Return _shouldCancel
     End Function
 
-    Public Sub Cancel()
+    Public Sub Cancel() Implements IProgressWorker.Cancel
         ' ProgressForm must be assigned before Cancel is called. ShowProgressForm sets it before
         ' showing the dialog.
         CType(Me.ProgressForm.CancelButton, Button).Enabled = False
@@ -362,7 +362,7 @@ Public Class RefreshSchemaProcess
         ' A missing dataset is reported as DMONotRegister and treated as a cancel, so Run skips
         ' usage logging and the rules phase.
         If objSchemaDataSet Is Nothing Then
-            ShowSQLDMOError(ESQLDMOTester.DMONotRegister)
+            ShowSQLDMOError(ESQLDMOTester.SQLDMONotRegister)
             _shouldCancel = True
             Exit Sub
         End If
@@ -602,9 +602,9 @@ Public Class RefreshSchemaProcess
         Dim infoForm = New CYVETO.Framework.WindowsUI.InfoForm
         infoForm.Title = String.Format("{0} {1}", Application.ProductName, New Version(Application.ProductVersion).ToString(2))
 
-        If SQLDMOTestResult = ESQLDMOTester.DMONotRegister Then
+        If SQLDMOTestResult = ESQLDMOTester.SQLDMONotRegister Then
             infoForm.Message = My.Resources.SQLAuditorMessageResource.SQLDMONotRegisterMessage
-        ElseIf SQLDMOTestResult = ESQLDMOTester.Win2003 Then
+        ElseIf SQLDMOTestResult = ESQLDMOTester.UseSMOConnectToSQLServer2005 Then
             infoForm.Message = My.Resources.SQLAuditorMessageResource.SQLDMOUseSMOConnectToSQLServer2005
         ElseIf SQLDMOTestResult = ESQLDMOTester.ConnectionNeedProtocolsNotEnabled Then
             infoForm.Message = "SQL Auditor Can't connect to your database now, this may because of the required Protocol(s) are disabled." + Environment.NewLine + _

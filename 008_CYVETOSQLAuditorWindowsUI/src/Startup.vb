@@ -173,7 +173,7 @@ Module Startup
 
         regStatus = CYVETO.SQLAuditor.Common.Registration.CheckRegistration()
 
-        Configuration.IsRegistered = True
+        Configuration.IsRegistered = (regStatus = CYVETO.Framework.Registration.RegistrationStatus.Registered)
 
         ' NotRegistered still returns True, so the app runs. ReportForm then uses the unregistered
         ' query. Any status not listed throws.

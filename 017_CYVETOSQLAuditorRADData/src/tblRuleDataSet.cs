@@ -10,7 +10,7 @@ namespace CYVETO.SQLAuditor.RAD.Data
 
 		public class tblRuleDataTable : RadDataTable
 		{
-			public tblRuleDataTable() : base("tblRule", "RuleID:String,SortOrder:Int16,Title:String,Description:String,ReasonURL:String,CategoryID:Int32,WizardDescription:String,ScriptActionDescription:String,HasToBeProcessed:Boolean,IsProcessed:Boolean,IsEnabled:Boolean,RecordAffected:String,ProcessSummary:String,RuleUnselectedReasonID:Int16,RuleIntID:Int16,TotalTimes:Int32,SelectedTimes:Int32,ImplementedTimes:Int32,AgreeTimes:Int32,DisagreeTimes:Int32,TooHardToImplementTimes:Int32,IgnoreTimes:Int32,DontUnderstandTimes:Int32,TimeTaken:Int32") { }
+			public tblRuleDataTable() : base("tblRule", "RuleID:String,SortOrder:Int16,Title:String,Description:String,ReasonURL:String,CategoryID:Int32,WizardDescription:String,ScriptActionDescription:String,HasToBeProcessed:Boolean,IsProcessed:Boolean,IsEnabled:Boolean,RecordAffected:String,ProcessSummary:String,RuleUnselectedReasonID:Int16,RuleIntID:Int16,TotalTimes:Int32,SelectedTimes:Int32,ImplementedTimes:Int32,AgreeTimes:Int32,DisagreeTimes:Int32,TooHardToImplementTimes:Int32,IgnoreTimes:Int32,DontUnderstandTimes:Int32,TimeTaken:Int32,HTMLMessageWhyScriptCantAlwaysRun:String,ShouldRefreshSchemaBeforeGenerateScript:Boolean", "RuleID") { }
 
 			public tblRuleRow this[int index] { get { return (tblRuleRow)Rows[index]; } }
 			public tblRuleRow NewtblRuleRow() { return (tblRuleRow)NewRow(); }
@@ -47,6 +47,8 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public int IgnoreTimes { get { return (int)this["IgnoreTimes"]; } set { this["IgnoreTimes"] = value; } }
 			public int DontUnderstandTimes { get { return (int)this["DontUnderstandTimes"]; } set { this["DontUnderstandTimes"] = value; } }
 			public int TimeTaken { get { return (int)this["TimeTaken"]; } set { this["TimeTaken"] = value; } }
+			public string HTMLMessageWhyScriptCantAlwaysRun { get { return (string)this["HTMLMessageWhyScriptCantAlwaysRun"]; } set { this["HTMLMessageWhyScriptCantAlwaysRun"] = value; } }
+			public bool ShouldRefreshSchemaBeforeGenerateScript { get { return (bool)this["ShouldRefreshSchemaBeforeGenerateScript"]; } set { this["ShouldRefreshSchemaBeforeGenerateScript"] = value; } }
 
 			public bool IsRuleIDNull() { return IsNull("RuleID"); }
 			public bool IsSortOrderNull() { return IsNull("SortOrder"); }
@@ -72,6 +74,8 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public bool IsIgnoreTimesNull() { return IsNull("IgnoreTimes"); }
 			public bool IsDontUnderstandTimesNull() { return IsNull("DontUnderstandTimes"); }
 			public bool IsTimeTakenNull() { return IsNull("TimeTaken"); }
+			public bool IsHTMLMessageWhyScriptCantAlwaysRunNull() { return IsNull("HTMLMessageWhyScriptCantAlwaysRun"); }
+			public bool IsShouldRefreshSchemaBeforeGenerateScriptNull() { return IsNull("ShouldRefreshSchemaBeforeGenerateScript"); }
 		}
 	}
 }
