@@ -158,10 +158,12 @@ namespace CYVETO.Framework.UsageLogging
                     }
                 }
 
+                // The address is read before the proxy is made: under Mono, System.Web.Services can
+                // replace the configuration system of a process that has no entry assembly.
+                string serviceUrl = ConfigurationManager.AppSettings["CYVETO.UsageLogging.WebService"] ?? Web_Service_Url;
                 LogWebService ws = new LogWebService();
                 ws.PreAuthenticate = true;
-                ws.Url = ConfigurationManager.AppSettings["CYVETO.UsageLogging.WebService"] ?? Web_Service_Url;
-                Console.WriteLine("URL [" + ws.Url + "]");
+                ws.Url = serviceUrl;
                 CredentialCache Creds = new CredentialCache();
                 Creds.Add(new Uri(ws.Url), "Negotiate", new NetworkCredential(Web_Service_User, Web_Service_User_Password, Web_Service_User_Domain));
                 ws.Credentials = Creds;

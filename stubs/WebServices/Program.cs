@@ -38,7 +38,7 @@ namespace WebServices
 			{
 				HttpListenerContext context = listener.GetContext();
 				try { Answer(context); }
-				catch (Exception ex) { Console.WriteLine(ex); }
+				catch (Exception ex) { Console.WriteLine(ex); context.Response.Abort(); }
 			}
 		}
 
@@ -115,7 +115,7 @@ namespace WebServices
 					result = false;
 					break;
 				default:
-					return "The registration service refuses this request (" + operation + ").";
+					return "The service refuses this request (" + operation + ").";
 			}
 
 			writer.WriteStartElement(operation + "Response", Tempuri);
