@@ -194,7 +194,6 @@ Public Class DataAnalysisManager
         Catch ex As Exception
         Finally
 
-            logDataSet.Tables.Clear()
             logDataSet.Dispose()
         End Try
 
@@ -242,7 +241,6 @@ Public Class DataAnalysisManager
 
         Finally
 
-            logDataSet.Tables.Clear()
             logDataSet.Dispose()
         End Try
 

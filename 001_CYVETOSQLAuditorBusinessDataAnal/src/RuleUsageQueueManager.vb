@@ -88,8 +88,7 @@ Public Class RuleUsageQueueManager
                 ' call.
                 m_isSyncing = False
             Finally
-                ' Just clear 
-                dsUpdate.Tables.Clear()
+                ' The tables stay: the asynchronous call serializes the DataSet after this returns.
                 dsUpdate.Dispose()
             End Try
         Else

@@ -1,6 +1,8 @@
 Public Class WebserviceFactory
     'Initialize Web Service and Credentials
-    Private Shared WEB_SERVICE_URL As String = "http://webservices.example:81/SQLAuditorRuleUsageLogging/SQLAuditorDataAnalysisService.asmx"
+    ' Read once, before any proxy is made: under Mono, System.Web.Services can replace the
+    ' configuration system of a process that has no entry assembly.
+    Private Shared WEB_SERVICE_URL As String = If(System.Configuration.ConfigurationManager.AppSettings("CYVETO.RuleUsageLogging.WebService"), "http://webservices.example:81/SQLAuditorRuleUsageLogging/SQLAuditorDataAnalysisService.asmx")
 
     Private Shared WEB_SERVICE_USER As String = "ServiceAccount"
     Private Shared WEB_SERVICE_USER_PASSWORD As String = "<PASSWORD>"

@@ -5,6 +5,8 @@ Imports CYVETO.SQLAuditor.Common
 ''' </summary>
 Public Interface IRule
 
+	ReadOnly Property RuleID() As String
+
 	''' <summary>Notifies the rule that its script has been run.</summary>
 	Sub ScriptHasBeenRun()
 

@@ -217,7 +217,7 @@ Public Class RuleCheckInvalidCharactersInData
             ' An existing option object is kept and refilled, not replaced.
             m_ruleOption = New Common.RuleCheckInvalidCharactersInDataOption()
         End If
-        MyRuleOption.EnumRuleID = Common.ERuleID.TitleCheckInvalidCharactersInData
+        MyRuleOption.EnumRuleID = Common.ERuleID.RuleCheckInvalidCharactersInData
         MyRuleOption.InvalidCharacterString = RuleOptionsManager.GetRuleOptionString(MyRuleOption.EnumRuleID, EOptionField.InvalidCharacterString, DefaultInvalidCharacters)
         ' The stored tokens become real control characters, as the LIKE terms need.
         MyRuleOption.InvalidCharacterString = MyRuleOption.InvalidCharacterString.Replace(Chr9, vbTab)

@@ -6,6 +6,20 @@ Imports CYVETO.SQLAuditor.Business.Schema
 Partial Public Class RuleObjectNameInvalidCharacters
     Inherits Rules.SQLAuditorRuleBase
 
+    Private Enum EOptionField
+        InvalidCharacterString
+        IsOnlyAphlanumericOnly
+        ObjectSelected
+    End Enum
+    Private Enum EOptionField_ObjectSelected
+        Table
+        View
+        Trigger
+        StoreProcedure
+        Column
+    End Enum
+    Public Shared ReadOnly DefaultInvalidCharacters As String = " !@#$%^&*()-+=[]{};:'"",.<>/?\|`~"
+
 #Region "Property"
     Public Sub New()
         ' linkString separates the object kinds in the saved ObjectSelected option.
@@ -249,7 +263,7 @@ Partial Public Class RuleObjectNameInvalidCharacters
 #Region "Cached Rule Options"
     Public Overrides Function LoadRuleOptions() As Boolean
         m_ruleOption = New RuleObjectInvalidCharactersOption
-        MyRuleOption.EnumRuleID = CYVETO.SQLAuditor.Common.ERuleID.RuleObjectInvalidCharacters
+        MyRuleOption.EnumRuleID = CYVETO.SQLAuditor.Common.ERuleID.RuleObjectNameInvalidCharacters
         ' Options are stored as strings; CBool parses "True"/"False". Alphanumeric-only mode
         ' is on by default.
         MyRuleOption.IsOnlyAlphanumericValid = CBool(RuleOptionsManager.GetRuleOptionString(MyRuleOption.EnumRuleID, EOptionField.IsOnlyAphlanumericOnly, CStr(True)))

@@ -7,5 +7,6 @@ Public Enum UsageLogJobType
     Logon = 0
     RefreshSchema
     Rules
+    License
 
 End Enum

@@ -1148,7 +1148,7 @@ Public Module clsLocalDataHandling
         Return params
     End Function
 
-    Public Function InsertReportNewRecord(ByVal values() As Object) As Boolean
+    Public Function InsertReportNewRecord(ByVal ParamArray values() As Object) As Boolean
         ' Eight parameters named Expr1 to Expr8. OleDb binds them by position, so their order
         ' must match the parameters of gp_tblReport_Insert.
         Dim params As OleDbParameter() = MakeOleDbParams(8, OleDbType.Char)
@@ -1311,7 +1311,7 @@ Public Module clsLocalDataHandling
     Public Function GetRuleByName(ByVal ruleName As String) As SQLAuditorRuleBase
         ' The rule collection is created on first use.
         If RuleCollection Is Nothing Then RuleCollection = New SQLAuditorRuleCollection
-        Return RuleCollection(ruleName)
+        Return RuleCollection.GetRule(ruleName)
     End Function
 
     Public Function GetSQLServerVersion() As SqlHelper.SQLServerVersion

@@ -9,6 +9,14 @@ Namespace Rules
     Partial Public Class RuleDatatypeCheck
         Inherits SQLAuditorRuleBase
 
+        Private Enum ERuleOptionField
+            EnableRules
+            CharacterType
+            EnableToChangeSmallintToTinyint
+            EnableToChangeIntToSmallint
+            EnableToChangeBigintToInt
+        End Enum
+
 
         ''' <summary>
         ''' A comma-separated from,to pair for the nchar, nvarchar and ntext rules, empty for the
@@ -61,7 +69,7 @@ Namespace Rules
             Dim dataTypeFrom As String
 
             Select Case strRuleID.ToLower
-                Case ERuleID.RuleBitColumnAllowsNull.ToString.ToLower
+                Case ERuleID.RuleDatatypeBitToSmallInt.ToString.ToLower
 
                     dataTypeFrom = "bit"
 
@@ -94,7 +102,7 @@ Namespace Rules
                 For Each col In tbl.Columns
 
                     'Create reports for rules
-                    If EnumRuleId = ERuleID.RuleBitColumnAllowsNull Then
+                    If EnumRuleId = ERuleID.RuleDatatypeBitToSmallInt Then
 
                         ' Reset for every column so a previous column's result is never reported
                         ' again.
@@ -178,7 +186,7 @@ Namespace Rules
             Dim dataTypeFrom As String
             Dim dataTypeTo As String
 
-            If EnumRuleId = ERuleID.RuleBitColumnAllowsNull Then
+            If EnumRuleId = ERuleID.RuleDatatypeBitToSmallInt Then
 
                 dataTypeFrom = "bit"
                 dataTypeTo = "smallint"
@@ -363,7 +371,7 @@ Namespace Rules
                         sqlScript.Append(col.Script(SQLScriptType.Alter))
                         col.Datatype = dataTypeFrom
 
-                        If EnumRuleId = ERuleID.RuleBitColumnAllowsNull AndAlso col.Datatype.ToLower = "bit" Then
+                        If EnumRuleId = ERuleID.RuleDatatypeBitToSmallInt AndAlso col.Datatype.ToLower = "bit" Then
                             ' This UPDATE must follow the ALTER: a bit column stores any non-zero
                             ' value as 1, so -1 survives only once the column is smallint. It
                             ' applies only to columns that were bit, not to the smallint, int or
@@ -550,7 +558,7 @@ Namespace Rules
 
                 End If
 
-                If EnumRuleId = ERuleID.RuleBitColumnAllowsNull Then
+                If EnumRuleId = ERuleID.RuleDatatypeBitToSmallInt Then
                     'Bit -> Smallint is always enabled
                     .EnableToChangeBitToSmallint = True
                     ' When nothing is saved, smallint to tinyint is off and int to smallint and
@@ -593,7 +601,7 @@ Namespace Rules
 
             End If
 
-            If EnumRuleId = ERuleID.RuleBitColumnAllowsNull Then
+            If EnumRuleId = ERuleID.RuleDatatypeBitToSmallInt Then
                 'Bit -> Smallint is always enabled
                 op.EnableToChangeBitToSmallint = True
                 RuleOptionsManager.SetRuleOptionValue(EnumRuleId, ERuleOptionField.EnableToChangeSmallintToTinyint, Me.MyRuleOption.EnableToChangeSmallintToTinyint)
@@ -614,7 +622,7 @@ Namespace Rules
                 Dim hasOtherOptions As Boolean = False
                 ' For the bit rule the stored from/to types are ignored. The title lists bit plus
                 ' each enabled narrowing, in matching order in both strings.
-                If EnumRuleId = ERuleID.RuleBitColumnAllowsNull Then
+                If EnumRuleId = ERuleID.RuleDatatypeBitToSmallInt Then
                     fromType = "Bit"
                     toType = "Smallint"
 

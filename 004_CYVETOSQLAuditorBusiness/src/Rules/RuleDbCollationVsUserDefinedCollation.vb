@@ -9,6 +9,10 @@ Namespace Rules
 Partial Public Class RuleDbCollationVsUserDefinedCollation
 	Inherits SQLAuditorRuleBase
 
+	Private Enum EOptionField
+		CheckColumnCollation
+	End Enum
+
 #Region " Rule's Options Constants "
 	''' <summary>
 	''' Passed into the script header by ScriptGenerate, which writes only PRINT statements for this

@@ -139,9 +139,9 @@ Namespace Rules
                             End If
 
                         Case "Index"
-                            ' Index rows carry their owning table in the ForeignKeyValue column,
+                            ' Index rows carry their owning table in the ParentName column,
                             ' and sp_rename needs the table.index form plus the object type.
-                            table = dr(RAD.DatabaseSchema.tblReportTable.ForeignKeyValue.ToString()).ToString()
+                            table = dr(RAD.DatabaseSchema.tblReportTable.ParentName.ToString()).ToString()
                             script.AppendPrintStatement(String.Format("Renaming {0} [{1}].[{2}] to [{1}].[{3}]", type, table, name, renamed))
                             script.AppendLine(String.Format("--EXEC sp_depends '[{0}].[{1}]'", SqlLiteral(BracketName(table)), SqlLiteral(BracketName(name))))
                             script.AppendLine(String.Format("EXEC sp_rename '[{0}].[{1}]', '{2}', '{3}'", SqlLiteral(BracketName(table)), SqlLiteral(BracketName(name)), SqlLiteral(renamed), SqlLiteral(type)))

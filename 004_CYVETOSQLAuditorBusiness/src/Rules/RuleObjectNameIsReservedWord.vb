@@ -8,6 +8,11 @@ Namespace Rules
     Partial Public Class RuleObjectNameIsReservedWord
         Inherits SQLAuditorRuleBase
 
+        Private Enum EOptionField
+            ExcludedreservedWords
+            CheckFutureKeywords
+        End Enum
+
 #Region " Rule Description, Title and  Options "
 
         ''' <summary>
@@ -250,7 +255,7 @@ Namespace Rules
             If MyRuleOption Is Nothing Then m_ruleOption = New RuleObjectNameIsReservedWordOption
 
             'Load options from settings
-            With RuleOptionsManager
+            With New RuleOptionsManager
                 ' When no value is stored, this falls back to an empty exclusion list and to True
                 ' for future keywords. A stored CheckFutureKeywords value must convert to Boolean
                 ' ("True" or "False"), or CType throws.
@@ -279,7 +284,7 @@ Namespace Rules
             If Not m_ruleOption Is Nothing Then
 
                 'Save options to settings
-                With RuleOptionsManager
+                With New RuleOptionsManager
                     .SetRuleOptionValue(MyRuleOption.EnumRuleID, EOptionField.ExcludedreservedWords, MyRuleOption.ExcludedreservedWords)
                     .SetRuleOptionValue(MyRuleOption.EnumRuleID, EOptionField.CheckFutureKeywords, MyRuleOption.CheckFutureKeywords)
                 End With

@@ -11,6 +11,13 @@ Namespace Rules
 Partial Public Class RuleObjectPrefixViolatesConvention
     Inherits SQLAuditorRuleBase
 
+    Private Enum EOptionField
+        ColumnNameShouldNotSameWithTableName
+        ShouldHaveSameColumnNameInConstraint
+        ShouldCheckTableNameSingularOrPlural
+        ShouldCheckTableNameSingular
+    End Enum
+
 #Region "Private field"
 
     Private m_ruleOption As ISQLAuditorRuleOption
@@ -874,7 +881,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
     Public Overrides Function LoadRuleOptions() As Boolean
         '1 Load Rule Options to this.TestOption, according to Registry Key.
         m_ruleOption = New RuleNamingConventionOption()
-        m_ruleOption.EnumRuleID = ERuleID.ObjectPrefixViolatesConvention
+        m_ruleOption.EnumRuleID = ERuleID.RuleObjectPrefixViolatesConvention
 
         MyRuleOption.ColumnNameShouldNotSameWithTableName = RuleOptionsManager.GetRuleOptionBoolean(MyRuleOption.EnumRuleID, EOptionField.ColumnNameShouldNotSameWithTableName, True)
         MyRuleOption.ShouldHaveSameColumnNameInConstraint = RuleOptionsManager.GetRuleOptionBoolean(MyRuleOption.EnumRuleID, EOptionField.ShouldHaveSameColumnNameInConstraint, True)

@@ -13,6 +13,8 @@ Namespace Rules
 	Public Class RuleRowWontFitOnPage
 		Inherits SQLAuditorRuleBase
 
+		Private tableCollection As Specialized.StringDictionary
+
 
 		Public Overrides ReadOnly Property WillConnectSQLServer() As Boolean
 			Get
@@ -34,7 +36,7 @@ Namespace Rules
 		''' With willInsertReportRow False, only tableCollection is filled for ScriptGenerate, and
 		''' no report rows are saved.
 		''' </summary>
-		Private Function ReportGenerate(ByVal willInsertReportRow As Boolean) As ReportGenerateResult
+		Private Overloads Function ReportGenerate(ByVal willInsertReportRow As Boolean) As ReportGenerateResult
 
 			Dim conSS As New Data.SqlClient.SqlConnection(WorkingDatabaseSettings.CnnString)
 			Dim conMS As New OleDb.OleDbConnection(CYVETOGeneral.gstrCnnStrAccessAuditorData)
@@ -271,7 +273,7 @@ Namespace Rules
 
 				' Quotes are doubled for the string literal in the DataTable filter expression.
 				strTable = strTable.Replace("'", "''")
-				filter = String.Format("{0}='{1}'", [Enum].GetName(GetType(schemaColumnsTable), schemaColumnsTable.TableName), strTable)
+				filter = String.Format("{0}='{1}'", [Enum].GetName(GetType(schemaColumnsTable), schemaColumnsTable.ObjectName), strTable)
 				columnRows = CType(dsColumns.schemaColumns.Select(filter, String.Empty), schemaColumnsDataSet.schemaColumnsRow())
 				If columnRows.Length > 0 Then
 

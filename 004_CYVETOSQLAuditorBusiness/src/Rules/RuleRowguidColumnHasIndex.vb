@@ -16,6 +16,8 @@ Namespace Rules
 	Public Class RuleRowguidColumnHasIndex
 		Inherits SQLAuditorRuleBase
 
+		Private Const Queryname As String = "qryScriptRuleRowguidColumnHasIndex"
+
 
 		Public Overrides Function ReportGenerate() As ReportGenerateResult
 			Dim dbCurr As SQLSchemaDatabase = CYVETOGeneral.SQLServerCurr.Databases.Current

@@ -25,7 +25,7 @@ Namespace Rules
 		End Function
 
 
-		Public Function ReportGenerate(ByVal willInsertReportRow As Boolean) As ReportGenerateResult
+		Public Overloads Function ReportGenerate(ByVal willInsertReportRow As Boolean) As ReportGenerateResult
 
 			Dim tables As New schemaTablesDataSet
 			Dim schemaTables As New RAD.BusinessService.schemaTablesService

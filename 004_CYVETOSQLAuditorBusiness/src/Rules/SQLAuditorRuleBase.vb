@@ -539,18 +539,18 @@ Public MustInherit Class SQLAuditorRuleBase
     End Function
 
     'Output report result base on tblReport, it will be call be rulebase after run report   
-    Public Overridable Function ReportGenerate() As ReportGenerateResult
+    Public Overrides Function ReportGenerate() As ReportGenerateResult
 
     End Function
-    Public Overridable Function ScriptGenerate() As String
+    Public Overloads Overrides Function ScriptGenerate() As String
         Return ScriptGenerate("Description")
     End Function
-    Public Function ScriptGenerate(ByVal descriptTitle As String) As String
+    Public Overloads Function ScriptGenerate(ByVal descriptTitle As String) As String
         Return ScriptGenerate("Table Name", descriptTitle)
     End Function
 
     'Output script base on tblReport
-    Public Function ScriptGenerate(ByVal nameTitle As String, ByVal descriptTitle As String) As String
+    Public Overloads Function ScriptGenerate(ByVal nameTitle As String, ByVal descriptTitle As String) As String
         Dim sqlScript As SQLScript = GetSQLScirptBuilder()
 
         sqlScript.AppendHeader(Me.RuleTitle, ScriptActionDescription, Nothing, True)

@@ -118,51 +118,51 @@ Namespace Rules
 				Select Case enumRuleId
 						'Please refer to data.tblRule Control
 						'Convention
-					Case ERuleID.Rule001ObjectPrefixViolatesConvention : ru = New RuleObjectPrefixViolatesConvention
+					Case ERuleID.RuleObjectPrefixViolatesConvention : ru = New RuleObjectPrefixViolatesConvention
 						'Naming and Design
-					Case ERuleID.Rule002ObjectNameHasSpace : ru = New RuleObjectNameHasSpace
-					Case ERuleID.Rule003ObjectNameIsReservedWord : ru = New RuleObjectNameIsReservedWord
+					Case ERuleID.RuleObjectNameHasSpace : ru = New RuleObjectNameHasSpace
+					Case ERuleID.RuleObjectNameIsReservedWord : ru = New RuleObjectNameIsReservedWord
 						'Datatypes and Nullability
-					Case ERuleID.Rule009DatatypeOfVarcharOrCharIsTooHigh, ERuleID.Rule010DatatypeIsTooLong, ERuleID.Rule033DefaultDataTypeForCharacterDataIsVarchar, ERuleID.Rule038DefaultDataTypeForNumericDataIsInteger : ru = New RuleDatatypeCheck
-					Case ERuleID.Rule006ColumnAllowNullVsNotNull, ERuleID.Rule007PrimaryKeyConstraintHasNullable, ERuleID.Rule008UniqueKeyConstraintHasNullable, ERuleID.Rule034IdentityColumnDoesNotAllowNulls : ru = New RuleConstraintCheck
-					Case ERuleID.Rule011IsDatatypeDatetimeUsedWhereSmalldatetimeMightBeAcceptable : ru = New RuleDatatypeDatetimeToSmalldatetime
-					Case ERuleID.Rule022IsRowguidColumnHasIndex : ru = New RuleRowguidColumnHasIndex
+					Case ERuleID.RuleDatatypeNvarcharToVarchar, ERuleID.RuleDatatypeNtextToText, ERuleID.RuleDatatypeNcharToChar, ERuleID.RuleDatatypeBitToSmallInt : ru = New RuleDatatypeCheck
+					Case ERuleID.RuleBitColumnAllowsNull, ERuleID.RuleCharNoNullAllowEmptyString, ERuleID.RuleCharAllowNullNoEmptyString, ERuleID.RuleCharNoEmptyStringCheckConstraint : ru = New RuleConstraintCheck
+					Case ERuleID.RuleDatatypeDatetimeToSmalldatetime : ru = New RuleDatatypeDatetimeToSmalldatetime
+					Case ERuleID.RuleRowguidColumnHasIndex : ru = New RuleRowguidColumnHasIndex
 						'Indexes, Keys and Constraints
-					Case ERuleID.Rule012DoesTableHaveClusteredIndex : ru = New RuleTableMissingClusteredIndex
-					Case ERuleID.Rule021DoesTableHavePrimaryKey : ru = New RuleTableMissingPrimaryKey
-					Case ERuleID.Rule013DoesTableHaveTimestamp : ru = New RuleTableMissingTimestamp
-					Case ERuleID.Rule014DoesTableHaveLastModified : ru = New RuleTableMissingLastModified
-					Case ERuleID.Rule015DoesTableHaveStandardColumns : ru = New RuleTableMissingStandardColumns
-					Case ERuleID.Rule023RowIsBiggerThanPage : ru = New RuleRowWontFitOnPage
-					Case ERuleID.Rule024TableNamesTooLong : ru = New RuleTableLongName
+					Case ERuleID.RuleTableMissingClusteredIndex : ru = New RuleTableMissingClusteredIndex
+					Case ERuleID.RuleTableMissingPrimaryKey : ru = New RuleTableMissingPrimaryKey
+					Case ERuleID.RuleTableMissingTimestamp : ru = New RuleTableMissingTimestamp
+					Case ERuleID.RuleTableMissingLastModified : ru = New RuleTableMissingLastModified
+					Case ERuleID.RuleTableMissingStandardColumns : ru = New RuleTableMissingStandardColumns
+					Case ERuleID.RuleRowWontFitOnPage : ru = New RuleRowWontFitOnPage
+					Case ERuleID.RuleTableLongName : ru = New RuleTableLongName
 						'Storage
-					Case ERuleID.Rule032FillFactorOnIndexesIsNonStandard : ru = New RuleFillFactorNotStandard
-					Case ERuleID.Rule036DatatypeOfIntegerPrimaryKeyShouldBeIdentity : ru = New RuleDataTypeIntegerPrimaryKeyToIdentity
+					Case ERuleID.RuleFillFactorNotStandard : ru = New RuleFillFactorNotStandard
+					Case ERuleID.RuleDataTypeIntegerPrimaryKeyToIdentity : ru = New RuleDataTypeIntegerPrimaryKeyToIdentity
 
 						'Data Integrity
-					Case ERuleID.Rule025CheckBadRelationships, ERuleID.Rule026CheckIndexForForeignKey, ERuleID.Rule019CheckDisabledRelationships, ERuleID.Rule020CheckMissingRelationships, ERuleID.Rule037CheckNoCascadeDeleteOnRelationships, ERuleID.Rule027CheckNoCascadeUpdOnRelationships : ru = New RuleRelationshipCheck(drRule.RuleID)
-					Case ERuleID.Rule028CheckDataReferentialIntegrity : ru = New RuleDataReferentialIntegrityCheck
-					Case ERuleID.Rule029DataStartsWithEmptyLine : ru = New RuleDataStartsWithEmptyLine
-					Case ERuleID.Rule030DataInStringColumnsStartsOrEndsWithSpace : ru = New RuleDataStartsWithSpace
+					Case ERuleID.RuleRelationMissingNotForReplication, ERuleID.RuleRelationUsingNotForReplication, ERuleID.RuleRelationUsingOnUpdateCascade, ERuleID.RuleRelationUsingOnDeleteCascade, ERuleID.RuleRelationMissingOnDeleteCascade, ERuleID.RuleRelationMissingOnUpdateCascade : ru = New RuleRelationshipCheck(drRule.RuleID)
+					Case ERuleID.RuleDataReferentialIntegrityCheck : ru = New RuleDataReferentialIntegrityCheck
+					Case ERuleID.RuleDataStartsWithEmptyLine : ru = New RuleDataStartsWithEmptyLine
+					Case ERuleID.RuleDataStartsWithSpace : ru = New RuleDataStartsWithSpace
 						'Check date data
-					Case ERuleID.Rule032CheckValidDatetimeRange : ru = New RuleDateDataViolatesUserSettings
+					Case ERuleID.RuleDateDataViolatesUserSettings : ru = New RuleDateDataViolatesUserSettings
 
 						'Stored Procedures
-					Case ERuleID.Rule016CheckObjectNameUnsynchronizedWithScript : ru = New RuleObjectNameUnsynchronizedWithScript
-					Case ERuleID.Rule017CheckObjectIsOwnedByDbo : ru = New RuleObjectIsOwnedByDbo
-					Case ERuleID.Rule018VerifyStoredProcSpHasDescription : ru = New RuleProcMissingStandardDescription
-					Case ERuleID.Rule039NoStoredProcsIdentifiedWithSystemPrefix : ru = New RuleProcStartsWithSystemPrefix
+					Case ERuleID.RuleObjectNameUnsynchronizedWithScript : ru = New RuleObjectNameUnsynchronizedWithScript
+					Case ERuleID.RuleObjectIsOwnedByDbo : ru = New RuleObjectIsOwnedByDbo
+					Case ERuleID.RuleProcMissingStandardDescription : ru = New RuleProcMissingStandardDescription
+					Case ERuleID.RuleProcStartsWithSystemPrefix : ru = New RuleProcStartsWithSystemPrefix
 						'Misc
-					Case ERuleID.Rule043UseServerCollationInYour : ru = New RuleDbCollationVsServerCollation
-					Case ERuleID.Rule044UseDefaultCollationInYour : ru = New RuleDbCollationVsUserDefinedCollation
-					Case ERuleID.Rule045CheckInvalidCharactersInData : ru = New RuleObjectNameInvalidCharacters
-					Case ERuleID.Rule031DataPickupEmptyStringInRequiredCharField : ru = New RuleDataPickupEmptyStringInRequiredCharField
+					Case ERuleID.RuleDbCollationVsServerCollation : ru = New RuleDbCollationVsServerCollation
+					Case ERuleID.RuleDbCollationVsUserDefinedCollation : ru = New RuleDbCollationVsUserDefinedCollation
+					Case ERuleID.RuleObjectNameInvalidCharacters : ru = New RuleObjectNameInvalidCharacters
+					Case ERuleID.RuleDataPickupEmptyStringInRequiredCharField : ru = New RuleDataPickupEmptyStringInRequiredCharField
 
 						'** new added rule
-					Case ERuleID.Rule046ColumnConsistentPrimaryKey : ru = New RuleColumnConsistentPrimaryKey
-					Case ERuleID.Rule047ColumnPrimaryKeyAsRowGuid : ru = New RuleColumnPrimaryKeyAsRowGuid
-					Case ERuleID.Rule034CheckInvalidCharactersInData : ru = New RuleCheckInvalidCharactersInData
-					Case ERuleID.Rule035CheckImageDataForReplacement : ru = New RuleDataImageReplaceWithURL
+					Case ERuleID.RuleColumnConsistentPrimaryKey : ru = New RuleColumnConsistentPrimaryKey
+					Case ERuleID.RuleColumnPrimaryKeyAsRowGuid : ru = New RuleColumnPrimaryKeyAsRowGuid
+					Case ERuleID.RuleCheckInvalidCharactersInData : ru = New RuleCheckInvalidCharactersInData
+					Case ERuleID.RuleDataImageReplaceWithURL : ru = New RuleDataImageReplaceWithURL
 					Case Else
 						Trace.WriteLine(String.Format("Rule '{0}' was not found!", drRule.RuleID))
 
@@ -175,10 +175,10 @@ Namespace Rules
 					' throws.
 					ru.CategoryName = ds1.tblRuleCategory.FindByCategoryID(drRule.CategoryID).CategoryName
 					ru.CategoryID = drRule.CategoryID
-					ru.ReasonURL = CType(IIf(drRule.IsReasonURLNull, String.Empty, drRule.ReasonURL), String)
+					ru.ReasonURL = CType(If(drRule.IsReasonURLNull, String.Empty, drRule.ReasonURL), String)
 					ru.RuleTitle = drRule.Title
-					ru.RuleDescription = CType(IIf(drRule.IsDescriptionNull, String.Empty, drRule.Description), String)
-					ru.ScriptActionDescription = CType(IIf(drRule.IsScriptActionDescriptionNull, String.Empty, drRule.ScriptActionDescription), String)
+					ru.RuleDescription = CType(If(drRule.IsDescriptionNull, String.Empty, drRule.Description), String)
+					ru.ScriptActionDescription = CType(If(drRule.IsScriptActionDescriptionNull, String.Empty, drRule.ScriptActionDescription), String)
 					ru.Enabled = drRule.IsEnabled
 					ru.OrderIndex = drRule.SortOrder
 					ru.IsProcessed = False

@@ -335,7 +335,7 @@ Public Class RuleProcStartsWithSystemPrefix
                 Dim strNewSPName As String = strPrefix(0).Trim() & Mid(spCurr.Name, 4, 1).ToUpper() & Mid(spCurr.Name, 5)
                 objECS.AppendPrintStatement("Renaming stored procedure [" & spCurr.Name & "] to [" & strNewSPName & "]")
 
-                If dbCurr.FindObjectName(EDatabaseObject.StoredProcedure, spCurr.Name) Then
+                If dbCurr.FindObjectName(EDatabaseObject.StoredProcedure, strNewSPName) Then
                     objECS.AppendPrintStatement(String.Format("There is already a Stored Procedure named '{1}', please rename '{0}' manually.", spCurr.Name, strNewSPName))
                 Else
                     objECS.Append("--EXEC sp_depends '" & spCurr.Name & "'" & Environment.NewLine)

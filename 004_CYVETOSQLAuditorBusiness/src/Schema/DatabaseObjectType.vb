@@ -10,6 +10,7 @@ Namespace Schema
         ''' </summary>
         View
         Proc
+        StoredProcedure = Proc
         Trigger
     End Enum
 

@@ -216,7 +216,7 @@ Public Class SQLSchemaRelation
 
 	End Function
 
-	Public Function Script(ByVal scriptType As SQLScriptType, ByVal checkType As SQLSchemaRelationCheckType) As String
+	Public Overloads Function Script(ByVal scriptType As SQLScriptType, ByVal checkType As SQLSchemaRelationCheckType) As String
 
 		Call CheckSchemaLoaded()
 
@@ -254,7 +254,7 @@ Public Class SQLSchemaRelation
 					strScript.Append(vbTab & "[" & objColumn.Name & "]," & Environment.NewLine)
 				Next
 				' remove the trailing ",<New Line>" from the last column
-				strScript.Remove(strScript.Length - 3, 3)
+				strScript.Remove(strScript.Length - 1 - Environment.NewLine.Length, 1 + Environment.NewLine.Length)
 				strScript.Append(Environment.NewLine & _
 				vbTab & ") REFERENCES [" & mstrReferencedTableOwner & "].[" & mstrReferencedTableName & "]" & Environment.NewLine & _
 				vbTab & "(" & Environment.NewLine)
@@ -262,7 +262,7 @@ Public Class SQLSchemaRelation
 					strScript.Append(vbTab & "[" & objColumn.Name & "]," & Environment.NewLine)
 				Next
 				' remove the trailing ",<NewLine>" from the last column
-				strScript.Remove(strScript.Length - 3, 3)
+				strScript.Remove(strScript.Length - 1 - Environment.NewLine.Length, 1 + Environment.NewLine.Length)
 				strScript.Append(Environment.NewLine & _
 								 vbTab & ")" & Environment.NewLine)
 				' Cascade actions are only scripted for a checked constraint.
