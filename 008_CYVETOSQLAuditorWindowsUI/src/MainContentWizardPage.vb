@@ -184,11 +184,11 @@ Partial Public Class MainContentWizardPage
     End Sub
 
     Protected Overrides Sub OnNextClicked(ByVal e As FuelAdvance.Components.Windows.Wizards.WizardButtonClickedEventArgs)
-        CYVETO.SQLAuditor.Business.CYVETOSound.playSound(CYVETOGeneral.SoundType.Transition)
+        CYVETO.SQLAuditor.Business.CYVETOSound.playSound(CYVETOGeneral.SoundType.OKNextButtonClicked)
     End Sub
 
     Protected Overrides Sub OnBackClicked(ByVal e As FuelAdvance.Components.Windows.Wizards.WizardButtonClickedEventArgs)
-        CYVETO.SQLAuditor.Business.CYVETOSound.playSound(CYVETOGeneral.SoundType.Transition)
+        CYVETO.SQLAuditor.Business.CYVETOSound.playSound(CYVETOGeneral.SoundType.OKNextButtonClicked)
     End Sub
 #End Region
 

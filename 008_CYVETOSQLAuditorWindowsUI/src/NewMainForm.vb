@@ -103,7 +103,7 @@ Public Class NewMainForm
         mHelpReportABug = New ToolStripMenuItem("Report a &Bug", Me.ImageList1.Images(22), New EventHandler(AddressOf mHelpReportABug_Click))
         mHelpAbouteXtremeEmail = New ToolStripMenuItem("&About", Me.ImageList1.Images(17), New EventHandler(AddressOf aboutMenuItem_Click))
         mHelp.DropDownItems.Add(mHelpOnlineUserGuide)
-        mHelp.DropDownItems.Add(New ToolStripMenuItem("&Knowledge Base", Me.ImageList1.Images(20), New EventHandler(AddressOf OpenKnowledgeBase)))
+        mHelp.DropDownItems.Add(New ToolStripMenuItem("&Knowledge Base", Me.ImageList1.Images(20), New EventHandler(Sub(s, ev) OpenKnowledgeBase())))
         mHelp.DropDownItems.Add(mHelpMakeASuggestion)
         mHelp.DropDownItems.Add(mHelpReportABug)
         mHelp.DropDownItems.Add(New ToolStripSeparator)
@@ -363,7 +363,7 @@ Public Class NewMainForm
     ''' </summary>
     Protected Overridable Function CloseForm() As Boolean
         If SqlAuditorMessageBox.WaringYesNo(String.Format("Do you want to exit {0}?", Application.ProductName)) = DialogResult.Yes Then
-            CYVETOSound.playSound(CYVETOGeneral.SoundType.bye)
+            CYVETOSound.playSound(CYVETOGeneral.SoundType.ApplicationClose)
             cancelCloseNow = False
             If confirmWhenClosing Then
                 confirmWhenClosing = False

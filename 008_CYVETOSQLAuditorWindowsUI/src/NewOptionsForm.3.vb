@@ -69,7 +69,7 @@ Partial Public Class NewOptionsForm
         ' Set before DataSource, so the grid shows only the columns defined in the designer.
         dgvNamingConvetions.AutoGenerateColumns = False
 
-        dsNamingConvention.tblOptionNamingConventions.DefaultView.Sort = CYVETO.SQLAuditor.RAD.DatabaseSchema.tblOptionNamingConventionsTable.OrderIndex.ToString
+        dsNamingConvention.tblOptionNamingConventions.DefaultView.Sort = CYVETO.SQLAuditor.RAD.DatabaseSchema.tblOptionNamingConventionsTable.OrderByIndex.ToString
         dgvNamingConvetions.DataSource = dsNamingConvention.tblOptionNamingConventions.DefaultView
 
         ' Load the Standard columns

@@ -349,7 +349,7 @@ Partial Public Class NewOptionsForm
             Exit Sub
         End If
 
-        Dim TempConnection As New ConnectionString(Configuration.CurrentConnectionString)
+        Dim TempConnection As New CYVETO.Framework.Data.ConnectionString(Configuration.CurrentConnectionString)
 
         ' Connecting to tempdb keeps the collation list independent of the catalog in the saved
         ' connection. SqlClient rejects the OLE DB "Provider" keyword, so it is removed before the

@@ -245,7 +245,7 @@ Partial Public Class NewOptionsForm
     End Sub
 
     Private Sub OkButtonClick(ByVal sender As Object, ByVal e As EventArgs)
-        CYVETOSound.playSound(CYVETOGeneral.SoundType.General)
+        CYVETOSound.playSound(CYVETOGeneral.SoundType.OKNextButtonClicked)
         Me.isOkButtonClicked = True
         Me.Close()
     End Sub

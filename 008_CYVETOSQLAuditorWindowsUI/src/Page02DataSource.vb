@@ -443,7 +443,7 @@ Partial Public Class Page02DataSource
                 Dim strCnnStrError As String = VerifyConnectionProcess.VerifyConnection(txtSampleCnnString.Text, False, True)
                 If strCnnStrError <> String.Empty Then
                     'Display error dialog
-                    strCnnStrError = StringHelper.FormattingStringForToolTipText(strCnnStrError, 60, True)
+                    strCnnStrError = CYVETO.SQLAuditor.Common.StringHelper.FormattingStringForToolTipText(strCnnStrError, 60, True)
                     balloon.SetToolTip(btnConfigureSampleDatabase, strCnnStrError)
                     ' A connection error is placed 40 pixels below the button's centre, with its
                     ' text wrapped at 60 columns.

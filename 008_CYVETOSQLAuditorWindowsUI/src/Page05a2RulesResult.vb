@@ -5,7 +5,6 @@ Imports FuelAdvance.Components.Windows.Wizards
 Imports CYVETO.SQLAuditor.Common
 Imports CYVETO.SQLAuditor.Business
 Imports CYVETO.SQLAuditor.Business.Rules
-Imports CYVETO.SQLAuditor.Business.IRule
 
 Public Class Page05a2RulesResult
     Inherits CYVETO.SQLAuditor.WindowsUI.MainContentWizardPage
@@ -217,7 +216,7 @@ Public Class Page05a2RulesResult
     Private Sub MakeReport(ByVal strRuleID As String)
 
         Try
-            Business.CYVETOSound.playSound(Business.CYVETOGeneral.SoundType.Click)
+            Business.CYVETOSound.playSound(Business.CYVETOGeneral.SoundType.OKNextButtonClicked)
             Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             ' Creates the collection on demand so the lookup below has something to read.
             If Business.CYVETOGeneral.RuleCollection Is Nothing Then Business.CYVETOGeneral.RuleCollection = New Business.Rules.SQLAuditorRuleCollection
@@ -236,7 +235,7 @@ Public Class Page05a2RulesResult
         ' Marks that the following wizard or query page was started from this results page.
         Business.CYVETOGeneral.gWizardFromPageRulesResult = True
 
-        Business.CYVETOSound.playSound(Business.CYVETOGeneral.SoundType.Click)
+        Business.CYVETOSound.playSound(Business.CYVETOGeneral.SoundType.OKNextButtonClicked)
         Dim rule As SQLAuditorRuleBase = Business.clsLocalDataHandling.GetRuleByName(strRuleID)
         Dim startTime As Date
 
@@ -276,7 +275,7 @@ Public Class Page05a2RulesResult
     End Sub
 
     Private Sub btnReportAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReportAll.Click
-        Business.CYVETOSound.playSound(Business.CYVETOGeneral.SoundType.Click)
+        Business.CYVETOSound.playSound(Business.CYVETOGeneral.SoundType.OKNextButtonClicked)
         If Business.CYVETOGeneral.RuleCollection Is Nothing Then Business.CYVETOGeneral.RuleCollection = New Business.Rules.SQLAuditorRuleCollection
         ' Unlike MakeReport, no RuleID is set on this form.
         Dim form As New ReportForm

@@ -134,10 +134,10 @@ Public Class Page05b1Relationships
             Dim objCascaceUpdate As Rules.PropertyChangeType
             Dim objCascaceDelete As Rules.PropertyChangeType
 
-            If Me.chkExcludeFromReplication.Checked Then objExcludeNotForReplicationOnRelationships = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.Enable Else objExcludeNotForReplicationOnRelationships = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.Disable
-            If Me.chkEnforceRelationship.Checked Then objEnforceRelationship = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.Enable Else objEnforceRelationship = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.Disable
-            If Me.chkCascadeUpdate.Checked Then objCascaceUpdate = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.Enable Else objCascaceUpdate = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.Disable
-            If Me.chkCascadeDelete.Checked Then objCascaceDelete = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.Enable Else objCascaceDelete = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.Disable
+            If Me.chkExcludeFromReplication.Checked Then objExcludeNotForReplicationOnRelationships = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.SetTrue Else objExcludeNotForReplicationOnRelationships = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.SetFalse
+            If Me.chkEnforceRelationship.Checked Then objEnforceRelationship = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.SetTrue Else objEnforceRelationship = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.SetFalse
+            If Me.chkCascadeUpdate.Checked Then objCascaceUpdate = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.SetTrue Else objCascaceUpdate = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.SetFalse
+            If Me.chkCascadeDelete.Checked Then objCascaceDelete = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.SetTrue Else objCascaceDelete = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.SetFalse
 
             ' Each option is passed as Enable or Disable. An unchecked box maps to Disable and
             ' never to a value that leaves the property alone.
@@ -186,7 +186,7 @@ Public Class Page05b1Relationships
             ByVal blnCascadeDelete As Boolean _
         ) As String
 
-        Dim objScript As New SQLScript
+        Dim objScript As New CYVETO.SQLAuditor.Common.SQLScript
         Dim drvForeignKeyField As DataRowView
 
         ' The wait cursor stays until the script is finished and is reset just before returning.
@@ -276,15 +276,15 @@ Public Class Page05b1Relationships
                     objPKColumn.ObjectName = strPKTable
                     objRelation.ColumnsReferenced.Add(objPKColumn)
 
-                    objScript.AppendComment("Table: [" & strFKTable & "], Foreign Key: [" & strFKName & "]", False)
+                    objScript.AppendComment("Table: [" & strFKTable & "], Foreign Key: [" & strFKName & "]")
                     objScript.AppendPrintStatement("Creating Foreign Key: " & strFKName)
 
                     ' Existing rows are validated against the new constraint only when the box is
                     ' checked.
                     If blnCheckExistingData Then
-                        objScript.Append(objRelation.Script(Business.Schema.SQLScriptType.Add, Business.Schema.SQLSchemaRelationCheckType.UseExistingData))
+                        objScript.Append(objRelation.Script(Business.Schema.SQLScriptType.Create, Business.Schema.SQLSchemaRelationCheckType.CheckDataIntegrityOnCreate))
                     Else
-                        objScript.Append(objRelation.Script(Business.Schema.SQLScriptType.Add, Business.Schema.SQLSchemaRelationCheckType.NoCheckExistingData))
+                        objScript.Append(objRelation.Script(Business.Schema.SQLScriptType.Create, Business.Schema.SQLSchemaRelationCheckType.IgnoreDataIntegrityOnCreate))
                     End If
 
                 End If

@@ -90,7 +90,7 @@ Public Class Page05c1PrimaryKey
                 lblSelectTable.Visible = False
                 lvwTableList.Visible = False
                 StatusControl1.Visible = True
-                StatusControl1.StatusMessage = String.Format("Congratulations! Each table already has a {0}.", m_IndexStrategy.Title)
+                StatusControl1.StatusMessage = String.Format("Congratulations! Each table already has a {0}.", m_IndexStrategy.Title(0))
 
             End If
             Me.NextButtonState.Enabled = (dv.Count > 0)
@@ -164,7 +164,7 @@ Public Class Page05c1PrimaryKey
 
         LoadTableList()
 
-        txtNote.Text = m_IndexStrategy.Note
+        txtNote.Text = m_IndexStrategy.Note(0)
         radTablesMissingOnly.Text = m_IndexStrategy.ShowTablesMissingText
         ' Checking the radio raises CheckedChanged, which reloads the list with the filter
         ' applied.
@@ -194,7 +194,7 @@ Public Class Page05c1PrimaryKey
             ' Blocks a table that already has the key, matching the rule that disables Next.
             If lvwTableList.SelectedItems.Item(0).SubItems.Item(1).Text = "Yes" Then
                 SqlAuditorMessageBox.ShowStop(String.Format("Table [{0}] already has a {1}.", _
-                                          lvwTableList.SelectedItems.Item(0).Text, m_IndexStrategy.Title))
+                                          lvwTableList.SelectedItems.Item(0).Text, m_IndexStrategy.Title(0)))
                 Return False
             End If
 
@@ -207,7 +207,7 @@ Public Class Page05c1PrimaryKey
             m_IndexStrategy.CurrentTableName = lvwTableList.SelectedItems(0).Text
 
             ' The strategy title decides which column page receives the strategy and table name.
-            If m_IndexStrategy.Title = "Primary Key" Then
+            If m_IndexStrategy.Title(0) = "Primary Key" Then
                 Startup.Page05c2PrimaryKeyColumn.m_IndexStrategy = m_IndexStrategy
                 Startup.Page05c2PrimaryKeyColumn.m_strTableName = lvwTableList.SelectedItems(0).Text
             Else
@@ -277,7 +277,7 @@ Public Class Page05c1PrimaryKey
 
 		' Then do Next_Action
 		If Next_Action() Then
-			If Me.m_IndexStrategy.Title = "Primary Key" Then
+			If Me.m_IndexStrategy.Title(0) = "Primary Key" Then
 				If Startup.Page05c2PrimaryKeyColumn.SetNextPage(e) Then
 				End If
 			Else

@@ -57,7 +57,7 @@ Public Class Page05d2ClusteredIndexColumn
     End Function
 
     Protected Overrides Sub OnNextClicked(ByVal e As FuelAdvance.Components.Windows.Wizards.WizardButtonClickedEventArgs)
-        CYVETOSound.playSound(CYVETO.SQLAuditor.Business.CYVETOGeneral.SoundType.Navigate)
+        CYVETOSound.playSound(CYVETO.SQLAuditor.Business.CYVETOGeneral.SoundType.OKNextButtonClicked)
         Dim dtmStartTime As DateTime = DateTime.Now
 
         If Next_Action() Then

@@ -174,7 +174,7 @@ Public Class PageQueryAnalyzer
 
         ' Missing keys come back as empty strings, so an absent server or catalog is still
         ' passed as "".
-        Dim cnnString2 As SqlAuditor.Common.ConnectionString = New ConnectionString(WorkingDatabaseSettings.CnnString)
+        Dim cnnString2 As CYVETO.Framework.Data.ConnectionString = New CYVETO.Framework.Data.ConnectionString(WorkingDatabaseSettings.CnnString)
         isNT = cnnString2.PropertyValue("Integrated Security", String.Empty)
         UserName = cnnString2.PropertyValue("User ID", String.Empty)
         Password = cnnString2.PropertyValue("Password", String.Empty)

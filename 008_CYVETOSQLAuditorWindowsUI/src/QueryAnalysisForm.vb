@@ -121,7 +121,7 @@ Friend Class QueryAnalysisForm
 		Dim sArgs_ As New System.Text.StringBuilder
 		Dim sPath As String = System.Environment.GetEnvironmentVariable("TEMP")
 
-		Dim cnnString As New Common.ConnectionString(CYVETO.SQLAuditor.Business.WorkingDatabaseSettings.CnnString)
+		Dim cnnString As New CYVETO.Framework.Data.ConnectionString(CYVETO.SQLAuditor.Business.WorkingDatabaseSettings.CnnString)
 		Dim integrated As String = cnnString.PropertyValue("Integrated Security", String.Empty)
 		Dim user As String = cnnString.PropertyValue("User ID", String.Empty)
 		Dim pwd As String = cnnString.PropertyValue("Password", String.Empty)
@@ -193,7 +193,7 @@ Friend Class QueryAnalysisForm
 		Dim sArgs_ As New System.Text.StringBuilder
 		Dim sPath As String = System.Environment.GetEnvironmentVariable("TEMP")
 
-		Dim cnnString As New Common.ConnectionString(CYVETO.SQLAuditor.Business.WorkingDatabaseSettings.CnnString)
+		Dim cnnString As New CYVETO.Framework.Data.ConnectionString(CYVETO.SQLAuditor.Business.WorkingDatabaseSettings.CnnString)
 		Dim integrated As String = cnnString.PropertyValue("Integrated Security", String.Empty)
 		Dim user As String = cnnString.PropertyValue("User ID", String.Empty)
 		Dim pwd As String = cnnString.PropertyValue("Password", String.Empty)

@@ -183,9 +183,9 @@ Public Class RefreshSchemaProcess
                 ' The cancel sound plays only when cancelled and no rule timed out. Otherwise the
                 ' success sound plays, including for a cancel with timed-out rules.
                 If ForceCancel() And CYVETOGeneral.RuleCollection.ProcessingTimeoutRulesNumber = 0 Then
-                    CYVETOSound.playSound(CYVETOGeneral.SoundType.CancelSound)
+                    CYVETOSound.playSound(CYVETOGeneral.SoundType.CancelButtonClicked)
                 Else
-                    CYVETOSound.playSound(CYVETOGeneral.SoundType.SucceedSound)
+                    CYVETOSound.playSound(CYVETOGeneral.SoundType.LongProcessFinished)
                 End If
             End If
             ' Returns True after a cancel too. Callers tell the cases apart with ForceCancel and

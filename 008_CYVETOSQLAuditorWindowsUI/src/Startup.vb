@@ -87,7 +87,7 @@ Module Startup
                 StartupForm.SetTimeTakenCaption(DateTime.Now.Subtract(startTime))
 
                 ' Play the opening sound
-                CYVETOSound.playSound(CYVETOGeneral.SoundType.OpeningWindow)
+                CYVETOSound.playSound(CYVETOGeneral.SoundType.ApplicationOpen)
 
                 Application.Run(StartupForm)
 

@@ -33,7 +33,7 @@ Public Class WelcomePage
     ''' The version label is hidden before the wizard moves on to Page02DataSource.
     ''' </summary>
     Protected Overrides Sub OnNextClicked(ByVal e As FuelAdvance.Components.Windows.Wizards.WizardButtonClickedEventArgs)
-        CYVETOSound.playSound(CYVETOGeneral.SoundType.Default_Beep)
+        CYVETOSound.playSound(CYVETOGeneral.SoundType.OKNextButtonClicked)
 
         'disable version information panel
         Startup.StartupForm.SetVersionLabelVisible(False)

@@ -254,6 +254,7 @@ namespace System.Data.OleDb
         }
 
         public OleDbParameter AddWithValue(string parameterName, object value) { return Add(new OleDbParameter(parameterName, value)); }
+        public OleDbParameter Add(string parameterName, object value) { return AddWithValue(parameterName, value); }
 
         public override int Add(object value)
         {

@@ -1,0 +1,118 @@
+Imports NUnit.Framework
+Imports CYVETO.Framework.Data
+Imports CYVETO.SQLAuditor.Business
+Imports CYVETO.SQLAuditor.Business.DataAnalysis
+Imports CYVETO.SQLAuditor.Business.Rules
+Imports CYVETO.SQLAuditor.Business.Schema
+Imports CYVETO.SQLAuditor.Common
+
+''' <summary>
+''' A rules run's rule usage is queued in a copy of the local data file while offline, sent to the
+''' web-service stand-in on this machine once online, and read back as the rule analysis.
+''' </summary>
+<TestFixture()> _
+Public Class DataAnalysisTests
+
+    Private Class OfflineDataAnalysisManager
+        Inherits DataAnalysisManager
+
+        Public Sub New()
+            MyBase.New("server", "database")
+        End Sub
+
+        Protected Overrides Function IsConnectedToInternet() As Boolean
+            Return False
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' Runs in an application domain whose settings point the rule-usage service at the stand-in.
+    ''' Returns the queued rows, whether the first holds the rule, the rows left after going online,
+    ''' and the rule's SelectedTimes in the analysis.
+    ''' </summary>
+    Public Class Runner
+        Inherits MarshalByRefObject
+
+        Private Shared Function QueueRows() As RuleUsageQueueDataSet.RuleUsageQueueDataTable
+            Dim queue As New RuleUsageQueueDataSet.RuleUsageQueueDataTable
+            DataManager.FillTable(queue, queue.TableName)
+            Return queue
+        End Function
+
+        Public Function Run(ByVal dataFile As String) As Integer()
+            CYVETOGeneral.gstrCnnStrAccessAuditorData = ConnectionStringMaker.GetOleDbAccessConnectionString(dataFile)
+            Configuration.CnnStringForNorreTorData2002 = CYVETOGeneral.gstrCnnStrAccessAuditorData
+            CYVETOGeneral.SQLServerCurr = New SQLSchemaServer(CYVETOGeneral.gstrCnnStrAccessAuditorData)
+            CYVETOGeneral.RuleCollection = New SQLAuditorRuleCollection
+            Dim rule As SQLAuditorRuleBase = CYVETOGeneral.RuleCollection.GetRule("RuleObjectNameHasSpace")
+            For Each one As SQLAuditorRuleBase In CYVETOGeneral.RuleCollection
+                one.Selected = one Is rule
+            Next
+            Dim engine As New RulesEngine
+            engine.ProcessRules(True)
+
+            Dim offline As New OfflineDataAnalysisManager
+            offline.LogRuleUsageDataAsync(CYVETOGeneral.RuleCollection.RuleTable)
+            Dim queue As RuleUsageQueueDataSet.RuleUsageQueueDataTable = QueueRows()
+            Dim queued As Integer = queue.Rows.Count
+            Dim queuedRule As Integer = CInt(IIf(queued > 0 AndAlso queue(0).RuleIntID = rule.RuleIntID, 1, 0))
+
+            ' Going online sends the queue first; the analysis is read once the queue is gone.
+            Dim manager As New DataAnalysisManager("server", "database")
+            Dim retrieved As New Threading.AutoResetEvent(False)
+            AddHandler manager.RetrievedRuleUsageDataSetCompleted, Sub(sender, e) retrieved.Set()
+            manager.RetrieveRuleUsageDataTable(True)
+            retrieved.WaitOne(20000)
+            For i As Integer = 1 To 40
+                If QueueRows().Rows.Count = 0 Then Exit For
+                Threading.Thread.Sleep(500)
+            Next
+            Dim left As Integer = QueueRows().Rows.Count
+            manager.RetrieveRuleUsageDataTable(True)
+            retrieved.WaitOne(20000)
+            Dim selectedTimes As Integer = -1
+            If manager.RuleAnalysisTable IsNot Nothing Then
+                For Each row As DataRow In manager.RuleAnalysisTable.Select("SQLAuditorRuleID = " & rule.RuleIntID)
+                    selectedTimes = CInt(row("SelectedTimes"))
+                Next
+            End If
+            Return New Integer() {queued, queuedRule, left, selectedTimes}
+        End Function
+    End Class
+
+    <Test()> _
+    Public Sub RulesRun_QueuesRuleUsageOffline_SendsItOnline_AndReadsAnalysis()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim store As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xml")
+        Dim server As New Threading.Thread(Sub() Global.WebServices.Program.Main(New String() {port.ToString(), store}))
+        server.IsBackground = True
+        server.Start()
+
+        Dim dataFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".mdb")
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "NorreTorData2002.mdb"), dataFile)
+        Dim config As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".config")
+        IO.File.WriteAllText(config, "<configuration><appSettings><add key=""CYVETO.RuleUsageLogging.WebService"" value=""http://127.0.0.1:" & _
+            port & "/SQLAuditorDataAnalysisService.asmx"" /></appSettings></configuration>")
+        Dim setup As New AppDomainSetup
+        setup.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory
+        setup.ConfigurationFile = config
+        Dim domain As AppDomain = AppDomain.CreateDomain("DataAnalysis", Nothing, setup)
+        Try
+            Dim runner As Runner = CType(domain.CreateInstanceAndUnwrap(GetType(Runner).Assembly.FullName, GetType(Runner).FullName), Runner)
+            Dim result() As Integer = runner.Run(dataFile)
+            Assert.AreEqual(1, result(0), "rows queued offline")
+            Assert.AreEqual(1, result(1), "the queued row holds the rule run")
+            Assert.AreEqual(0, result(2), "rows left after sending")
+            Assert.AreEqual(1, result(3), "SelectedTimes in the analysis")
+        Finally
+            AppDomain.Unload(domain)
+            IO.File.Delete(config)
+            IO.File.Delete(dataFile)
+            IO.File.Delete(store)
+        End Try
+    End Sub
+
+End Class
