@@ -112,7 +112,10 @@ Friend Class ctl00Intro
 
     End Sub
 
+    ' A leave while the pointer is still over the panel is skipped: under Mono a border change re-creates the
+    ' panel's window, which raises MouseLeave and MouseEnter again and would toggle the hover look for ever.
     Private Sub pnlRegister_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles pnlRegister.MouseLeave
+        If pnlRegister.RectangleToScreen(pnlRegister.ClientRectangle).Contains(Control.MousePosition) Then Exit Sub
         pnlRegister.BackColor = System.Drawing.Color.Transparent
         pnlRegister.BorderStyle = BorderStyle.None
         MakeLabelRegular(lblRegister2)
@@ -134,6 +137,7 @@ Friend Class ctl00Intro
     End Sub
 
     Private Sub pnlEval_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles pnlEval.MouseLeave
+        If pnlEval.RectangleToScreen(pnlEval.ClientRectangle).Contains(Control.MousePosition) Then Exit Sub
         pnlEval.BackColor = System.Drawing.Color.Transparent
         pnlEval.BorderStyle = BorderStyle.None
         MakeLabelRegular(lblEval2)
@@ -154,6 +158,7 @@ Friend Class ctl00Intro
     End Sub
 
     Private Sub pnlQuit_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles pnlQuit.MouseLeave
+        If pnlQuit.RectangleToScreen(pnlQuit.ClientRectangle).Contains(Control.MousePosition) Then Exit Sub
         pnlQuit.BackColor = System.Drawing.Color.Transparent
         pnlQuit.BorderStyle = BorderStyle.None
         MakeLabelRegular(lblQuit2)
@@ -175,7 +180,7 @@ Friend Class ctl00Intro
         pnlRegister_Enter(Nothing, EventArgs.Empty)
     End Sub
 
-    Private Sub ctlRegister_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblRegister2.MouseEnter, picRegister1.MouseEnter, lblRegister3.MouseEnter
+    Private Sub ctlRegister_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblRegister2.MouseLeave, picRegister1.MouseLeave, lblRegister3.MouseLeave
         pnlRegister_Leave(Nothing, EventArgs.Empty)
     End Sub
 
@@ -187,7 +192,7 @@ Friend Class ctl00Intro
         pnlEval_Enter(Nothing, EventArgs.Empty)
     End Sub
 
-    Private Sub ctlEval_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblEval2.MouseEnter, picEval1.MouseEnter, lblEval3.MouseEnter
+    Private Sub ctlEval_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblEval2.MouseLeave, picEval1.MouseLeave, lblEval3.MouseLeave
         pnlEval_Leave(Nothing, EventArgs.Empty)
     End Sub
 
@@ -199,7 +204,7 @@ Friend Class ctl00Intro
         pnlQuit_Enter(Nothing, EventArgs.Empty)
     End Sub
 
-    Private Sub ctlQuit_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblQuit2.MouseEnter, picQuit1.MouseEnter, lblQuit3.MouseEnter
+    Private Sub ctlQuit_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblQuit2.MouseLeave, picQuit1.MouseLeave, lblQuit3.MouseLeave
         pnlQuit_Leave(Nothing, EventArgs.Empty)
     End Sub
 End Class

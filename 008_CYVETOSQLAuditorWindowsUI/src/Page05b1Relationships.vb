@@ -118,6 +118,7 @@ Public Class Page05b1Relationships
             Me.chkEnforceRelationship.Checked = False
             Me.chkEnforceRelationship.Enabled = False
         End If
+        Return True
 
     End Function
 

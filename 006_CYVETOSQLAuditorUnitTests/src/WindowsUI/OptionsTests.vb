@@ -1,0 +1,89 @@
+Imports NUnit.Framework
+Imports CYVETO.SQLAuditor.Common
+
+Namespace WindowsUITests
+
+''' <summary>
+''' The Options form's saved settings, and the login and web registration that voting and the
+''' registration wizard make against the licence server's stand-in.
+''' </summary>
+<TestFixture()> _
+Public Class OptionsTests
+
+    Public Class Runner
+        Inherits MarshalByRefObject
+
+        Public Function ReadCollation() As String
+            Return Configuration.DatabaseCollation
+        End Function
+
+        ''' <summary>The login of the vote's LoginForm, then the wizard's web registration.</summary>
+        Public Function LoginThenRegister() As String
+            CYVETO.SQLAuditor.Common.Registration.LoginAsync("user@example.com", "secret")
+            While CYVETO.SQLAuditor.Common.Registration.LastLoginResult = CYVETO.Framework.Registration.LoginResult.Processing
+                Threading.Thread.Sleep(100)
+            End While
+            Dim result As String = CYVETO.SQLAuditor.Common.Registration.LastLoginResult.ToString()
+            Dim component As New CYVETO.Framework.Registration.Registration(CYVETO.Framework.Registration.enumRegisterType.AdHoc, 20, _
+                "CYVETO SQL Auditor", New Version(1, 0), String.Empty, String.Empty, String.Empty)
+            Try
+                result &= "," & component.UserRegisterInfo().ToString()
+            Catch ex As Exception
+                result &= "," & ex.Message
+            End Try
+            Return result
+        End Function
+    End Class
+
+    Private Shared Function NewDomain() As AppDomain
+        Dim setup As New AppDomainSetup
+        setup.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory
+        Return AppDomain.CreateDomain("Restart", Nothing, setup)
+    End Function
+
+    Private Shared Function NewRunner(ByVal domain As AppDomain) As Runner
+        Return CType(domain.CreateInstanceAndUnwrap(GetType(Runner).Assembly.FullName, GetType(Runner).FullName), Runner)
+    End Function
+
+    <Test()> _
+    Public Sub OptionSavedIsThereAfterRestart()
+        Dim before As String = Configuration.DatabaseCollation
+        ' What the Options form's OK does for its "non-USA English" default.
+        Configuration.DatabaseCollation = Configuration.DatabaseCollationNonUSADefaultValue
+        Dim domain As AppDomain = NewDomain()
+        Try
+            Assert.AreEqual(Configuration.DatabaseCollationNonUSADefaultValue, NewRunner(domain).ReadCollation())
+        Finally
+            AppDomain.Unload(domain)
+            Configuration.DatabaseCollation = before
+        End Try
+    End Sub
+
+    <Test()> _
+    Public Sub LoginAndWebRegistrationAreRefusedByTheLicenceServer()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim store As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xml")
+        Dim server As New Threading.Thread(Sub() Global.WebServices.Program.Main(New String() {port.ToString(), store}))
+        server.IsBackground = True
+        server.Start()
+        ' The address that the settings' CYVETO.Registration.WebService names, here a free port.
+        Dim service As CYVETO.Framework.Registration.CYVETOWebService.Registration = CYVETO.Framework.Registration.WebServiceHelper.GetRegistrationService()
+        Dim url As String = service.Url
+        service.Url = "http://127.0.0.1:" & port & "/RegistrationWebService/Registration_v2.asmx"
+        Try
+            Dim result() As String = New Runner().LoginThenRegister().Split(","c)
+            ' LoginForm then shows "Can't connect to CYVETO servers..." and no contact is kept.
+            Assert.AreEqual(CYVETO.Framework.Registration.LoginResult.ConnectionFailed.ToString(), result(0))
+            StringAssert.Contains("refuses", result(1))
+        Finally
+            service.Url = url
+            IO.File.Delete(store)
+        End Try
+    End Sub
+
+End Class
+
+End Namespace
