@@ -85,8 +85,7 @@ Public Class Page05a2RulesResult
         dv.Sort = Me.SortOrderColumnName
         SetStateCaption(rulesResults)
         Dim scriptsCount As Integer = 0
-        ' This count reads the rows the grid holds before CreateResultDataGridView rebinds it
-        ' further down.
+        CreateResultDataGridView(dv)
         For indexOfDGV As Integer = 0 To dgvResult.Rows.Count - 1
             ' Cells are indexed by column Index, not DisplayIndex; reading them through
             ' DisplayIndex holds only while the columns keep their designer order.
@@ -100,7 +99,6 @@ Public Class Page05a2RulesResult
             End If
         Next
         Startup.StartupForm.SetProcessAllRuleMenuEnabled(scriptsCount > 0)
-        CreateResultDataGridView(dv)
         ' Next stays disabled here; the page offers actions on the results instead of a further
         ' step.
         Me.NextButtonState.Enabled = False

@@ -1,0 +1,88 @@
+Imports NUnit.Framework
+Imports CYVETO.Framework.Data
+Imports CYVETO.SQLAuditor.Business
+Imports CYVETO.SQLAuditor.Business.Rules
+Imports CYVETO.SQLAuditor.Business.Schema
+Imports CYVETO.SQLAuditor.Common
+Imports CYVETO.SQLAuditor.WindowsUI
+
+Namespace WindowsUITests
+
+''' <summary>
+''' The rules page's run, the results page's report and Process All's script, as the pages call
+''' them in "No database" mode, over a copy of the local data file.
+''' </summary>
+<TestFixture()> _
+Public Class RulesResultsTests
+
+    Private dataFile As String
+
+    <SetUp()> _
+    Public Sub UseCopyOfDataFile()
+        dataFile = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".mdb")
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "NorreTorData2002.mdb"), dataFile)
+        CYVETOGeneral.gstrCnnStrAccessAuditorData = ConnectionStringMaker.GetOleDbAccessConnectionString(dataFile)
+        Configuration.CnnStringForNorreTorData2002 = CYVETOGeneral.gstrCnnStrAccessAuditorData
+        Configuration.IsNoDatabaseSelected = True
+        CYVETOGeneral.SQLServerCurr = New SQLSchemaServer(CYVETOGeneral.gstrCnnStrAccessAuditorData)
+        CYVETOGeneral.RuleCollection = New SQLAuditorRuleCollection
+        For Each r As SQLAuditorRuleBase In CYVETOGeneral.RuleCollection
+            r.Selected = (r.RuleID = "RuleObjectNameHasSpace" OrElse r.RuleID = "RuleTableMissingPrimaryKey")
+        Next
+    End Sub
+
+    <TearDown()> _
+    Public Sub DeleteCopy()
+        CYVETOGeneral.RuleCollection = Nothing
+        IO.File.Delete(dataFile)
+    End Sub
+
+    Private Shared Function Rule(ByVal ruleID As String) As SQLAuditorRuleBase
+        Return CYVETOGeneral.RuleCollection.GetRule(ruleID)
+    End Function
+
+    <Test()> _
+    Public Sub RulesPageRunRecordsSelectedRulesUnderTheProgressForm()
+        Assert.AreEqual(DialogResult.Yes, RefreshSchemaProcess.RefreshSchemaAndProcessRuleForUnitTest(False, True))
+
+        Assert.AreEqual(2, Rule("RuleObjectNameHasSpace").RuleReportGeneratedResult.RecordsAffected)
+        Assert.AreEqual(1, Rule("RuleTableMissingPrimaryKey").RuleReportGeneratedResult.RecordsAffected)
+        Assert.AreEqual(3, CInt(clsLocalDataHandling.GetScalarFromAccessDB("SELECT COUNT(*) FROM tblReport", CommandType.Text)))
+        Assert.AreEqual(2, CYVETOGeneral.RuleCollection.RuleTableForDisplay.Select("Problems > 0").Length)
+    End Sub
+
+    ''' <summary>The data set that the report form hands to the report: one rule's rows, or all of them.</summary>
+    <Test()> _
+    Public Sub ReportFormReportsTheRuleRowsAndReportAllEveryRow()
+        Assert.IsTrue(New RulesEngine().ProcessRules(True))
+        Dim getReport As Reflection.MethodInfo = GetType(ReportForm).GetMethod("GetReport", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+        Using form As New ReportForm
+            Dim one As DataTable = CType(getReport.Invoke(form, New Object() {"RuleTableMissingPrimaryKey"}), DataSet).Tables(0)
+            Dim all As DataTable = CType(getReport.Invoke(form, New Object() {String.Empty}), DataSet).Tables(0)
+
+            Assert.AreEqual(1, one.Rows.Count)
+            Assert.AreEqual("Order Details", one.Rows(0)("Name"))
+            Assert.AreEqual("You are running on no Database mode.", one.Rows(0)(EConfigurationFields.ServerAndDatabaseName.ToString()))
+            Assert.AreEqual(3, all.Rows.Count)
+        End Using
+    End Sub
+
+    <Test()> _
+    Public Sub ProcessAllJoinsTheScriptOfEachRuleWithProblems()
+        Assert.IsTrue(New RulesEngine().ProcessRules(True))
+        Dim spaces As SQLAuditorRuleBase = Rule("RuleObjectNameHasSpace")
+        spaces.Status = ERuleStatus.RedCross
+        Dim isCancelled As Boolean = True
+
+        Dim script As String = GenerateScriptProgressWorker.Start(New ArrayList(New Object() {spaces}), isCancelled)
+
+        Assert.IsFalse(isCancelled)
+        StringAssert.StartsWith("Print 'Begin of rule " & spaces.RuleIntID.ToString.PadLeft(2, "0"c), script)
+        StringAssert.Contains("[Customer List]", script)
+        StringAssert.Contains("[Order Details]", script)
+    End Sub
+
+End Class
+
+End Namespace
