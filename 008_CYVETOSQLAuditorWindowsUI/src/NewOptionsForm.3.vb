@@ -144,9 +144,9 @@ Partial Public Class NewOptionsForm
 
         strFormat = "{0} day{1} {2}"
         If IsNumeric(Configuration.DateFrom) = True Then
-            ' For example, 5 gives "5 days in the future" and 1 gives "1 day in the future". The
+            ' For example, 5 gives "5 days in the future" and -1 gives "1 day in the past". The
             ' plural "s" is added only above 1, and 0 counts as future.
-            strFrom = String.Format(strFormat, Configuration.DateFrom, IIf(IntegerHelper.Parse(Configuration.DateFrom.ToString, 0) > 1, "s", String.Empty), IIf(IntegerHelper.Parse(Configuration.DateFrom.ToString, 0) >= 0, future, past))
+            strFrom = String.Format(strFormat, Math.Abs(IntegerHelper.Parse(Configuration.DateFrom.ToString, 0)), IIf(Math.Abs(IntegerHelper.Parse(Configuration.DateFrom.ToString, 0)) > 1, "s", String.Empty), IIf(IntegerHelper.Parse(Configuration.DateFrom.ToString, 0) >= 0, future, past))
         Else
             ' Text that is not numeric is read as a date and shown in short date format. Empty or
             ' unparsable text falls back to the default value.
@@ -164,7 +164,7 @@ Partial Public Class NewOptionsForm
         End If
 
         If IsNumeric(Configuration.DateTo) = True Then
-            strTo = String.Format(strFormat, Configuration.DateTo, IIf(IntegerHelper.Parse(Configuration.DateTo.ToString, 0) > 1, "s", String.Empty), IIf(IntegerHelper.Parse(Configuration.DateTo.ToString, 0) >= 0, future, past))
+            strTo = String.Format(strFormat, Math.Abs(IntegerHelper.Parse(Configuration.DateTo.ToString, 0)), IIf(Math.Abs(IntegerHelper.Parse(Configuration.DateTo.ToString, 0)) > 1, "s", String.Empty), IIf(IntegerHelper.Parse(Configuration.DateTo.ToString, 0) >= 0, future, past))
         Else
             Try
                 If Configuration.DateTo = "" Then

@@ -83,6 +83,8 @@ namespace FuelAdvance.Components.Windows.Wizards
 				if (value == null)
 					return;
 				value.Dock = DockStyle.Fill;
+				// The page knows its host before Controls.Add raises its Load.
+				value.activeHost = this;
 				Controls.Add(value);
 				value.BringToFront();
 				value.Visible = true;

@@ -14,7 +14,7 @@ namespace FuelAdvance.Components.Windows.Wizards
 		private readonly WizardButtonState backButtonState = new WizardButtonState("< &Back");
 		private readonly WizardButtonState nextButtonState = new WizardButtonState("&Next >");
 		private readonly WizardButtonState cancelButtonState = new WizardButtonState("Cancel");
-		private WizardHostControl activeHost;
+		internal WizardHostControl activeHost;
 
 		public event EventHandler PageEntered;
 		public event CancelEventHandler PageLeaving;
