@@ -6,6 +6,8 @@ Imports System.Management
 Friend Class InternetHelper
     Public Shared Function IsConnected() As Boolean
         Dim ip As String = "216.239.33.101" 'Google.com
+        ' The program's settings may name the address to look up instead.
+        If Not System.Configuration.ConfigurationSettings.AppSettings("CYVETO.Registration.InternetCheckAddress") Is Nothing Then ip = System.Configuration.ConfigurationSettings.AppSettings("CYVETO.Registration.InternetCheckAddress")
         Try
             ' Any failure of the reverse lookup counts as offline; the returned entry is not used.
             Dim host As IPHostEntry = Dns.GetHostByAddress(ip)
