@@ -28,8 +28,8 @@ Public Class Registration
     End Property
 
     ''' <summary>
-    ''' Runs the component's check (its wizard opens when the product is not registered, and a
-    ''' trial uses up one run) and returns the status that check leaves.
+    ''' Runs the component's check (its wizard opens when the product is not registered, and each
+    ''' run of the trial uses one of its uses) and returns the status that check leaves.
     ''' </summary>
     Public Shared Function CheckRegistration() As RegistrationStatus
         Component.IsRegistered()

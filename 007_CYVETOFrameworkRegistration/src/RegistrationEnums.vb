@@ -20,7 +20,8 @@ End Enum
 Public Enum enumRegisterType
     Days
     Uses
-    AdHoc
+    ' The callers pass AdHoc with a number of trial uses, so it is a Uses trial: each run uses one.
+    AdHoc = Uses
 End Enum
 
 Public Enum LoginResult
