@@ -2,9 +2,9 @@
 // (MSDASC) edits, holding its connection string, timeout and mode, and the event types a handler names.
 namespace ADODB
 {
-	public enum ConnectModeEnum { adModeUnknown = 0, adModeRead = 1, adModeWrite = 2, adModeReadWrite = 3 }
+	public enum ConnectModeEnum { adModeReadWrite = 3 }
 
-	public enum EventStatusEnum { adStatusOK = 1, adStatusErrorsOccurred = 2, adStatusCantDeny = 3, adStatusCancel = 4, adStatusUnwantedEvent = 5 }
+	public enum EventStatusEnum { }
 
 	public class Connection
 	{
@@ -19,7 +19,6 @@ namespace ADODB
 
 	public class Error
 	{
-		public string Description { get; set; }
 	}
 
 	public interface ConnectionEvents

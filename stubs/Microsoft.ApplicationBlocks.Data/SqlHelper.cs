@@ -78,17 +78,17 @@ namespace Microsoft.ApplicationBlocks.Data
 			}
 		}
 
-		// The SQL Server instances that answer on the network, as "server" or "server\instance". SqlClient's
-		// enumerator is not implemented under Mono, so this asks the SQL Server Browser service itself:
-		// a broadcast of the resolution protocol's request to UDP port 1434, reading replies for two seconds.
+		// The SQL Server instances that answer on this machine, as "server" or "server\instance". SqlClient's
+		// enumerator is not implemented under Mono, so this asks the SQL Server Browser service itself: the
+		// resolution protocol's request to UDP port 1434 of this machine (no broadcast to other machines),
+		// reading replies for two seconds.
 		public static ArrayList ListAvailableSQLServers(bool refresh)
 		{
 			ArrayList servers = new ArrayList();
 			using (UdpClient client = new UdpClient())
 			{
-				client.EnableBroadcast = true;
 				client.Client.ReceiveTimeout = 2000;
-				client.Send(new byte[] { 2 }, 1, new IPEndPoint(IPAddress.Broadcast, 1434));
+				client.Send(new byte[] { 2 }, 1, new IPEndPoint(IPAddress.Loopback, 1434));
 				IPEndPoint sender = null;
 				try
 				{

@@ -1,7 +1,7 @@
 // Stand-in for SQL-DMO's enumerations: the members that part 002 uses.
 namespace SQLDMO
 {
-	public enum SQLDMO_COMP_LEVEL_TYPE { SQLDMOCompLevel_Unknown = 0, SQLDMOCompLevel_60 = 60, SQLDMOCompLevel_65 = 65, SQLDMOCompLevel_70 = 70, SQLDMOCompLevel_80 = 80 }
+	public enum SQLDMO_COMP_LEVEL_TYPE { SQLDMOCompLevel_60 = 60, SQLDMOCompLevel_65 = 65, SQLDMOCompLevel_70 = 70, SQLDMOCompLevel_80 = 80 }
 	public enum SQLDMO_DEPENDENCY_TYPE { SQLDMODep_Parents = 0, SQLDMODep_Children = 0x40000 }
 	public enum SQLDMO_INDEX_TYPE
 	{

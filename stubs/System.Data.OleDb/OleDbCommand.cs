@@ -55,9 +55,7 @@ namespace System.Data.OleDb
 
         public override void Prepare() { }
 
-        public new OleDbParameter CreateParameter() { return new OleDbParameter(); }
-
-        protected override DbParameter CreateDbParameter() { return CreateParameter(); }
+        protected override DbParameter CreateDbParameter() { return new OleDbParameter(); }
 
         public override int ExecuteNonQuery()
         {
@@ -245,13 +243,6 @@ namespace System.Data.OleDb
         }
 
         public OleDbParameter Add(string parameterName, OleDbType oleDbType) { return Add(new OleDbParameter(parameterName, oleDbType)); }
-
-        public OleDbParameter Add(string parameterName, OleDbType oleDbType, int size) { return Add(new OleDbParameter(parameterName, oleDbType, size)); }
-
-        public OleDbParameter Add(string parameterName, OleDbType oleDbType, int size, string sourceColumn)
-        {
-            return Add(new OleDbParameter(parameterName, oleDbType, size, sourceColumn));
-        }
 
         public OleDbParameter AddWithValue(string parameterName, object value) { return Add(new OleDbParameter(parameterName, value)); }
         public OleDbParameter Add(string parameterName, object value) { return AddWithValue(parameterName, value); }

@@ -6,17 +6,7 @@ namespace System.Data.OleDb
     using System.Data.Common;
     using Mono.Data.Sqlite;
 
-    public delegate void OleDbRowUpdatedEventHandler(object sender, OleDbRowUpdatedEventArgs e);
-
     public delegate void OleDbRowUpdatingEventHandler(object sender, OleDbRowUpdatingEventArgs e);
-
-    public sealed class OleDbRowUpdatedEventArgs : RowUpdatedEventArgs
-    {
-        public OleDbRowUpdatedEventArgs(DataRow dataRow, IDbCommand command, StatementType statementType, DataTableMapping tableMapping)
-            : base(dataRow, command, statementType, tableMapping) { }
-
-        public new OleDbCommand Command { get { return (OleDbCommand)base.Command; } }
-    }
 
     public sealed class OleDbRowUpdatingEventArgs : RowUpdatingEventArgs
     {
@@ -44,8 +34,6 @@ namespace System.Data.OleDb
         public OleDbDataAdapter(string selectCommandText, string selectConnectionString)
             : this(selectCommandText, new OleDbConnection(selectConnectionString)) { }
 
-        public event OleDbRowUpdatedEventHandler RowUpdated;
-
         public event OleDbRowUpdatingEventHandler RowUpdating;
 
         public new OleDbCommand SelectCommand { get; set; }
@@ -64,19 +52,9 @@ namespace System.Data.OleDb
 
         IDbCommand IDbDataAdapter.DeleteCommand { get { return DeleteCommand; } set { DeleteCommand = (OleDbCommand)value; } }
 
-        protected override RowUpdatedEventArgs CreateRowUpdatedEvent(DataRow dataRow, IDbCommand command, StatementType statementType, DataTableMapping tableMapping)
-        {
-            return new OleDbRowUpdatedEventArgs(dataRow, command, statementType, tableMapping);
-        }
-
         protected override RowUpdatingEventArgs CreateRowUpdatingEvent(DataRow dataRow, IDbCommand command, StatementType statementType, DataTableMapping tableMapping)
         {
             return new OleDbRowUpdatingEventArgs(dataRow, command, statementType, tableMapping);
-        }
-
-        protected override void OnRowUpdated(RowUpdatedEventArgs value)
-        {
-            if (RowUpdated != null) RowUpdated(this, (OleDbRowUpdatedEventArgs)value);
         }
 
         protected override void OnRowUpdating(RowUpdatingEventArgs value)

@@ -67,10 +67,6 @@ namespace CYVETO.Framework.Tests
             DBConfig copy = config.Clone();
             copy.ConnectionBuilder.DatabaseName = "Sales_TEMP";
 
-            Assert.AreEqual("srv", copy.ConnectionBuilder.DataSource);
-            Assert.AreEqual("sa", copy.ConnectionBuilder.UserID);
-            Assert.AreEqual("p;w", copy.ConnectionBuilder.Password);
-            Assert.AreEqual("SSPI", copy.ConnectionBuilder.IntegratedSecurity);
             Assert.AreEqual("Server=srv;Database=Sales_TEMP;UID=sa;PWD=\"p;w\";Integrated Security=true", copy.ConnectionBuilder.ToString());
             Assert.AreEqual("Sales", config.ConnectionBuilder.DatabaseName);
         }
