@@ -3,6 +3,8 @@
 # in the background, then opens the main window (under xvfb-run -a where there is no display).
 set -euo pipefail
 cd "$(dirname "$0")"
+# The fonts the forms name (Tahoma, Microsoft Sans Serif), from Debian's fonts-wine; see fonts.conf.
+export FONTCONFIG_FILE="$PWD/fonts.conf"
 bin=008_CYVETOSQLAuditorWindowsUI/src/bin/Debug
 [ -f "$bin/CYVETO.SQLAuditor.WindowsUI.exe" ] || dotnet build BackEnd.slnx
 mono stubs/WebServices/bin/Debug/WebServices.exe 8741 "$PWD/WebServicesStore.xml" &

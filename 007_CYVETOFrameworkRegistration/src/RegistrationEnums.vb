@@ -10,11 +10,12 @@ Public Enum RegistrationStatus
     Free
     FreeWithLimitations
     IncorrectlyInstalled
-    RegistrationDBIsCorrupted
     Trial = Trialling
     NotRegistered = Trialling
     TrialExpired = Unregistered
     RegistrationKeyExpired = Unregistered
+    ' 008 stops its start for this name, as it must when the user declines the agreement (Quit).
+    RegistrationDBIsCorrupted = DeniedUserAgreement
 End Enum
 
 Public Enum enumRegisterType
