@@ -14,7 +14,7 @@ Public Enum RegistrationStatus
     NotRegistered = Trialling
     TrialExpired = Unregistered
     RegistrationKeyExpired = Unregistered
-    ' 008 stops its start for this name, as it must when the user declines the agreement (Quit).
+    ' The status of a user who declines the agreement (Quit): the start stops for it.
     RegistrationDBIsCorrupted = DeniedUserAgreement
 End Enum
 
