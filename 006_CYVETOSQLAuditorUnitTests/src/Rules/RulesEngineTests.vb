@@ -97,6 +97,8 @@ Public Class RulesEngineTests
 
     <Test()> _
     Public Sub ScriptGenerateRecreatesEachRelationshipWithCascadeDelete()
+        ' Not the recommended choice, so it is off until the Options form's choice enables it.
+        Rule("RuleRelationMissingOnDeleteCascade").Enabled = True
         Assert.IsTrue(Run("RuleRelationMissingOnDeleteCascade", "RuleRelationUsingOnDeleteCascade"))
         Dim script As String = Rule("RuleRelationMissingOnDeleteCascade").ScriptGenerate()
         Dim body As String = script.Substring(script.IndexOf("*/"))
