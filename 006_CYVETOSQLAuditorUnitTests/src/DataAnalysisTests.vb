@@ -78,6 +78,28 @@ Public Class DataAnalysisTests
             End If
             Return New Integer() {queued, queuedRule, left, selectedTimes}
         End Function
+
+        ''' <summary>
+        ''' Votes agree and then disagree on one rule, as the vote form sends them, and returns the
+        ''' rule's AgreeTimes and DisagreeTimes from the analysis read back.
+        ''' </summary>
+        Public Function ChangeVote(ByVal dataFile As String) As Integer()
+            CYVETOGeneral.gstrCnnStrAccessAuditorData = ConnectionStringMaker.GetOleDbAccessConnectionString(dataFile)
+            Configuration.CnnStringForNorreTorData2002 = CYVETOGeneral.gstrCnnStrAccessAuditorData
+            CYVETOGeneral.RuleCollection = New SQLAuditorRuleCollection
+            Dim rule As SQLAuditorRuleBase = CYVETOGeneral.RuleCollection.GetRule("RuleObjectNameHasSpace")
+            Dim manager As New DataAnalysisManager("server", "database")
+            Dim answered As New Threading.AutoResetEvent(False)
+            AddHandler manager.VoteForSingleRuleCompleted, Sub(sender, e) answered.Set()
+            AddHandler manager.RetrievedRuleUsageDataSetCompleted, Sub(sender, e) answered.Set()
+            manager.VoteForSingleRuleAsync(rule.RuleIntID, ERuleAgreement.Agree, String.Empty)
+            answered.WaitOne(20000)
+            manager.VoteForSingleRuleAsync(rule.RuleIntID, ERuleAgreement.Disagree, String.Empty)
+            answered.WaitOne(20000)
+            manager.RetrieveRuleUsageDataTable(True)
+            answered.WaitOne(20000)
+            Return New Integer() {rule.AgreeTimes, rule.DisagreeTimes}
+        End Function
     End Class
 
     <Test()> _
@@ -107,6 +129,37 @@ Public Class DataAnalysisTests
             Assert.AreEqual(1, result(1), "the queued row holds the rule run")
             Assert.AreEqual(0, result(2), "rows left after sending")
             Assert.AreEqual(1, result(3), "SelectedTimes in the analysis")
+        Finally
+            AppDomain.Unload(domain)
+            IO.File.Delete(config)
+            IO.File.Delete(dataFile)
+            IO.File.Delete(store)
+        End Try
+    End Sub
+
+    <Test()> _
+    Public Sub ChangedVote_ReplacesTheContactsEarlierVoteInTheAnalysis()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim store As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xml")
+        Dim server As New Threading.Thread(Sub() Global.WebServices.Program.Main(New String() {port.ToString(), store}))
+        server.IsBackground = True
+        server.Start()
+
+        Dim dataFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".mdb")
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "NorreTorData2002.mdb"), dataFile)
+        Dim config As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".config")
+        IO.File.WriteAllText(config, "<configuration><appSettings><add key=""CYVETO.RuleUsageLogging.WebService"" value=""http://127.0.0.1:" & _
+            port & "/SQLAuditorDataAnalysisService.asmx"" /></appSettings></configuration>")
+        Dim setup As New AppDomainSetup
+        setup.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory
+        setup.ConfigurationFile = config
+        Dim domain As AppDomain = AppDomain.CreateDomain("Vote", Nothing, setup)
+        Try
+            Dim runner As Runner = CType(domain.CreateInstanceAndUnwrap(GetType(Runner).Assembly.FullName, GetType(Runner).FullName), Runner)
+            Assert.AreEqual(New Integer() {0, 1}, runner.ChangeVote(dataFile), "AgreeTimes and DisagreeTimes after agree, then disagree")
         Finally
             AppDomain.Unload(domain)
             IO.File.Delete(config)

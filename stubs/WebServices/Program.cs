@@ -7,6 +7,7 @@
 // - the payment (billing) service answers unpaid.
 // Usage: WebServices.exe [port [store file]]  (defaults 8741 and WebServicesStore.xml in the working folder)
 using System;
+using System.Collections.Generic;
 using System.Data;
 using System.Globalization;
 using System.IO;
@@ -227,8 +228,14 @@ namespace WebServices
 
 		// Per rule: how often it was selected and implemented in the rule usage sent, the votes for each
 		// opinion (agree 0, disagree 1, too hard 2, ignore 3, don't understand 9), and the contact's own last vote.
+		// A contact's latest vote on a rule replaces its earlier ones.
 		private static DataSet RuleAnalysis(int contactID)
 		{
+			Dictionary<string, string> latestVotes = new Dictionary<string, string>();
+			if (store.Tables["RuleVote"] != null)
+				foreach (DataRow vote in store.Tables["RuleVote"].Rows)
+					latestVotes[vote["RuleID"] + "/" + vote["CYVETOContactID"]] = Convert.ToString(vote["RuleOpinionID"]);
+
 			DataSet analysis = new DataSet("RuleAnalysis_V2_DataSet");
 			analysis.Namespace = "http://tempuri.org/RuleAnalysis_V2_DataSet.xsd";
 			DataTable table = analysis.Tables.Add("viewRuleAnalysis");
@@ -245,12 +252,11 @@ namespace WebServices
 					if (table.Select("RuleID = " + int.Parse(ruleID)).Length > 0) continue;
 					int[] votes = new int[5];
 					int[] opinions = { 0, 1, 2, 3, 9 };
-					for (int i = 0; i < 5; i++) votes[i] = Count("RuleVote", ruleID, "RuleOpinionID", opinions[i].ToString());
-					int ownOpinion = -1;
-					if (store.Tables["RuleVote"] != null)
-						foreach (DataRow vote in store.Tables["RuleVote"].Rows)
-							if (Convert.ToString(vote["RuleID"]) == ruleID && Convert.ToString(vote["CYVETOContactID"]) == contactID.ToString())
-								ownOpinion = int.Parse(Convert.ToString(vote["RuleOpinionID"]));
+					foreach (KeyValuePair<string, string> vote in latestVotes)
+						if (vote.Key.StartsWith(ruleID + "/"))
+							for (int i = 0; i < 5; i++) if (vote.Value == opinions[i].ToString()) votes[i]++;
+					string ownVote;
+					int ownOpinion = latestVotes.TryGetValue(ruleID + "/" + contactID, out ownVote) ? int.Parse(ownVote) : -1;
 					table.Rows.Add(int.Parse(ruleID), Count("RuleUsage", ruleID, "IsSelected", "True"), votes[0] + votes[1] + votes[2] + votes[3] + votes[4],
 						votes[0], votes[1], votes[2], votes[3], votes[4], int.Parse(ruleID), Count("RuleUsage", ruleID, "IsImplemented", "True"), ownOpinion);
 				}
