@@ -13,8 +13,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public qryMenuLevel1DataTable() : base("qryMenuLevel1", "MenuID:Int32,MenuName:String,Category:String,ParentMenuID:Int32,Level:Int32,URL:String,Description:String,ImageListIndex:Int32,LastSelected:Boolean") { }
 
 			public qryMenuLevel1Row this[int index] { get { return (qryMenuLevel1Row)Rows[index]; } }
-			public qryMenuLevel1Row NewqryMenuLevel1Row() { return (qryMenuLevel1Row)NewRow(); }
-			public void AddqryMenuLevel1Row(qryMenuLevel1Row row) { Rows.Add(row); }
 			protected override System.Type GetRowType() { return typeof(qryMenuLevel1Row); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new qryMenuLevel1Row(builder); }
 		}
@@ -27,21 +25,11 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public string MenuName { get { return (string)this["MenuName"]; } set { this["MenuName"] = value; } }
 			public string Category { get { return (string)this["Category"]; } set { this["Category"] = value; } }
 			public int ParentMenuID { get { return (int)this["ParentMenuID"]; } set { this["ParentMenuID"] = value; } }
-			public int Level { get { return (int)this["Level"]; } set { this["Level"] = value; } }
 			public string URL { get { return (string)this["URL"]; } set { this["URL"] = value; } }
 			public string Description { get { return (string)this["Description"]; } set { this["Description"] = value; } }
 			public int ImageListIndex { get { return (int)this["ImageListIndex"]; } set { this["ImageListIndex"] = value; } }
 			public bool LastSelected { get { return (bool)this["LastSelected"]; } set { this["LastSelected"] = value; } }
 
-			public bool IsMenuIDNull() { return IsNull("MenuID"); }
-			public bool IsMenuNameNull() { return IsNull("MenuName"); }
-			public bool IsCategoryNull() { return IsNull("Category"); }
-			public bool IsParentMenuIDNull() { return IsNull("ParentMenuID"); }
-			public bool IsLevelNull() { return IsNull("Level"); }
-			public bool IsURLNull() { return IsNull("URL"); }
-			public bool IsDescriptionNull() { return IsNull("Description"); }
-			public bool IsImageListIndexNull() { return IsNull("ImageListIndex"); }
-			public bool IsLastSelectedNull() { return IsNull("LastSelected"); }
 		}
 	}
 }

@@ -13,8 +13,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public qryScriptRuleObjectNameHasSpaceDataTable() : base("qryScriptRuleObjectNameHasSpace", "ObjectType:String,Name:String,Summary:String,ParentName:String") { }
 
 			public qryScriptRuleObjectNameHasSpaceRow this[int index] { get { return (qryScriptRuleObjectNameHasSpaceRow)Rows[index]; } }
-			public qryScriptRuleObjectNameHasSpaceRow NewqryScriptRuleObjectNameHasSpaceRow() { return (qryScriptRuleObjectNameHasSpaceRow)NewRow(); }
-			public void AddqryScriptRuleObjectNameHasSpaceRow(qryScriptRuleObjectNameHasSpaceRow row) { Rows.Add(row); }
 			protected override System.Type GetRowType() { return typeof(qryScriptRuleObjectNameHasSpaceRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new qryScriptRuleObjectNameHasSpaceRow(builder); }
 		}
@@ -26,12 +24,8 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public string ObjectType { get { return (string)this["ObjectType"]; } set { this["ObjectType"] = value; } }
 			public string Name { get { return (string)this["Name"]; } set { this["Name"] = value; } }
 			public string Summary { get { return (string)this["Summary"]; } set { this["Summary"] = value; } }
-			public string ParentName { get { return (string)this["ParentName"]; } set { this["ParentName"] = value; } }
 
 			public bool IsObjectTypeNull() { return IsNull("ObjectType"); }
-			public bool IsNameNull() { return IsNull("Name"); }
-			public bool IsSummaryNull() { return IsNull("Summary"); }
-			public bool IsParentNameNull() { return IsNull("ParentName"); }
 		}
 	}
 }

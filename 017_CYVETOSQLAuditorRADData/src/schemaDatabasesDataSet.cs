@@ -13,8 +13,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public schemaDatabasesDataTable() : base("schemaDatabases", "DatabaseServer:String,DatabaseName:String,DatabaseCurrent:Boolean,Version:String,Collation:String,TimesProcessed:Int32,SecondsAverage:Int32,LastProcessedDate:DateTime") { }
 
 			public schemaDatabasesRow this[int index] { get { return (schemaDatabasesRow)Rows[index]; } }
-			public schemaDatabasesRow NewschemaDatabasesRow() { return (schemaDatabasesRow)NewRow(); }
-			public void AddschemaDatabasesRow(schemaDatabasesRow row) { Rows.Add(row); }
 			protected override System.Type GetRowType() { return typeof(schemaDatabasesRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new schemaDatabasesRow(builder); }
 		}
@@ -25,21 +23,9 @@ namespace CYVETO.SQLAuditor.RAD.Data
 
 			public string DatabaseServer { get { return (string)this["DatabaseServer"]; } set { this["DatabaseServer"] = value; } }
 			public string DatabaseName { get { return (string)this["DatabaseName"]; } set { this["DatabaseName"] = value; } }
-			public bool DatabaseCurrent { get { return (bool)this["DatabaseCurrent"]; } set { this["DatabaseCurrent"] = value; } }
-			public string Version { get { return (string)this["Version"]; } set { this["Version"] = value; } }
 			public string Collation { get { return (string)this["Collation"]; } set { this["Collation"] = value; } }
-			public int TimesProcessed { get { return (int)this["TimesProcessed"]; } set { this["TimesProcessed"] = value; } }
-			public int SecondsAverage { get { return (int)this["SecondsAverage"]; } set { this["SecondsAverage"] = value; } }
 			public System.DateTime LastProcessedDate { get { return (System.DateTime)this["LastProcessedDate"]; } set { this["LastProcessedDate"] = value; } }
 
-			public bool IsDatabaseServerNull() { return IsNull("DatabaseServer"); }
-			public bool IsDatabaseNameNull() { return IsNull("DatabaseName"); }
-			public bool IsDatabaseCurrentNull() { return IsNull("DatabaseCurrent"); }
-			public bool IsVersionNull() { return IsNull("Version"); }
-			public bool IsCollationNull() { return IsNull("Collation"); }
-			public bool IsTimesProcessedNull() { return IsNull("TimesProcessed"); }
-			public bool IsSecondsAverageNull() { return IsNull("SecondsAverage"); }
-			public bool IsLastProcessedDateNull() { return IsNull("LastProcessedDate"); }
 		}
 	}
 }

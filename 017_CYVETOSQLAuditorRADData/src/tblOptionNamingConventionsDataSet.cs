@@ -13,8 +13,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public tblOptionNamingConventionsDataTable() : base("tblOptionNamingConventions", "PrefixID:String,ObjectType:String,Description:String,PrefixValue:String,PrefixDefaultValue:String,OrderByIndex:Int32,ExcludedPrefixValue:String,ExcludedPrefixDefaultValue:String") { }
 
 			public tblOptionNamingConventionsRow this[int index] { get { return (tblOptionNamingConventionsRow)Rows[index]; } }
-			public tblOptionNamingConventionsRow NewtblOptionNamingConventionsRow() { return (tblOptionNamingConventionsRow)NewRow(); }
-			public void AddtblOptionNamingConventionsRow(tblOptionNamingConventionsRow row) { Rows.Add(row); }
 			protected override System.Type GetRowType() { return typeof(tblOptionNamingConventionsRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new tblOptionNamingConventionsRow(builder); }
 		}
@@ -23,23 +21,14 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			internal tblOptionNamingConventionsRow(DataRowBuilder builder) : base(builder) { }
 
-			public string PrefixID { get { return (string)this["PrefixID"]; } set { this["PrefixID"] = value; } }
 			public string ObjectType { get { return (string)this["ObjectType"]; } set { this["ObjectType"] = value; } }
 			public string Description { get { return (string)this["Description"]; } set { this["Description"] = value; } }
 			public string PrefixValue { get { return (string)this["PrefixValue"]; } set { this["PrefixValue"] = value; } }
 			public string PrefixDefaultValue { get { return (string)this["PrefixDefaultValue"]; } set { this["PrefixDefaultValue"] = value; } }
-			public int OrderByIndex { get { return (int)this["OrderByIndex"]; } set { this["OrderByIndex"] = value; } }
 			public string ExcludedPrefixValue { get { return (string)this["ExcludedPrefixValue"]; } set { this["ExcludedPrefixValue"] = value; } }
 			public string ExcludedPrefixDefaultValue { get { return (string)this["ExcludedPrefixDefaultValue"]; } set { this["ExcludedPrefixDefaultValue"] = value; } }
 
-			public bool IsPrefixIDNull() { return IsNull("PrefixID"); }
-			public bool IsObjectTypeNull() { return IsNull("ObjectType"); }
-			public bool IsDescriptionNull() { return IsNull("Description"); }
-			public bool IsPrefixValueNull() { return IsNull("PrefixValue"); }
 			public bool IsPrefixDefaultValueNull() { return IsNull("PrefixDefaultValue"); }
-			public bool IsOrderByIndexNull() { return IsNull("OrderByIndex"); }
-			public bool IsExcludedPrefixValueNull() { return IsNull("ExcludedPrefixValue"); }
-			public bool IsExcludedPrefixDefaultValueNull() { return IsNull("ExcludedPrefixDefaultValue"); }
 		}
 	}
 }

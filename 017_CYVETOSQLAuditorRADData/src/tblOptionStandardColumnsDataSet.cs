@@ -24,7 +24,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			internal tblOptionStandardColumnsRow(DataRowBuilder builder) : base(builder) { }
 
-			public int ColumnID { get { return (int)this["ColumnID"]; } set { this["ColumnID"] = value; } }
 			public string ColumnName { get { return (string)this["ColumnName"]; } set { this["ColumnName"] = value; } }
 			public string Datatype { get { return (string)this["Datatype"]; } set { this["Datatype"] = value; } }
 			public string DefaultValue { get { return (string)this["DefaultValue"]; } set { this["DefaultValue"] = value; } }
@@ -33,14 +32,7 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public bool WithCheck { get { return (bool)this["WithCheck"]; } set { this["WithCheck"] = value; } }
 			public int DataLength { get { return (int)this["DataLength"]; } set { this["DataLength"] = value; } }
 
-			public bool IsColumnIDNull() { return IsNull("ColumnID"); }
-			public bool IsColumnNameNull() { return IsNull("ColumnName"); }
-			public bool IsDatatypeNull() { return IsNull("Datatype"); }
-			public bool IsDefaultValueNull() { return IsNull("DefaultValue"); }
-			public bool IsAllowNullsNull() { return IsNull("AllowNulls"); }
 			public bool IsDescriptionNull() { return IsNull("Description"); }
-			public bool IsWithCheckNull() { return IsNull("WithCheck"); }
-			public bool IsDataLengthNull() { return IsNull("DataLength"); }
 		}
 	}
 }

@@ -32,14 +32,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public string ParentName { get { return (string)this["ParentName"]; } set { this["ParentName"] = value; } }
 			public string ObjectName { get { return (string)this["ObjectName"]; } set { this["ObjectName"] = value; } }
 
-			public bool IsReportItemIDNull() { return IsNull("ReportItemID"); }
-			public bool IsObjectIDNull() { return IsNull("ObjectID"); }
-			public bool IsNameNull() { return IsNull("Name"); }
-			public bool IsCategoryIDNull() { return IsNull("CategoryID"); }
-			public bool IsSummaryNull() { return IsNull("Summary"); }
-			public bool IsRuleIDNull() { return IsNull("RuleID"); }
-			public bool IsParentNameNull() { return IsNull("ParentName"); }
-			public bool IsObjectNameNull() { return IsNull("ObjectName"); }
 		}
 	}
 }

@@ -13,8 +13,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public tblRuleCategoryDataTable() : base("tblRuleCategory", "CategoryID:Int32,CategoryName:String", "CategoryID") { }
 
 			public tblRuleCategoryRow this[int index] { get { return (tblRuleCategoryRow)Rows[index]; } }
-			public tblRuleCategoryRow NewtblRuleCategoryRow() { return (tblRuleCategoryRow)NewRow(); }
-			public void AddtblRuleCategoryRow(tblRuleCategoryRow row) { Rows.Add(row); }
 			public tblRuleCategoryRow FindByCategoryID(int CategoryID) { return (tblRuleCategoryRow)Rows.Find(CategoryID); }
 			protected override System.Type GetRowType() { return typeof(tblRuleCategoryRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new tblRuleCategoryRow(builder); }
@@ -24,11 +22,8 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			internal tblRuleCategoryRow(DataRowBuilder builder) : base(builder) { }
 
-			public int CategoryID { get { return (int)this["CategoryID"]; } set { this["CategoryID"] = value; } }
 			public string CategoryName { get { return (string)this["CategoryName"]; } set { this["CategoryName"] = value; } }
 
-			public bool IsCategoryIDNull() { return IsNull("CategoryID"); }
-			public bool IsCategoryNameNull() { return IsNull("CategoryName"); }
 		}
 	}
 }

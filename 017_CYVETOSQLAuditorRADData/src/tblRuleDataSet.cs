@@ -13,8 +13,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public tblRuleDataTable() : base("tblRule", "RuleID:String,SortOrder:Int16,Title:String,Description:String,ReasonURL:String,CategoryID:Int32,WizardDescription:String,ScriptActionDescription:String,HasToBeProcessed:Boolean,IsProcessed:Boolean,IsEnabled:Boolean,RecordAffected:String,ProcessSummary:String,RuleUnselectedReasonID:Int16,RuleIntID:Int16,TotalTimes:Int32,SelectedTimes:Int32,ImplementedTimes:Int32,AgreeTimes:Int32,DisagreeTimes:Int32,TooHardToImplementTimes:Int32,IgnoreTimes:Int32,DontUnderstandTimes:Int32,TimeTaken:Int32,HTMLMessageWhyScriptCantAlwaysRun:String,ShouldRefreshSchemaBeforeGenerateScript:Boolean", "RuleID") { }
 
 			public tblRuleRow this[int index] { get { return (tblRuleRow)Rows[index]; } }
-			public tblRuleRow NewtblRuleRow() { return (tblRuleRow)NewRow(); }
-			public void AddtblRuleRow(tblRuleRow row) { Rows.Add(row); }
 			protected override System.Type GetRowType() { return typeof(tblRuleRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new tblRuleRow(builder); }
 		}
@@ -38,7 +36,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public string ProcessSummary { get { return (string)this["ProcessSummary"]; } set { this["ProcessSummary"] = value; } }
 			public short RuleUnselectedReasonID { get { return (short)this["RuleUnselectedReasonID"]; } set { this["RuleUnselectedReasonID"] = value; } }
 			public short RuleIntID { get { return (short)this["RuleIntID"]; } set { this["RuleIntID"] = value; } }
-			public int TotalTimes { get { return (int)this["TotalTimes"]; } set { this["TotalTimes"] = value; } }
 			public int SelectedTimes { get { return (int)this["SelectedTimes"]; } set { this["SelectedTimes"] = value; } }
 			public int ImplementedTimes { get { return (int)this["ImplementedTimes"]; } set { this["ImplementedTimes"] = value; } }
 			public int AgreeTimes { get { return (int)this["AgreeTimes"]; } set { this["AgreeTimes"] = value; } }
@@ -50,31 +47,11 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public string HTMLMessageWhyScriptCantAlwaysRun { get { return (string)this["HTMLMessageWhyScriptCantAlwaysRun"]; } set { this["HTMLMessageWhyScriptCantAlwaysRun"] = value; } }
 			public bool ShouldRefreshSchemaBeforeGenerateScript { get { return (bool)this["ShouldRefreshSchemaBeforeGenerateScript"]; } set { this["ShouldRefreshSchemaBeforeGenerateScript"] = value; } }
 
-			public bool IsRuleIDNull() { return IsNull("RuleID"); }
-			public bool IsSortOrderNull() { return IsNull("SortOrder"); }
-			public bool IsTitleNull() { return IsNull("Title"); }
 			public bool IsDescriptionNull() { return IsNull("Description"); }
 			public bool IsReasonURLNull() { return IsNull("ReasonURL"); }
-			public bool IsCategoryIDNull() { return IsNull("CategoryID"); }
-			public bool IsWizardDescriptionNull() { return IsNull("WizardDescription"); }
 			public bool IsScriptActionDescriptionNull() { return IsNull("ScriptActionDescription"); }
-			public bool IsHasToBeProcessedNull() { return IsNull("HasToBeProcessed"); }
-			public bool IsIsProcessedNull() { return IsNull("IsProcessed"); }
-			public bool IsIsEnabledNull() { return IsNull("IsEnabled"); }
 			public bool IsRecordAffectedNull() { return IsNull("RecordAffected"); }
 			public bool IsProcessSummaryNull() { return IsNull("ProcessSummary"); }
-			public bool IsRuleUnselectedReasonIDNull() { return IsNull("RuleUnselectedReasonID"); }
-			public bool IsRuleIntIDNull() { return IsNull("RuleIntID"); }
-			public bool IsTotalTimesNull() { return IsNull("TotalTimes"); }
-			public bool IsSelectedTimesNull() { return IsNull("SelectedTimes"); }
-			public bool IsImplementedTimesNull() { return IsNull("ImplementedTimes"); }
-			public bool IsAgreeTimesNull() { return IsNull("AgreeTimes"); }
-			public bool IsDisagreeTimesNull() { return IsNull("DisagreeTimes"); }
-			public bool IsTooHardToImplementTimesNull() { return IsNull("TooHardToImplementTimes"); }
-			public bool IsIgnoreTimesNull() { return IsNull("IgnoreTimes"); }
-			public bool IsDontUnderstandTimesNull() { return IsNull("DontUnderstandTimes"); }
-			public bool IsTimeTakenNull() { return IsNull("TimeTaken"); }
-			public bool IsHTMLMessageWhyScriptCantAlwaysRunNull() { return IsNull("HTMLMessageWhyScriptCantAlwaysRun"); }
 			public bool IsShouldRefreshSchemaBeforeGenerateScriptNull() { return IsNull("ShouldRefreshSchemaBeforeGenerateScript"); }
 		}
 	}
