@@ -12,7 +12,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			public qryMenuLevel1DataTable() : base("qryMenuLevel1", "MenuID:Int32,MenuName:String,Category:String,ParentMenuID:Int32,Level:Int32,URL:String,Description:String,ImageListIndex:Int32,LastSelected:Boolean") { }
 
-			public qryMenuLevel1Row this[int index] { get { return (qryMenuLevel1Row)Rows[index]; } }
 			protected override System.Type GetRowType() { return typeof(qryMenuLevel1Row); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new qryMenuLevel1Row(builder); }
 		}

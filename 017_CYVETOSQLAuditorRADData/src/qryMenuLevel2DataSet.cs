@@ -12,7 +12,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			public qryMenuLevel2DataTable() : base("qryMenuLevel2", "MenuID:Int32,MenuName:String,Category:String,ParentMenuID:Int32,Level:Int32,URL:String,Description:String,ImageListIndex:Int32,LastSelected:Boolean") { }
 
-			public qryMenuLevel2Row this[int index] { get { return (qryMenuLevel2Row)Rows[index]; } }
 			protected override System.Type GetRowType() { return typeof(qryMenuLevel2Row); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new qryMenuLevel2Row(builder); }
 		}

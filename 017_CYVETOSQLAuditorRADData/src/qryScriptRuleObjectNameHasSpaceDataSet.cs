@@ -12,7 +12,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			public qryScriptRuleObjectNameHasSpaceDataTable() : base("qryScriptRuleObjectNameHasSpace", "ObjectType:String,Name:String,Summary:String,ParentName:String") { }
 
-			public qryScriptRuleObjectNameHasSpaceRow this[int index] { get { return (qryScriptRuleObjectNameHasSpaceRow)Rows[index]; } }
 			protected override System.Type GetRowType() { return typeof(qryScriptRuleObjectNameHasSpaceRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new qryScriptRuleObjectNameHasSpaceRow(builder); }
 		}

@@ -12,7 +12,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			public schemaDatabasesDataTable() : base("schemaDatabases", "DatabaseServer:String,DatabaseName:String,DatabaseCurrent:Boolean,Version:String,Collation:String,TimesProcessed:Int32,SecondsAverage:Int32,LastProcessedDate:DateTime") { }
 
-			public schemaDatabasesRow this[int index] { get { return (schemaDatabasesRow)Rows[index]; } }
 			protected override System.Type GetRowType() { return typeof(schemaDatabasesRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new schemaDatabasesRow(builder); }
 		}

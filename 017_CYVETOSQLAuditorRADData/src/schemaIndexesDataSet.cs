@@ -12,7 +12,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			public schemaIndexesDataTable() : base("schemaIndexes", "ObjectType:String,ObjectOwner:String,ObjectName:String,Name:String,ColumnName:String,Size:Int32,FillFactor:Int32,IsOnComputed:Boolean,NoRecompute:Boolean,Clustered:Boolean,PrimaryKey:Boolean,UniqueIndex:Boolean,UniqueConstraint:Boolean,Pad:Boolean,Ignoredup:Boolean,Order:Boolean,ColumnOrder:Int32,FileGroup:String,SQLScript:String") { }
 
-			public schemaIndexesRow this[int index] { get { return (schemaIndexesRow)Rows[index]; } }
 			protected override System.Type GetRowType() { return typeof(schemaIndexesRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new schemaIndexesRow(builder); }
 		}

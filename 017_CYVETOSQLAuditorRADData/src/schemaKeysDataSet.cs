@@ -12,7 +12,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			public schemaKeysDataTable() : base("schemaKeys", "ObjectOwner:String,ObjectName:String,Name:String,KeyColumn:String,ReferencedTableOwner:String,ReferencedTableName:String,ReferencedColumn:String,ReferencedKey:String,Order:Int32,FillFactor:Int32,Checked:Boolean,Clustered:Boolean,ExcludeReplication:Boolean,IsUpdateCascade:Boolean,IsDeleteCascade:Boolean,ID:Int32") { }
 
-			public schemaKeysRow this[int index] { get { return (schemaKeysRow)Rows[index]; } }
 			protected override System.Type GetRowType() { return typeof(schemaKeysRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new schemaKeysRow(builder); }
 		}

@@ -12,7 +12,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			public schemaTablesDataTable() : base("schemaTables", "Owner:String,Name:String,ID:Int32,CreateDate:DateTime,DataSpaceUsed:Int32,Rows:Int32,SQLScript:String") { }
 
-			public schemaTablesRow this[int index] { get { return (schemaTablesRow)Rows[index]; } }
 			protected override System.Type GetRowType() { return typeof(schemaTablesRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new schemaTablesRow(builder); }
 		}

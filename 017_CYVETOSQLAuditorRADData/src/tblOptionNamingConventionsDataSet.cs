@@ -12,7 +12,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			public tblOptionNamingConventionsDataTable() : base("tblOptionNamingConventions", "PrefixID:String,ObjectType:String,Description:String,PrefixValue:String,PrefixDefaultValue:String,OrderByIndex:Int32,ExcludedPrefixValue:String,ExcludedPrefixDefaultValue:String") { }
 
-			public tblOptionNamingConventionsRow this[int index] { get { return (tblOptionNamingConventionsRow)Rows[index]; } }
 			protected override System.Type GetRowType() { return typeof(tblOptionNamingConventionsRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new tblOptionNamingConventionsRow(builder); }
 		}

@@ -13,7 +13,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			public tblOptionStandardColumnsDataTable() : base("tblOptionStandardColumns", "ColumnID:Int32,ColumnName:String,Datatype:String,DefaultValue:String,AllowNulls:Boolean,Description:String,WithCheck:Boolean,DataLength:Int32") { }
 
 			public DataColumn DatatypeColumn { get { return Columns["Datatype"]; } }
-			public tblOptionStandardColumnsRow this[int index] { get { return (tblOptionStandardColumnsRow)Rows[index]; } }
 			public tblOptionStandardColumnsRow NewtblOptionStandardColumnsRow() { return (tblOptionStandardColumnsRow)NewRow(); }
 			public void AddtblOptionStandardColumnsRow(tblOptionStandardColumnsRow row) { Rows.Add(row); }
 			protected override System.Type GetRowType() { return typeof(tblOptionStandardColumnsRow); }

@@ -12,7 +12,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			public tblRuleCategoryDataTable() : base("tblRuleCategory", "CategoryID:Int32,CategoryName:String", "CategoryID") { }
 
-			public tblRuleCategoryRow this[int index] { get { return (tblRuleCategoryRow)Rows[index]; } }
 			public tblRuleCategoryRow FindByCategoryID(int CategoryID) { return (tblRuleCategoryRow)Rows.Find(CategoryID); }
 			protected override System.Type GetRowType() { return typeof(tblRuleCategoryRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new tblRuleCategoryRow(builder); }

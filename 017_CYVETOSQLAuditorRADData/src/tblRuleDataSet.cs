@@ -12,7 +12,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			public tblRuleDataTable() : base("tblRule", "RuleID:String,SortOrder:Int16,Title:String,Description:String,ReasonURL:String,CategoryID:Int32,WizardDescription:String,ScriptActionDescription:String,HasToBeProcessed:Boolean,IsProcessed:Boolean,IsEnabled:Boolean,RecordAffected:String,ProcessSummary:String,RuleUnselectedReasonID:Int16,RuleIntID:Int16,TotalTimes:Int32,SelectedTimes:Int32,ImplementedTimes:Int32,AgreeTimes:Int32,DisagreeTimes:Int32,TooHardToImplementTimes:Int32,IgnoreTimes:Int32,DontUnderstandTimes:Int32,TimeTaken:Int32,HTMLMessageWhyScriptCantAlwaysRun:String,ShouldRefreshSchemaBeforeGenerateScript:Boolean", "RuleID") { }
 
-			public tblRuleRow this[int index] { get { return (tblRuleRow)Rows[index]; } }
 			protected override System.Type GetRowType() { return typeof(tblRuleRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new tblRuleRow(builder); }
 		}

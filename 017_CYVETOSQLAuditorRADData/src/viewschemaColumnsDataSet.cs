@@ -12,7 +12,6 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			public viewschemaColumnsDataTable() : base("viewschemaColumns", "ObjectOwner:String,ObjectName:String,Name:String,ObjectType:String,Key:Boolean,Datatype:String,Length:Int32,Precision:Int32,Scale:Int32,Allow_Nulls:Boolean,Default_Value:String,Default_Object:Boolean,Default_Owner:String,Rule:String,Rule_Owner:String,Identity:Boolean,Identity_Seed:Int32,Identity_Increment:Int32,Is_RowGUID:Boolean,Formula:String,Collation:String,Description:String,Order:Int32,RecCount:Int32,UniqueCount:Int32,UniquePercentage:Int16,IsClusteredIndexCandidate:Boolean,EmptyNotNULLStringCount:Int32") { }
 
-			public viewschemaColumnsRow this[int index] { get { return (viewschemaColumnsRow)Rows[index]; } }
 			protected override System.Type GetRowType() { return typeof(viewschemaColumnsRow); }
 			protected override DataRow NewRowFromBuilder(DataRowBuilder builder) { return new viewschemaColumnsRow(builder); }
 		}
