@@ -1,9 +1,6 @@
-using System.Data;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.Common;
-using CYVETO.SQLAuditor.RAD.Data;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 
 namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
@@ -27,30 +24,6 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		protected override DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CommonFactory.CreateDataObjectFactory();
-		}
-
-		public virtual int UpdateDataSet(gp_tblOptionNamingConventions_SelectAllDataSet dataSetUpdate)
-		{
-			m_gp_tblOptionNamingConventions_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
-			return m_gp_tblOptionNamingConventions_SelectAllAdapter.Update(dataSetUpdate);
-		}
-
-		public virtual int GetAll(gp_tblOptionNamingConventions_SelectAllDataSet dataSetFill)
-		{
-			m_gp_tblOptionNamingConventions_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
-			return m_gp_tblOptionNamingConventions_SelectAllAdapter.Fill(dataSetFill);
-		}
-
-		public virtual int GetByPrefixID(gp_tblOptionNamingConventions_SelectAllDataSet dataSetFill, string PrefixID)
-		{
-			m_gp_tblOptionNamingConventions_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
-			return m_gp_tblOptionNamingConventions_SelectAllAdapter.FillByPrefixID(dataSetFill, PrefixID);
-		}
-
-		public virtual int GetByQuery(DataSet dataSetFill, Query queryDefinition)
-		{
-			m_gp_tblOptionNamingConventions_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
-			return m_gp_tblOptionNamingConventions_SelectAllAdapter.FillByQuery(dataSetFill, queryDefinition);
 		}
 	}
 }

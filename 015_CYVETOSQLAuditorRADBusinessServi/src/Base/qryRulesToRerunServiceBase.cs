@@ -1,9 +1,6 @@
-using System.Data;
 using RAD.AppFramework;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.QueryObjects;
 using CYVETO.SQLAuditor.RAD.Common;
-using CYVETO.SQLAuditor.RAD.Data;
 using CYVETO.SQLAuditor.RAD.DataAccess.Adapters;
 
 namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
@@ -27,24 +24,6 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		protected override DatabaseAccessObjectFactory CreateDataObjectFactory()
 		{
 			return CommonFactory.CreateDataObjectFactory();
-		}
-
-		public virtual int UpdateDataSet(qryRulesToRerunDataSet dataSetUpdate)
-		{
-			m_qryRulesToRerunAdapter.UseConnectionAndTransaction(DbConnection);
-			return m_qryRulesToRerunAdapter.Update(dataSetUpdate);
-		}
-
-		public virtual int GetAll(qryRulesToRerunDataSet dataSetFill)
-		{
-			m_qryRulesToRerunAdapter.UseConnectionAndTransaction(DbConnection);
-			return m_qryRulesToRerunAdapter.Fill(dataSetFill);
-		}
-
-		public virtual int GetByQuery(DataSet dataSetFill, Query queryDefinition)
-		{
-			m_qryRulesToRerunAdapter.UseConnectionAndTransaction(DbConnection);
-			return m_qryRulesToRerunAdapter.FillByQuery(dataSetFill, queryDefinition);
 		}
 	}
 }
