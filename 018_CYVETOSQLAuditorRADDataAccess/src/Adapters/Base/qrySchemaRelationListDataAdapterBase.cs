@@ -1,8 +1,4 @@
-using System;
-using System.Data;
-using System.Data.OleDb;
 using RAD.AppFramework.Data;
-using RAD.AppFramework.QueryObjects;
 
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 {
@@ -14,106 +10,11 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
         }
 
         public qrySchemaRelationListDataAdapterBase() {
-            this.InsertCommandName = "gp_qrySchemaRelationList_Insert";
-            this.UpdateCommandName = "gp_qrySchemaRelationList_Update";
-            this.DeleteCommandName = "gp_qrySchemaRelationList_Delete";
-            this.SelectAllCommandName = "gp_qrySchemaRelationList_SelectAll";
             this.Adapter.TableMappings.Add("Table", "qrySchemaRelationList");
         }
         protected override DatabaseAccessObjectFactory CreateDataObjectFactory()
         {
             return CYVETO.SQLAuditor.RAD.Common.CommonFactory.CreateDataObjectFactory();
-        }
-        protected override void AddInsertCommandParameters(IDbCommand insertCommand)
-        {
-            base.AddInsertCommandParameters(insertCommand);
-            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ObjectOwner", "ObjectOwner", OleDbType.VarWChar, 255));
-            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@Name", "Name", OleDbType.VarWChar, 255));
-            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ObjectName", "ObjectName", OleDbType.VarWChar, 255));
-            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ReferencedKey", "ReferencedKey", OleDbType.VarWChar, 255));
-            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ReferencedTableOwner", "ReferencedTableOwner", OleDbType.VarWChar, 255));
-            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ReferencedTableName", "ReferencedTableName", OleDbType.VarWChar, 255));
-            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@FillFactor", "FillFactor", OleDbType.Integer));
-            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@Checked", "Checked", OleDbType.Boolean));
-            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@Clustered", "Clustered", OleDbType.Boolean));
-            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ExcludeReplication", "ExcludeReplication", OleDbType.Boolean));
-            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@IsUpdateCascade", "IsUpdateCascade", OleDbType.Boolean));
-            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@IsDeleteCascade", "IsDeleteCascade", OleDbType.Boolean));
-            insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ID", "ID", OleDbType.Integer));
-        }
-        protected override void AddUpdateCommandParameters(IDbCommand updateCommand)
-        {
-            base.AddUpdateCommandParameters(updateCommand);
-            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ObjectOwner", "ObjectOwner", OleDbType.VarWChar, 255));
-            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@Name", "Name", OleDbType.VarWChar, 255));
-            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ObjectName", "ObjectName", OleDbType.VarWChar, 255));
-            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ReferencedKey", "ReferencedKey", OleDbType.VarWChar, 255));
-            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ReferencedTableOwner", "ReferencedTableOwner", OleDbType.VarWChar, 255));
-            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ReferencedTableName", "ReferencedTableName", OleDbType.VarWChar, 255));
-            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@FillFactor", "FillFactor", OleDbType.Integer));
-            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@Checked", "Checked", OleDbType.Boolean));
-            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@Clustered", "Clustered", OleDbType.Boolean));
-            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ExcludeReplication", "ExcludeReplication", OleDbType.Boolean));
-            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@IsUpdateCascade", "IsUpdateCascade", OleDbType.Boolean));
-            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@IsDeleteCascade", "IsDeleteCascade", OleDbType.Boolean));
-            updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ID", "ID", OleDbType.Integer));
-        }
-        public override int Update(DataSet dataSetUpdate)
-        {
-            int returnValue = base.Update(dataSetUpdate);
-            if (this.AdapterCommands.InsertCommand == null) {
-                this.DbConnection.Open();
-
-                IDbCommand insertCommand = this.DataObjectFactory.CreateCommand(this.DbConnection, CommandType.StoredProcedure);
-                insertCommand.CommandText = this.InsertCommandName;
-                insertCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
-                this.AddInsertCommandParameters(insertCommand);
-                this.AdapterCommands.InsertCommand = insertCommand;
-
-                IDbCommand updateCommand = this.DataObjectFactory.CreateCommand(this.DbConnection, CommandType.StoredProcedure);
-                updateCommand.CommandText = this.UpdateCommandName;
-                updateCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
-                this.AddUpdateCommandParameters(updateCommand);
-                this.AdapterCommands.UpdateCommand = updateCommand;
-
-                IDbCommand deleteCommand = this.DataObjectFactory.CreateCommand(this.DbConnection, CommandType.StoredProcedure);
-                deleteCommand.CommandText = this.DeleteCommandName;
-                this.AddDeleteCommandParameters(deleteCommand);
-                this.AdapterCommands.DeleteCommand = deleteCommand;
-            }
-            else
-            {
-                this.DbConnection.Open();
-                this.AdapterCommands.InsertCommand.Connection = this.DbConnection.Connection;
-                this.AdapterCommands.InsertCommand.Transaction = this.DbConnection.Transaction;
-                this.AdapterCommands.UpdateCommand.Connection = this.DbConnection.Connection;
-                this.AdapterCommands.UpdateCommand.Transaction = this.DbConnection.Transaction;
-                this.AdapterCommands.DeleteCommand.Connection = this.DbConnection.Connection;
-                this.AdapterCommands.DeleteCommand.Transaction = this.DbConnection.Transaction;
-            }
-            try {
-                return returnValue + this.Adapter.Update(dataSetUpdate);
-            }
-            finally {
-                this.DbConnection.Close();
-            }
-        }
-        public override int Fill(DataSet dataSetFill)
-        {
-            int returnValue = base.Fill(dataSetFill);
-            IDbCommand selectAllCommand = this.DataObjectFactory.CreateCommand(this.DbConnection, CommandType.StoredProcedure);
-            selectAllCommand.CommandText = this.SelectAllCommandName;
-            return returnValue + this.LoadFromCommand(dataSetFill, selectAllCommand);
-        }
-        public override int FillByQuery(DataSet dataSetFill, Query queryDefinition)
-        {
-            if (queryDefinition == null)
-                throw new ArgumentNullException("queryDefinition");
-            IDbCommand getDataCommand = this.DataObjectFactory.CreateCommand(this.DbConnection, CommandType.Text);
-            if (queryDefinition.TableName.Length == 0)
-                queryDefinition.TableName = "qrySchemaRelationList";
-            queryDefinition.BuildCommand(getDataCommand);
-            return this.LoadFromCommand(dataSetFill, getDataCommand);
         }
     }
 }
