@@ -1,14 +1,12 @@
 using System.Collections;
 using System.ComponentModel;
-using System.Windows.Forms;
 
 namespace CYVETO.Framework.WindowsUI.WizardForms
 {
 	/// <summary>
 	/// Gives each menu item of a WizardForm the standard function it performs.
 	/// </summary>
-	[ProvideProperty("MenuFunction", typeof(Component))]
-	public class MenuFunctionProvider : Component, IExtenderProvider
+	public class MenuFunctionProvider : Component
 	{
 		private readonly Hashtable functions = new Hashtable();
 		private string knowledgeBaseUrl;
@@ -30,17 +28,6 @@ namespace CYVETO.Framework.WindowsUI.WizardForms
 		{
 			get { return generateDefaultToolMenu; }
 			set { generateDefaultToolMenu = value; }
-		}
-
-		public bool CanExtend(object extendee)
-		{
-			return extendee is MenuItem || extendee is ToolStripMenuItem;
-		}
-
-		public MenuFunctions GetMenuFunction(Component item)
-		{
-			object function = functions[item];
-			return function == null ? MenuFunctions.None : (MenuFunctions)function;
 		}
 
 		public void SetMenuFunction(Component item, MenuFunctions function)
