@@ -6,7 +6,7 @@ namespace RAD.AppFramework.QueryObjects
 	/// <summary>Writes the SQL of a query in the dialect of the local data file (Access/Jet).</summary>
 	public class AccessQueryBuilder
 	{
-		public virtual string BuildSelect(string tableName)
+		internal string BuildSelect(string tableName)
 		{
 			return "SELECT * FROM [" + tableName + "]";
 		}

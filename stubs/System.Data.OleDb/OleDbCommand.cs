@@ -13,8 +13,6 @@ namespace System.Data.OleDb
 
         public OleDbCommand() { }
 
-        public OleDbCommand(string commandText) { CommandText = commandText; }
-
         public OleDbCommand(string commandText, OleDbConnection connection)
         {
             CommandText = commandText;
@@ -230,19 +228,11 @@ namespace System.Data.OleDb
             set { items[index] = value; }
         }
 
-        public new OleDbParameter this[string parameterName]
-        {
-            get { return items[IndexOf(parameterName)]; }
-            set { items[IndexOf(parameterName)] = value; }
-        }
-
         public OleDbParameter Add(OleDbParameter value)
         {
             items.Add(value);
             return value;
         }
-
-        public OleDbParameter Add(string parameterName, OleDbType oleDbType) { return Add(new OleDbParameter(parameterName, oleDbType)); }
 
         public OleDbParameter AddWithValue(string parameterName, object value) { return Add(new OleDbParameter(parameterName, value)); }
         public OleDbParameter Add(string parameterName, object value) { return AddWithValue(parameterName, value); }
