@@ -92,7 +92,7 @@ namespace SQLDMO
 			{
 				foreach (T item in items)
 					if (string.Equals(item.Name, (string)index, StringComparison.OrdinalIgnoreCase)) return item;
-				throw new COMException("[SQL-DMO]The name '" + index + "' was not found in the " + typeof(T).Name + " collection.");
+				throw new COMException("No " + typeof(T).Name + " named '" + index + "'.");
 			}
 			return items[Convert.ToInt32(index) - 1];
 		}

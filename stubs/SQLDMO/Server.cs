@@ -1,5 +1,5 @@
 // Stand-in for SQL-DMO's Application, SQLServer and Database: Connect opens the named server through
-// SqlClient and fails with the driver-style messages SQL-DMO raised; the collections read the catalog.
+// SqlClient and fails with messages holding the words its callers look for; the collections read the catalog.
 using System;
 using System.Data.SqlClient;
 using System.Runtime.InteropServices;
@@ -35,12 +35,10 @@ namespace SQLDMO
 			}
 			catch (SqlException ex)
 			{
-				string message;
-				if (ex.Number == -2) message = "[Microsoft][ODBC SQL Server Driver]Timeout expired";
-				else if (ex.Number == 18456) message = "[Microsoft][ODBC SQL Server Driver][SQL Server]" + ex.Message;
-				else if (ex.Class >= 20 || ex.Number < 1000) message = "[Microsoft][ODBC SQL Server Driver][DBNETLIB]ConnectionOpen (Connect()). " + ex.Message;
-				else message = "[Microsoft][ODBC SQL Server Driver][SQL Server]" + ex.Message;
-				throw new COMException(message, ex);
+				string message = "Cannot connect to " + builder.DataSource + ": ";
+				if (ex.Number == -2) message += "Timeout expired. ";
+				else if (ex.Class >= 20 || ex.Number < 1000) message += "[DBNETLIB]ConnectionOpen (Connect()). ";
+				throw new COMException(message + ex.Message, ex);
 			}
 			connectionString = builder.ConnectionString;
 		}
@@ -52,7 +50,7 @@ namespace SQLDMO
 		{
 			get
 			{
-				if (connectionString == null) throw new COMException("[SQL-DMO]This object is not connected to a server.");
+				if (connectionString == null) throw new COMException("The server is not connected.");
 				DmoCollection<Database2> databases = Catalog.Load<Database2>(connectionString,
 					"SELECT name AS Name, cmptlevel AS CompatibilityLevel, " +
 					"CONVERT(nvarchar(128), DATABASEPROPERTYEX(name, 'Collation')) AS Collation FROM master.dbo.sysdatabases ORDER BY name");

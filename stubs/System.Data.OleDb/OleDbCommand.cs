@@ -99,7 +99,7 @@ namespace System.Data.OleDb
         private SqliteCommand Build()
         {
             if (Connection == null || Connection.Inner == null)
-                throw new InvalidOperationException("The command requires an open and available Connection.");
+                throw new InvalidOperationException("The command has no open connection.");
             SqliteCommand command = Connection.Inner.CreateCommand();
             command.CommandTimeout = CommandTimeout;
             if (Transaction != null) command.Transaction = Transaction.Inner;
@@ -140,7 +140,7 @@ namespace System.Data.OleDb
             if (count > parameters.Count)
             {
                 command.Dispose();
-                throw new OleDbException("No value given for one or more required parameters.", null);
+                throw new OleDbException("The command has fewer parameters than its query needs.", null);
             }
             for (int i = 0; i < count; i++)
                 command.Parameters.Add(new SqliteParameter("@p" + (i + 1), parameters[i].BindValue));

@@ -36,8 +36,8 @@ namespace System.Data.OleDb
 
         public override void Open()
         {
-            if (Inner != null) throw new InvalidOperationException("The connection was not closed. The connection's current state is open.");
-            if (!File.Exists(DataSource)) throw new OleDbException("Could not find file '" + DataSource + "'.", null);
+            if (Inner != null) throw new InvalidOperationException("The connection is already open.");
+            if (!File.Exists(DataSource)) throw new OleDbException("The data file " + DataSource + " does not exist.", null);
             JetFunctions.Register();
             var connection = new SqliteConnection("Data Source=" + DataSource);
             connection.Open();
@@ -59,7 +59,7 @@ namespace System.Data.OleDb
 
         protected override DbTransaction BeginDbTransaction(IsolationLevel isolationLevel)
         {
-            if (Inner == null) throw new InvalidOperationException("BeginTransaction requires an open and available Connection.");
+            if (Inner == null) throw new InvalidOperationException("The connection is not open.");
             return new OleDbTransaction(this, Inner.BeginTransaction());
         }
 
