@@ -9,15 +9,13 @@ Public Enum ESQLDMOTester
     UseSMOConnectToSQLServer2005
     ConnectTimeout
     LoginFailed
-    ConnectionNeedProtocolsNotEnabled
+    ProtocolRequired
     Unknown
-    TestSucceeded
+    OK
     MSSQLSaveDatabaseNeedPasswordNotReady
     UserHasCancelled
-    DMONotRegister = SQLDMONotRegister
-    Win2003 = UseSMOConnectToSQLServer2005
-    ProtocolRequired = ConnectionNeedProtocolsNotEnabled
-    OK = TestSucceeded
+    ConnectionNeedProtocolsNotEnabled = ProtocolRequired
+    TestSucceeded = OK
 End Enum
 
 Public Module SQLDMOWorker

@@ -359,7 +359,7 @@ Public Class RefreshSchemaProcess
 
         dateStart = DateTime.Now
         objSchemaDataSet = MSSQL.BuildDataSet(strServer, strDatabase, strUID, strPWD, strIntegratedSecurity, False)
-        ' A missing dataset is reported as DMONotRegister and treated as a cancel, so Run skips
+        ' A missing dataset is reported as SQLDMONotRegister and treated as a cancel, so Run skips
         ' usage logging and the rules phase.
         If objSchemaDataSet Is Nothing Then
             ShowSQLDMOError(ESQLDMOTester.SQLDMONotRegister)
