@@ -103,7 +103,7 @@ Public Class NewMainForm
         mHelpReportABug = New ToolStripMenuItem("Report a &Bug", Me.ImageList1.Images(22), New EventHandler(AddressOf mHelpReportABug_Click))
         mHelpAbouteXtremeEmail = New ToolStripMenuItem("&About", Me.ImageList1.Images(17), New EventHandler(AddressOf aboutMenuItem_Click))
         mHelp.DropDownItems.Add(mHelpOnlineUserGuide)
-        mHelp.DropDownItems.Add(New ToolStripMenuItem("&Knowledge Base", Me.ImageList1.Images(20), New EventHandler(Sub(s, ev) OpenKnowledgeBase())))
+        mHelp.DropDownItems.Add(New ToolStripMenuItem("&Knowledge Base", Me.ImageList1.Images(20), New EventHandler(AddressOf mHelpKnowledgeBase_Click)))
         mHelp.DropDownItems.Add(mHelpMakeASuggestion)
         mHelp.DropDownItems.Add(mHelpReportABug)
         mHelp.DropDownItems.Add(New ToolStripSeparator)
@@ -273,6 +273,10 @@ Public Class NewMainForm
 
     Private Sub mHelpOnlineUserGuide_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         System.Diagnostics.Process.Start("http://www.auditorvendor.example/cyveto/SQLAuditor/UserGuide.aspx")
+    End Sub
+
+    Private Sub mHelpKnowledgeBase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        OpenKnowledgeBase()
     End Sub
 
     Private Sub mHelpMakeASuggestion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
