@@ -1,7 +1,6 @@
 Public Class WebserviceFactory
     'Initialize Web Service and Credentials
-    ' Read once, before any proxy is made: under Mono, System.Web.Services can replace the
-    ' configuration system of a process that has no entry assembly.
+    ' The address is read from the settings once, before any proxy is made.
     Private Shared WEB_SERVICE_URL As String = If(System.Configuration.ConfigurationManager.AppSettings("CYVETO.RuleUsageLogging.WebService"), "http://webservices.example:81/SQLAuditorRuleUsageLogging/SQLAuditorDataAnalysisService.asmx")
 
     Private Shared WEB_SERVICE_USER As String = "ServiceAccount"

@@ -158,8 +158,7 @@ namespace CYVETO.Framework.UsageLogging
                     }
                 }
 
-                // The address is read before the proxy is made: under Mono, System.Web.Services can
-                // replace the configuration system of a process that has no entry assembly.
+                // The address is read from the settings before the proxy is made.
                 string serviceUrl = ConfigurationManager.AppSettings["CYVETO.UsageLogging.WebService"] ?? Web_Service_Url;
                 LogWebService ws = new LogWebService();
                 ws.PreAuthenticate = true;

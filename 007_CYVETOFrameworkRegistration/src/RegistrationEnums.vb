@@ -1,6 +1,5 @@
 ''' <summary>
-''' Where 004 and 008 read a status under another name, that name is kept as an alias of the
-''' value Registration sets.
+''' A status that callers read under another name is an alias of the value Registration sets.
 ''' </summary>
 Public Enum RegistrationStatus
     Unregistered

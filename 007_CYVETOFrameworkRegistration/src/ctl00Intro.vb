@@ -112,8 +112,8 @@ Friend Class ctl00Intro
 
     End Sub
 
-    ' A leave while the pointer is still over the panel is skipped: under Mono a border change re-creates the
-    ' panel's window, which raises MouseLeave and MouseEnter again and would toggle the hover look for ever.
+    ' A leave while the pointer is still over the panel is skipped, so that a border change that raises
+    ' MouseLeave and MouseEnter again does not toggle the hover look.
     Private Sub pnlRegister_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles pnlRegister.MouseLeave
         If pnlRegister.RectangleToScreen(pnlRegister.ClientRectangle).Contains(Control.MousePosition) Then Exit Sub
         pnlRegister.BackColor = System.Drawing.Color.Transparent

@@ -268,7 +268,7 @@ Public Class Page04JobSelection
             wizardForm.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Sizable
             page.AddTimeTaken(Date.Now.Subtract(before))
             page.SetTimeTakenCaption()
-            ' The task form is reused; Mono keeps the last task's Finish (Yes) until it is cleared.
+            ' The task form is reused, so the last task's result is cleared first.
             wizardForm.DialogResult = DialogResult.None
             If wizardForm.ShowDialog(Startup.StartupForm) = DialogResult.Yes Then
                 'Must refresh the schema to show the changes made on the task.

@@ -803,7 +803,7 @@ Partial Public Class Page05a1DatabaseOptimization
             If e.ColumnIndex = colOptionButton.Index AndAlso CStr(dgvRule.Rows(e.RowIndex).Cells(colRuleTitle.Index).Value).ToLower.IndexOf("tools>options") >= 0 Then
                 e.Value = "Options"
             End If
-            ' Mono does not apply UseColumnTextForLinkValue to bound rows, so the link text is set here.
+            ' The Vote and More cells show their column's link text.
             If e.ColumnIndex = colVote.Index OrElse e.ColumnIndex = colMore.Index Then
                 e.Value = CType(dgvRule.Columns(e.ColumnIndex), DataGridViewLinkColumn).Text
             End If

@@ -1,2 +1,2 @@
-' The first commit's tests of this part are compiled into the VB test project 006.
+' The unit tests reach this assembly's Friend members.
 <Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("CYVETO.SQLAuditor.UnitTests")>

@@ -829,7 +829,7 @@ INSERT INTO [schemaVersion] ([id], [schema_ver]) VALUES (201, 0);
 INSERT INTO [schemaVersion] ([id], [schema_ver]) VALUES (202, 0);
 INSERT INTO [schemaVersion] ([id], [schema_ver]) VALUES (301, 0);
 INSERT INTO [schemaVersion] ([id], [schema_ver]) VALUES (302, 0);
--- Saved queries that the services of 015 and the adapters of 018 run for the VB parts.
+-- Saved queries that the data services and adapters run.
 CREATE VIEW [gp_schemaColumns_SelectAll] AS SELECT [ObjectOwner], [ObjectName], [Name], [ObjectType], [Key], [Datatype], [Length], [Precision], [Scale], [Allow_Nulls], [Default_Value], [Default_Object], [Default_Owner], [Rule], [Rule_Owner], [Identity], [Identity_Seed], [Identity_Increment], [Is_RowGUID], [Formula], [Collation], [Description], [Order], [RecCount], [UniqueCount], [UniquePercentage], [IsClusteredIndexCandidate], [EmptyNotNULLStringCount] FROM [schemaColumns];
 CREATE VIEW [gp_schemaDatabases_SelectAll] AS SELECT [DatabaseServer], [DatabaseName], [DatabaseCurrent], [Version], [Collation], [TimesProcessed], [SecondsAverage], [LastProcessedDate] FROM [schemaDatabases];
 CREATE VIEW [gp_schemaTables_SelectAll] AS SELECT [Owner], [Name], [ID], [CreateDate], [DataSpaceUsed], [Rows], [SQLScript] FROM [schemaTables];
@@ -846,7 +846,7 @@ CREATE VIEW [qryMenuLevel1] AS SELECT [MenuID], [MenuName], [Category], [ParentM
 CREATE VIEW [qryMenuLevel2] AS SELECT [MenuID], [MenuName], [Category], [ParentMenuID], [Level], [URL], [Description], [ImageListIndex], [LastSelected] FROM [tblMenu] WHERE [Level] = 2 ORDER BY [ParentMenuID], [MenuID];
 CREATE VIEW [gp_qryMenuLevel1_SelectAll] AS SELECT [MenuID], [MenuName], [Category], [ParentMenuID], [Level], [URL], [Description], [ImageListIndex], [LastSelected] FROM [qryMenuLevel1];
 CREATE VIEW [gp_qryMenuLevel2_SelectAll] AS SELECT [MenuID], [MenuName], [Category], [ParentMenuID], [Level], [URL], [Description], [ImageListIndex], [LastSelected] FROM [qryMenuLevel2];
--- Queries that 004 and 008 name.
+-- Saved queries that the rules and forms run by name.
 CREATE PROCEDURE [qryOptionStandardColumnsUpdate] (pColumnName TEXT(50), pDatatype TEXT(50), pDefaultValue TEXT(50), pAllowNulls BIT, pDescription TEXT(255), pWithCheck BIT, pDataLength LONG, pColumnID LONG) AS UPDATE [tblOptionStandardColumns] SET [ColumnName] = pColumnName, [Datatype] = pDatatype, [DefaultValue] = pDefaultValue, [AllowNulls] = pAllowNulls, [Description] = pDescription, [WithCheck] = pWithCheck, [DataLength] = pDataLength WHERE [ColumnID] = pColumnID;
 CREATE VIEW [qryOptionStandardColumns_Timestamp] AS SELECT [ColumnName] FROM [tblOptionStandardColumns] WHERE [Datatype] = 'timestamp';
 CREATE VIEW [qrySchemaTables] AS SELECT t.[Name] AS TableName, t.[Rows] AS RecCount, IIf((SELECT Count(*) FROM [schemaIndexes] i WHERE i.[ObjectName] = t.[Name] AND i.[Clustered] <> 0) > 0, 'Yes', 'No') AS HasClusteredIndex, IIf((SELECT Count(*) FROM [schemaIndexes] i WHERE i.[ObjectName] = t.[Name] AND i.[PrimaryKey] <> 0) > 0, 'Yes', 'No') AS HasPrimaryKey FROM [schemaTables] t ORDER BY t.[Name];
