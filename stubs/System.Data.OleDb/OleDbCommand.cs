@@ -13,8 +13,6 @@ namespace System.Data.OleDb
 
         public OleDbCommand() { }
 
-        public OleDbCommand(string commandText) { CommandText = commandText; }
-
         public OleDbCommand(string commandText, OleDbConnection connection)
         {
             CommandText = commandText;
@@ -101,7 +99,7 @@ namespace System.Data.OleDb
         private SqliteCommand Build()
         {
             if (Connection == null || Connection.Inner == null)
-                throw new InvalidOperationException("The command requires an open and available Connection.");
+                throw new InvalidOperationException("The command has no open connection.");
             SqliteCommand command = Connection.Inner.CreateCommand();
             command.CommandTimeout = CommandTimeout;
             if (Transaction != null) command.Transaction = Transaction.Inner;
@@ -142,7 +140,7 @@ namespace System.Data.OleDb
             if (count > parameters.Count)
             {
                 command.Dispose();
-                throw new OleDbException("No value given for one or more required parameters.", null);
+                throw new OleDbException("The command has fewer parameters than its query needs.", null);
             }
             for (int i = 0; i < count; i++)
                 command.Parameters.Add(new SqliteParameter("@p" + (i + 1), parameters[i].BindValue));
@@ -230,19 +228,11 @@ namespace System.Data.OleDb
             set { items[index] = value; }
         }
 
-        public new OleDbParameter this[string parameterName]
-        {
-            get { return items[IndexOf(parameterName)]; }
-            set { items[IndexOf(parameterName)] = value; }
-        }
-
         public OleDbParameter Add(OleDbParameter value)
         {
             items.Add(value);
             return value;
         }
-
-        public OleDbParameter Add(string parameterName, OleDbType oleDbType) { return Add(new OleDbParameter(parameterName, oleDbType)); }
 
         public OleDbParameter AddWithValue(string parameterName, object value) { return Add(new OleDbParameter(parameterName, value)); }
         public OleDbParameter Add(string parameterName, object value) { return AddWithValue(parameterName, value); }
