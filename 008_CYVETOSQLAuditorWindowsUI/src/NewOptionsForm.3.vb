@@ -74,6 +74,7 @@ Partial Public Class NewOptionsForm
 
         ' Load the Standard columns
         LoadStandardColumnData()
+        AddHandler dsStandardColumns.tblOptionStandardColumns.RowChanged, AddressOf dsStandardColumnsRowChanged
 
         GenerateDataTypeTable()
         dgvStandardColumns.AutoGenerateColumns = False
@@ -277,8 +278,8 @@ Partial Public Class NewOptionsForm
         dt.Columns.Add(ETempTableField_RuleDataType.DataTypeFrom.ToString)
         dt.Columns.Add(ETempTableField_RuleDataType.DataTypeTo.ToString)
         dt.Columns.Add(ETempTableField_RuleDataType.DataTypeString.ToString)
-        ' Upper bound 2 means three slots, one each for Rule3, Rule4 and Rule5. All three rules
-        ' must exist, because they are used without a check for Nothing.
+        ' One slot each for the nchar, nvarchar and ntext rules. All three rules must exist,
+        ' because they are used without a check for Nothing.
         Dim dataTypeCheck() As RuleDatatypeCheck = New RuleDatatypeCheck(2) {}
         dataTypeCheck(0) = RuleCollection.GetRule(ERuleID.RuleDatatypeNcharToChar)
         dataTypeCheck(1) = RuleCollection.GetRule(ERuleID.RuleDatatypeNvarcharToVarchar)
@@ -313,7 +314,7 @@ Partial Public Class NewOptionsForm
     End Sub
 
     ''' <summary>
-    ''' Rule6 must exist, because its option is read without a check for Nothing.
+    ''' RuleDatatypeBitToSmallInt must exist, because its option is read without a check for Nothing.
     ''' </summary>
     Private Sub LoadRuleNumericDataTypeOptions()
         Dim NumericRuleDataTypeCheck As RuleDatatypeCheck = RuleCollection.GetRule(ERuleID.RuleDatatypeBitToSmallInt)
@@ -466,7 +467,7 @@ Partial Public Class NewOptionsForm
     ''' built once at the end. Finally clears the flag even on an exception, so later recalculation
     ''' is not left switched off.
     ''' </summary>
-    Private Sub SelectAllPreDefinedCharactersClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SelectAllPreDefinedCharactersClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSelectPredefinedCharacters.Click
 
         Try
             isFromSelectAllCheckbox = True
@@ -539,7 +540,7 @@ Partial Public Class NewOptionsForm
     ''' <summary>
     ''' Disabled grid rows take the grid's background color, so they look inactive.
     ''' </summary>
-    Private Sub dgvEnabledChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub dgvEnabledChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvRuleDataTypeCheck.EnabledChanged
         If dgvRuleDataTypeCheck.Enabled Then
             dgvRuleDataTypeCheck.RowsDefaultCellStyle.BackColor = Drawing.Color.FromKnownColor(Drawing.KnownColor.Window)
         Else

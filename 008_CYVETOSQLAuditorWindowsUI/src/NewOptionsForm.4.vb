@@ -11,7 +11,7 @@ Partial Public Class NewOptionsForm
 
 #Region " Rule Data Type Check "
 
-    Private Sub CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvRuleDataTypeCheck.CellClick
         ' Only clicks on column 1 of a data row open the combo. Any other click, including a
         ' header click, hides it.
         If (e.RowIndex >= 0 AndAlso e.ColumnIndex = 1) Then
@@ -21,7 +21,7 @@ Partial Public Class NewOptionsForm
         End If
     End Sub
 
-    Private Sub CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs)
+    Private Sub CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgvRuleDataTypeCheck.CellFormatting
         ' ColumnIndex is compared with DisplayIndex, and the two agree only while the columns keep
         ' their designed order.
         If e.ColumnIndex = colDataTypeChangeTo.DisplayIndex Then
@@ -81,11 +81,11 @@ Partial Public Class NewOptionsForm
         FromDataTypeComboBox.SelectedItem = dgvRuleDataTypeCheck.Rows(lastRow).Cells(columnIndex).Value.ToString()
     End Sub
 
-    Private Sub ComboBoxLostFocus(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ComboBoxLostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles FromDataTypeComboBox.LostFocus
         FromDataTypeComboBox.Visible = False
     End Sub
 
-    Private Sub ComboBoxSelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ComboBoxSelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles FromDataTypeComboBox.SelectedIndexChanged
         If lastRow >= 0 Then
             dgvRuleDataTypeCheck.Rows(lastRow).Cells(1).Value = FromDataTypeComboBox.SelectedItem.ToString()
             ' Index 0 maps to item 1 and index 1 maps to item 0, so cell 3 gets the other entry of
@@ -95,7 +95,7 @@ Partial Public Class NewOptionsForm
         End If
     End Sub
 
-    Private Sub RuleDataTypeValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+    Private Sub RuleDataTypeValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvRuleDataTypeCheck.CellValueChanged
         Call OptionsValueChanged(sender, e)
     End Sub
 
@@ -536,12 +536,12 @@ Partial Public Class NewOptionsForm
         System.Diagnostics.Process.Start(DirectCast(sender, LinkLabel).Tag.ToString())
     End Sub
 
-    Private Sub chkDataTypeConsistentCheckedStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkDataTypeConsistentCheckedStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDataTypeConsistent.CheckedChanged
         pnlDataTypeText.Enabled = chkDataTypeConsistent.Checked
         OptionsValueChanged(sender, e)
     End Sub
 
-    Private Sub rdbForEnglishCharacters_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rdbForEnglishCharacters_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdbForEnglishCharacters.CheckedChanged, rdbForUnicodeCharacters.CheckedChanged, rdbForCustomizeCharacters.CheckedChanged
         'Set the rules use database default data type
         If sender Is rdbForCustomizeCharacters Then
             dgvRuleDataTypeCheck.Enabled = True

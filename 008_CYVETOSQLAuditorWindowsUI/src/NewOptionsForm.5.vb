@@ -331,7 +331,7 @@ txtInvalidCharInDataOtherChar.TextChanged, chkInvalidCharacterColumns.CheckedCha
     ''' </summary>
     ''' <param name="sender">Objects that trigger this click (eg. button)</param>
     ''' <param name="e">Click arguments</param>
-    Private Sub UpdateStandardColumn_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdateStandardColumn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNewStandardColumn.Click, btnEditStandardColumn.Click
         Dim dr() As DataRow = dsStandardColumns.tblOptionStandardColumns.Select(String.Format("{0}='timestamp'", dsStandardColumns.tblOptionStandardColumns.DatatypeColumn.ColumnName))
 
         ' Timestamp may be chosen only when no row has it yet, or when the row being edited is
@@ -396,10 +396,10 @@ txtInvalidCharInDataOtherChar.TextChanged, chkInvalidCharacterColumns.CheckedCha
         Me.btnDeleteStandardColumn.Enabled = dsStandardColumns.tblOptionStandardColumns.Count > 0
     End Sub
 
-    Private Sub btnDeleteStandardColumn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDeleteStandardColumn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteStandardColumn.Click
         If SqlAuditorMessageBox.WaringOkCancel(String.Format("Delete '{0}'?", Me.dgvStandardColumns.CurrentRow.Cells(0).Value.ToString())) = DialogResult.OK Then
             ' delete row from datagridview
-            Me.dgvStandardColumns.Rows.Remove(dgvStandardColumns.CurrentRow)
+            CType(Me.dgvStandardColumns.CurrentRow.DataBoundItem, DataRowView).Delete()
 
             ' enable reset all button
             Me.btnResetStandardColumn.Enabled = True
@@ -423,7 +423,7 @@ txtInvalidCharInDataOtherChar.TextChanged, chkInvalidCharacterColumns.CheckedCha
         tblOptionStandardColumns.GetAll(dsStandardColumns)
     End Sub
 
-    Private Sub btnStandardColumnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnStandardColumnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetStandardColumn.Click
         If Me.GetUserConfirmed Then
             Me.ResetStandardColumn()
         End If

@@ -38,18 +38,17 @@ namespace CYVETO.Framework.WindowsUI
 
 		public DataEntryControl()
 		{
-			m_okButton = NewButton("OK", DialogResult.OK);
-			m_cancelButton = NewButton("Cancel", DialogResult.Cancel);
-			m_applyButton = NewButton("&Apply", DialogResult.None);
+			m_okButton = NewButton("OK");
+			m_cancelButton = NewButton("Cancel");
+			m_applyButton = NewButton("&Apply");
 			Size = new Size(360, 40);
 		}
 
-		private Button NewButton(string text, DialogResult result)
+		private Button NewButton(string text)
 		{
 			Button button = new Button();
 			button.Size = new Size(75, 23);
 			button.Text = text;
-			button.DialogResult = result;
 			button.Click += new EventHandler(button_Click);
 			Controls.Add(button);
 			return button;
@@ -150,6 +149,8 @@ namespace CYVETO.Framework.WindowsUI
 			{
 				form.AcceptButton = ButtonOf(m_acceptButton);
 				form.CancelButton = ButtonOf(m_formCancelButton);
+				// The form's CancelButton takes DialogResult Cancel, which would close the form before CancelClicked.
+				ButtonOf(m_formCancelButton).DialogResult = DialogResult.None;
 			}
 			base.OnLoad(e);
 		}
@@ -180,6 +181,11 @@ namespace CYVETO.Framework.WindowsUI
 			if (handler != null)
 			{
 				handler(this, e);
+			}
+			Form form = FindForm();
+			if (form != null && sender != m_applyButton)
+			{
+				form.DialogResult = sender == m_okButton ? DialogResult.OK : DialogResult.Cancel;
 			}
 		}
 	}

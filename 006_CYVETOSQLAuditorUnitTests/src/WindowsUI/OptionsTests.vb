@@ -1,5 +1,9 @@
 Imports NUnit.Framework
+Imports CYVETO.Framework.Data
+Imports CYVETO.SQLAuditor.Business
+Imports CYVETO.SQLAuditor.Business.Rules
 Imports CYVETO.SQLAuditor.Common
+Imports CYVETO.SQLAuditor.WindowsUI
 
 Namespace WindowsUITests
 
@@ -56,6 +60,67 @@ Public Class OptionsTests
         Finally
             AppDomain.Unload(domain)
             Configuration.DatabaseCollation = before
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Opens the Options form, adds a standard column with the tab's New button and its edit form,
+    ''' then presses the form's OK or Cancel; returns the forms that showed besides those two.
+    ''' </summary>
+    Private Shared Function AddStandardColumnThen(ByVal columnName As String, ByVal button As String) As String
+        Dim shown As String = String.Empty
+        Dim form As New NewOptionsForm
+        Dim timer As New Timer With {.Interval = 300}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                       If TypeOf f Is StandardColumnEditForm Then
+                                           f.Controls.Find("txtColumnName", True)(0).Text = columnName
+                                           CType(f.Controls.Find("cmbDataType", True)(0), ComboBox).SelectedItem = "varchar"
+                                           ButtonOf(f, "OK").PerformClick()
+                                       ElseIf f IsNot form Then
+                                           shown &= f.GetType().Name
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+        AddHandler form.Shown, Sub()
+                                   CType(form.Controls.Find("dgdUserDefinedNamingConvention", True)(0), TabControl).SelectedTab = CType(form.Controls.Find("tpgStandardColumn", True)(0), TabPage)
+                                   CType(form.Controls.Find("btnNewStandardColumn", True)(0), Button).PerformClick()
+                                   ButtonOf(form, button).PerformClick()
+                               End Sub
+        timer.Start()
+        Try
+            form.ShowDialog()
+        Finally
+            timer.Stop()
+        End Try
+        Return shown
+    End Function
+
+    Private Shared Function ButtonOf(ByVal form As Form, ByVal text As String) As Button
+        Return form.Controls.Find("dataEntryControl1", True)(0).Controls.OfType(Of Button)().Single(Function(b) b.Text = text)
+    End Function
+
+    <Test()> _
+    Public Sub StandardColumnAddedInOptionsIsKeptByOkAndNotByCancel()
+        Dim dataFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".mdb")
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "NorreTorData2002.mdb"), dataFile)
+        CYVETOGeneral.gstrCnnStrAccessAuditorData = ConnectionStringMaker.GetOleDbAccessConnectionString(dataFile)
+        Configuration.CnnStringForNorreTorData2002 = CYVETOGeneral.gstrCnnStrAccessAuditorData
+        Configuration.IsNoDatabaseSelected = True
+        CYVETOGeneral.RuleCollection = New SQLAuditorRuleCollection
+        ' OK reloads the rules page, which the program's start creates.
+        GetType(NewOptionsForm).Assembly.GetType("CYVETO.SQLAuditor.WindowsUI.Startup").GetMethod("CreatePages", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing)
+        Try
+            Assert.AreEqual(String.Empty, AddStandardColumnThen("ModifiedBy", "OK"))
+            Assert.AreEqual(String.Empty, AddStandardColumnThen("CancelledBy", "Cancel"))
+
+            Dim kept As String = "SELECT COUNT(*) FROM tblOptionStandardColumns WHERE ColumnName = '{0}'"
+            Assert.AreEqual(1, CInt(clsLocalDataHandling.GetScalarFromAccessDB(String.Format(kept, "ModifiedBy"), CommandType.Text)))
+            Assert.AreEqual(0, CInt(clsLocalDataHandling.GetScalarFromAccessDB(String.Format(kept, "CancelledBy"), CommandType.Text)))
+        Finally
+            CYVETOGeneral.RuleCollection = Nothing
+            IO.File.Delete(dataFile)
         End Try
     End Sub
 
