@@ -45,7 +45,11 @@ Public Class SQLScript
         Next
     End Sub
 
-    Public Sub AppendComment(ByVal text As String)
+    ''' <summary>
+    ''' isNewLineBefore True puts a blank line before the comment.
+    ''' </summary>
+    Public Sub AppendComment(ByVal text As String, Optional ByVal isNewLineBefore As Boolean = False)
+        If isNewLineBefore Then AppendNewLine()
         AppendLine("-- " & text)
     End Sub
 

@@ -140,8 +140,8 @@ Public Class Page05b1Relationships
             If Me.chkCascadeUpdate.Checked Then objCascaceUpdate = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.SetTrue Else objCascaceUpdate = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.SetFalse
             If Me.chkCascadeDelete.Checked Then objCascaceDelete = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.SetTrue Else objCascaceDelete = CYVETO.SQLAuditor.Business.Rules.PropertyChangeType.SetFalse
 
-            ' Each option is passed as Enable or Disable. An unchecked box maps to Disable and
-            ' never to a value that leaves the property alone.
+            ' Each option is passed as SetTrue or SetFalse. An unchecked box maps to SetFalse and
+            ' never to NoChange, which leaves the property alone.
             strScript = CYVETO.SQLAuditor.Business.Rules.RuleRelationshipCheck.GenerateScriptRelationshipsChange( _
                 RELATIONSHIP_SCRIPT_TITLE, _
                 RELATIONSHIP_SCRIPT_DESC_UPDATE, _
@@ -259,6 +259,8 @@ Public Class Page05b1Relationships
                     objRelation.Name = strFKName
                     objRelation.ReferencedTableName = strPKTable
                     objRelation.TableName = strFKTable
+                    objRelation.ReferencedTableOwner = CYVETOGeneral.SQLServerCurr.Databases.Current.Tables(strPKTable).Owner
+                    objRelation.TableOwner = CYVETOGeneral.SQLServerCurr.Databases.Current.Tables(strFKTable).Owner
 
                     objRelation.IsChecked = blnEnforceRelationship
                     objRelation.IsUpdateCascade = blnCascadeUpdate
@@ -277,7 +279,7 @@ Public Class Page05b1Relationships
                     objPKColumn.ObjectName = strPKTable
                     objRelation.ColumnsReferenced.Add(objPKColumn)
 
-                    objScript.AppendComment("Table: [" & strFKTable & "], Foreign Key: [" & strFKName & "]")
+                    objScript.AppendComment("Table: [" & strFKTable & "], Foreign Key: [" & strFKName & "]", False)
                     objScript.AppendPrintStatement("Creating Foreign Key: " & strFKName)
 
                     ' Existing rows are validated against the new constraint only when the box is

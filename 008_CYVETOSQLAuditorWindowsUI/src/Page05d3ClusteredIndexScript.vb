@@ -68,6 +68,19 @@ Partial Public Class Page05d3ClusteredIndexScript
         Dim objTable As SQLSchemaTable = CYVETOGeneral.SQLServerCurr.Databases.Current.Tables(m_strTableName)
         Dim objColumn As SQLSchemaColumn = objTable.Columns(m_strColumnName)
         Dim objIndex As SQLSchemaIndex
+        ' The page is shared by every pass, so the flags and choices start again from the table
+        ' chosen.
+        tableHasPrimaryKey = False
+        isPrimaryKeyColumn = False
+        primarykeyIsClustered = False
+        optPrimaryKey.Enabled = True
+        optNonUnique.Enabled = True
+        optUnique.Enabled = True
+        optNonUnique.Checked = True
+        txtFillFactor.Text = "0"
+        chkPadIndex.Checked = False
+        chkStatistics.Checked = False
+        chkIgnoreDuplicateKey.Checked = False
         ' A table can hold only one primary key, so an existing one on any column disables the
         ' Primary Key option.
         For Each objIndex In objTable.Indexes

@@ -14,7 +14,7 @@ Public Class Page05f2ForeignKeyColumn
     Private _title As String = "Foreign Key Columns"
     Private _description As String = "Tick the columns that should get a FOREIGN KEY constraint."
 
-    Private dgvCandidates As New DataGridView
+    Private WithEvents dgvCandidates As New DataGridView
     Private m_candidates As DataTable
 
     Public Sub New()
@@ -33,16 +33,6 @@ Public Class Page05f2ForeignKeyColumn
         Me.Description = _description
     End Sub
 
-    ''' <summary>
-    ''' The ticked candidates, as rows of qrySchemaColumnsForeignKeyCandidates.
-    ''' </summary>
-    Friend ReadOnly Property SelectedCandidates() As DataRow()
-        Get
-            dgvCandidates.EndEdit()
-            Return m_candidates.Select("Selected = True")
-        End Get
-    End Property
-
     Private Function Next_Init() As Boolean
         Dim ds As New qrySchemaColumnsForeignKeyCandidatesDataSet
         qrySchemaColumnsForeignKeyCandidatesService.Instance.GetAll(ds)
@@ -54,13 +44,20 @@ Public Class Page05f2ForeignKeyColumn
             row("Selected") = Not IsDBNull(row("enabled")) AndAlso CInt(row("enabled")) <> 0
         Next
         dgvCandidates.DataSource = m_candidates
+        Me.NextButtonState.Enabled = m_candidates.Rows.Count > 0
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The grid makes its columns when it is bound, which on the first visit comes after
+    ''' Next_Init, once the page is shown; the helper columns are hidden then.
+    ''' </summary>
+    Private Sub dgvCandidates_DataBindingComplete(ByVal sender As Object, ByVal e As DataGridViewBindingCompleteEventArgs) Handles dgvCandidates.DataBindingComplete
         For Each col As DataGridViewColumn In dgvCandidates.Columns
             col.ReadOnly = col.Name <> "Selected"
             col.Visible = col.Name = "Selected" OrElse col.Name = "ForeignKeyTable" OrElse col.Name = "ForeignKeyColumn" OrElse col.Name = "ForeignKeyDatatype" OrElse col.Name = "ReferencedTableColumnDatatype"
         Next
-        Me.NextButtonState.Enabled = m_candidates.Rows.Count > 0
-        Return True
-    End Function
+    End Sub
 
     Public Overrides Function SetNextPage(ByVal e As WizardButtonClickedEventArgs) As Boolean
         Return Next_Init()
@@ -69,6 +66,8 @@ Public Class Page05f2ForeignKeyColumn
     Protected Overrides Sub OnNextClicked(ByVal e As WizardButtonClickedEventArgs)
         MyBase.OnNextClicked(e)
         Dim execStartTime As Date = Date.Now
+        dgvCandidates.EndEdit()
+        Startup.Page05f3ForeignKeyScript.ForeignKeyConstraints = New DataView(m_candidates, "Selected = True", String.Empty, DataViewRowState.CurrentRows)
         If Startup.Page05f3ForeignKeyScript.SetNextPage(e) Then
             e.TargetPage = Startup.Page05f3ForeignKeyScript
             Startup.Page05f3ForeignKeyScript.AddTimeTaken(Date.Now.Subtract(execStartTime))

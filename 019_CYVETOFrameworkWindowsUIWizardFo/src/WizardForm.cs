@@ -88,6 +88,9 @@ namespace CYVETO.Framework.WindowsUI.WizardForms
 			bottomPanel.Dock = DockStyle.Bottom;
 			bottomPanel.Size = new Size(632, 48);
 			wizardHost.CancelClicked += new EventHandler(WizardHost_CancelClicked);
+			// Each layout of the footer places its buttons again, hidden ones too, so a button that
+			// a page hid while the form was scaled comes back in its place when shown.
+			bottomPanel.Layout += new LayoutEventHandler(BottomPanel_Layout);
 
 			ctlStatusBar.Dock = DockStyle.Bottom;
 			ctlStatusBar.Visible = false;
@@ -166,6 +169,11 @@ namespace CYVETO.Framework.WindowsUI.WizardForms
 			x -= wizardHost.BackButton.Width;
 			wizardHost.BackButton.Location = new Point(x, 13);
 			cancel.Anchor = wizardHost.NextButton.Anchor = wizardHost.BackButton.Anchor = AnchorStyles.Bottom | AnchorStyles.Right;
+		}
+
+		private void BottomPanel_Layout(object sender, LayoutEventArgs e)
+		{
+			LayoutFooterButtons();
 		}
 
 		private void WizardHost_CancelClicked(object sender, EventArgs e)

@@ -70,17 +70,23 @@ Public Class RulesResultsTests
 
     <Test()> _
     Public Sub ProcessAllJoinsTheScriptOfEachRuleWithProblems()
+        ' The ntext rule is disabled in a copy that is not registered: its one row is the notice.
+        Dim ntext As SQLAuditorRuleBase = Rule("RuleDatatypeNtextToText")
+        ntext.Selected = True
         Assert.IsTrue(New RulesEngine().ProcessRules(True))
+        Assert.AreEqual(ERuleStatus.RedCross, ntext.Status)
         Dim spaces As SQLAuditorRuleBase = Rule("RuleObjectNameHasSpace")
         spaces.Status = ERuleStatus.RedCross
         Dim isCancelled As Boolean = True
 
-        Dim script As String = GenerateScriptProgressWorker.Start(New ArrayList(New Object() {spaces}), isCancelled)
+        Dim script As String = GenerateScriptProgressWorker.Start(New ArrayList(New Object() {spaces, ntext}), isCancelled)
 
         Assert.IsFalse(isCancelled)
         StringAssert.StartsWith("Print 'Begin of rule " & spaces.RuleIntID.ToString.PadLeft(2, "0"c), script)
         StringAssert.Contains("[Customer List]", script)
         StringAssert.Contains("[Order Details]", script)
+        StringAssert.Contains("disabled in the unregistered version", script)
+        StringAssert.Contains("Print 'End of rule " & ntext.RuleIntID.ToString.PadLeft(2, "0"c), script)
     End Sub
 
 End Class

@@ -6,6 +6,9 @@ Imports CYVETO.SQLAuditor.Business.Schema
 Imports CYVETO.SQLAuditor.Business.Wizards
 Imports CYVETO.SQLAuditor.RAD.BusinessService
 Imports CYVETO.SQLAuditor.RAD.Data
+Imports CYVETO.SQLAuditor.WindowsUI
+Imports FuelAdvance.Components.Windows.Wizards
+Imports System.Reflection
 
 Namespace WindowsUITests
 
@@ -51,6 +54,31 @@ Public Class WizardsTests
         Return settings
     End Function
 
+    Private Const Members As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static Or BindingFlags.Instance
+
+    ''' <summary>A page or form of the program's Startup module, made as the program makes them at start.</summary>
+    Private Shared Function Startup(ByVal name As String) As Object
+        CYVETO.SQLAuditor.RAD.Common.CommonFactory.ConnectionString = CYVETOGeneral.gstrCnnStrAccessAuditorData
+        Dim startupModule As Type = GetType(TaskForm).Assembly.GetType("CYVETO.SQLAuditor.WindowsUI.Startup")
+        If startupModule.GetField("TaskForm", Members).GetValue(Nothing) Is Nothing Then startupModule.GetMethod("CreatePages", Members).Invoke(Nothing, Nothing)
+        Return startupModule.GetField(name, Members).GetValue(Nothing)
+    End Function
+
+    ''' <summary>Shows the page on the task form and clicks Next, as the wizard host does; returns the page shown then.</summary>
+    Private Shared Function ClickNext(ByVal page As WizardPage) As WizardPage
+        Dim host As WizardHostControl = CType(Startup("TaskForm"), TaskForm).WizardHost
+        host.ActivePage = page
+        Dim e As New WizardButtonClickedEventArgs
+        page.GetType().GetMethod("OnNextClicked", Members).Invoke(page, New Object() {e})
+        If e.TargetPage IsNot Nothing Then host.ActivePage = e.TargetPage
+        Return host.ActivePage
+    End Function
+
+    Private Shared Function ScriptShown() As String
+        Dim analyzer As PageQueryAnalyzer = CType(Startup("PageQueryAnalyzer"), PageQueryAnalyzer)
+        Return CType(GetType(PageQueryAnalyzer).GetProperty("txtScript", Members).GetValue(analyzer, Nothing), TextBox).Text
+    End Function
+
     <Test()> _
     Public Sub PrimaryKeyWizardScriptsTheChosenColumn()
         Dim column As String = CandidateColumn(New PrimaryKeyStrategy, "Order Details")
@@ -74,6 +102,24 @@ Public Class WizardsTests
         StringAssert.Contains("[" & column & "]", script)
     End Sub
 
+    ''' <summary>The shared script page, first for a key column of a table whose key is not clustered, then for a table without a key.</summary>
+    <Test()> _
+    Public Sub ClusteredIndexWizardScriptsEachPassForItsOwnTable()
+        Dim page As Page05d3ClusteredIndexScript = CType(Startup("Page05d3ClusteredIndexScript"), Page05d3ClusteredIndexScript)
+        Dim scripts As New List(Of String)
+        For Each pass As String() In New String()() {New String() {"tblEmployeeTerritoriesHistory", "EmployeeID"}, New String() {"Order Details", "ProductName"}}
+            GetType(Page05d3ClusteredIndexScript).GetField("m_strTableName", Members).SetValue(page, pass(0))
+            GetType(Page05d3ClusteredIndexScript).GetField("m_strColumnName", Members).SetValue(page, pass(1))
+            Assert.IsTrue(page.SetNextPage(New WizardButtonClickedEventArgs))
+            Assert.IsInstanceOf(Of PageQueryAnalyzer)(ClickNext(page))
+            scripts.Add(ScriptShown())
+        Next
+        StringAssert.Contains("Recreating Primary Key as a Clustered Index", scripts(0))
+        StringAssert.Contains("CLUSTERED INDEX", scripts(1))
+        StringAssert.Contains("[ProductName]", scripts(1))
+        StringAssert.DoesNotContain("Primary Key", scripts(1))
+    End Sub
+
     <Test()> _
     Public Sub TimestampWizardScriptsTablesWithoutTimestamp()
         Dim tables As DataTable = CYVETOGeneral.SQLServerCurr.Databases.Current.Tables.GetTablesWithoutTimestampColumn()
@@ -93,24 +139,25 @@ Public Class WizardsTests
         StringAssert.Contains("ON UPDATE CASCADE", script)
     End Sub
 
+    ''' <summary>With the sample's two foreign keys removed, step 2 ticks both columns and step 3, the relationships page, scripts them.</summary>
     <Test()> _
-    Public Sub ForeignKeyWizardListsAColumnThatLacksItsForeignKey()
+    Public Sub ForeignKeyWizardScriptsTheTickedColumnsThroughTheRelationshipsPage()
         Using cnn As New OleDb.OleDbConnection(CYVETOGeneral.gstrCnnStrAccessAuditorData)
             cnn.Open()
-            Dim cmd As New OleDb.OleDbCommand("DELETE FROM [schemaKeys] WHERE [Name] = ?", cnn)
-            cmd.Parameters.AddWithValue("@Name", "fk_OrderDetails_Orders")
+            Dim cmd As New OleDb.OleDbCommand("DELETE FROM [schemaKeys]", cnn)
             cmd.ExecuteNonQuery()
         End Using
-        CYVETO.SQLAuditor.RAD.Common.CommonFactory.ConnectionString = CYVETOGeneral.gstrCnnStrAccessAuditorData
-        Dim ds As New qrySchemaColumnsForeignKeyCandidatesDataSet
-        Dim service As New qrySchemaColumnsForeignKeyCandidatesService
-        service.GetAll(ds)
-        service.DbConnection.Connection.Close()
-        Dim candidates As DataTable = ds.Tables("qrySchemaColumnsForeignKeyCandidates")
-        Assert.AreEqual(1, candidates.Rows.Count)
-        Assert.AreEqual("Order Details", candidates.Rows(0)("ForeignKeyTable"))
-        Assert.AreEqual("OrderID", candidates.Rows(0)("ForeignKeyColumn"))
-        Assert.AreEqual("Orders.OrderID (int)", candidates.Rows(0)("ReferencedTableColumnDatatype"))
+        Dim columns As Page05f2ForeignKeyColumn = CType(Startup("Page05f2ForeignKeyColumn"), Page05f2ForeignKeyColumn)
+        Assert.IsTrue(columns.SetNextPage(New WizardButtonClickedEventArgs))
+        Dim options As WizardPage = ClickNext(columns)
+        Assert.IsInstanceOf(Of Page05b1Relationships)(options)
+        Assert.IsInstanceOf(Of PageQueryAnalyzer)(ClickNext(options))
+
+        Dim script As String = ScriptShown()
+        StringAssert.Contains("Run this script to add relationships", script)
+        StringAssert.Contains("[FK_Orders_CustomerID_tblCustomers_CustomerID] FOREIGN KEY", script)
+        StringAssert.Contains("[FK_Order Details_OrderID_Orders_OrderID] FOREIGN KEY", script)
+        StringAssert.Contains(") REFERENCES [dbo].[Orders]", script)
     End Sub
 
     <Test()> _
