@@ -1,9 +1,7 @@
 Imports NUnit.Framework
-Imports CYVETO.Framework.Data
 Imports CYVETO.SQLAuditor.Business
 Imports CYVETO.SQLAuditor.Business.DataAnalysis
 Imports CYVETO.SQLAuditor.Business.Rules
-Imports CYVETO.SQLAuditor.Business.Schema
 Imports CYVETO.SQLAuditor.Common
 
 ''' <summary>
@@ -40,10 +38,7 @@ Public Class DataAnalysisTests
         End Function
 
         Public Function Run(ByVal dataFile As String) As Integer()
-            CYVETOGeneral.gstrCnnStrAccessAuditorData = ConnectionStringMaker.GetOleDbAccessConnectionString(dataFile)
-            Configuration.CnnStringForNorreTorData2002 = CYVETOGeneral.gstrCnnStrAccessAuditorData
-            CYVETOGeneral.SQLServerCurr = New SQLSchemaServer(CYVETOGeneral.gstrCnnStrAccessAuditorData)
-            CYVETOGeneral.RuleCollection = New SQLAuditorRuleCollection
+            DataFileFixture.UseDataFile(dataFile)
             Dim rule As SQLAuditorRuleBase = CYVETOGeneral.RuleCollection.GetRule("RuleObjectNameHasSpace")
             For Each one As SQLAuditorRuleBase In CYVETOGeneral.RuleCollection
                 one.Selected = one Is rule
@@ -84,9 +79,7 @@ Public Class DataAnalysisTests
         ''' rule's AgreeTimes and DisagreeTimes from the analysis read back.
         ''' </summary>
         Public Function ChangeVote(ByVal dataFile As String) As Integer()
-            CYVETOGeneral.gstrCnnStrAccessAuditorData = ConnectionStringMaker.GetOleDbAccessConnectionString(dataFile)
-            Configuration.CnnStringForNorreTorData2002 = CYVETOGeneral.gstrCnnStrAccessAuditorData
-            CYVETOGeneral.RuleCollection = New SQLAuditorRuleCollection
+            DataFileFixture.UseDataFile(dataFile)
             Dim rule As SQLAuditorRuleBase = CYVETOGeneral.RuleCollection.GetRule("RuleObjectNameHasSpace")
             Dim manager As New DataAnalysisManager("server", "database")
             Dim answered As New Threading.AutoResetEvent(False)
@@ -102,70 +95,30 @@ Public Class DataAnalysisTests
         End Function
     End Class
 
+    Private Shared Function NewStandIn() As StandInDomain
+        Return New StandInDomain("CYVETO.RuleUsageLogging.WebService", "SQLAuditorDataAnalysisService.asmx")
+    End Function
+
     <Test()> _
     Public Sub RulesRun_QueuesRuleUsageOffline_SendsItOnline_AndReadsAnalysis()
-        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        probe.Start()
-        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
-        probe.Stop()
-        Dim store As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xml")
-        Dim server As New Threading.Thread(Sub() Global.WebServices.Program.Main(New String() {port.ToString(), store}))
-        server.IsBackground = True
-        server.Start()
-
-        Dim dataFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".mdb")
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "NorreTorData2002.mdb"), dataFile)
-        Dim config As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".config")
-        IO.File.WriteAllText(config, "<configuration><appSettings><add key=""CYVETO.RuleUsageLogging.WebService"" value=""http://127.0.0.1:" & _
-            port & "/SQLAuditorDataAnalysisService.asmx"" /></appSettings></configuration>")
-        Dim setup As New AppDomainSetup
-        setup.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory
-        setup.ConfigurationFile = config
-        Dim domain As AppDomain = AppDomain.CreateDomain("DataAnalysis", Nothing, setup)
-        Try
-            Dim runner As Runner = CType(domain.CreateInstanceAndUnwrap(GetType(Runner).Assembly.FullName, GetType(Runner).FullName), Runner)
-            Dim result() As Integer = runner.Run(dataFile)
+        Dim dataFile As String = DataFileFixture.CopyDataFile()
+        Using standIn As StandInDomain = NewStandIn()
+            Dim result() As Integer = standIn.Create(Of Runner)().Run(dataFile)
             Assert.AreEqual(1, result(0), "rows queued offline")
             Assert.AreEqual(1, result(1), "the queued row holds the rule run")
             Assert.AreEqual(0, result(2), "rows left after sending")
             Assert.AreEqual(1, result(3), "SelectedTimes in the analysis")
-        Finally
-            AppDomain.Unload(domain)
-            IO.File.Delete(config)
-            IO.File.Delete(dataFile)
-            IO.File.Delete(store)
-        End Try
+        End Using
+        IO.File.Delete(dataFile)
     End Sub
 
     <Test()> _
     Public Sub ChangedVote_ReplacesTheContactsEarlierVoteInTheAnalysis()
-        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        probe.Start()
-        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
-        probe.Stop()
-        Dim store As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xml")
-        Dim server As New Threading.Thread(Sub() Global.WebServices.Program.Main(New String() {port.ToString(), store}))
-        server.IsBackground = True
-        server.Start()
-
-        Dim dataFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".mdb")
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "NorreTorData2002.mdb"), dataFile)
-        Dim config As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".config")
-        IO.File.WriteAllText(config, "<configuration><appSettings><add key=""CYVETO.RuleUsageLogging.WebService"" value=""http://127.0.0.1:" & _
-            port & "/SQLAuditorDataAnalysisService.asmx"" /></appSettings></configuration>")
-        Dim setup As New AppDomainSetup
-        setup.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory
-        setup.ConfigurationFile = config
-        Dim domain As AppDomain = AppDomain.CreateDomain("Vote", Nothing, setup)
-        Try
-            Dim runner As Runner = CType(domain.CreateInstanceAndUnwrap(GetType(Runner).Assembly.FullName, GetType(Runner).FullName), Runner)
-            Assert.AreEqual(New Integer() {0, 1}, runner.ChangeVote(dataFile), "AgreeTimes and DisagreeTimes after agree, then disagree")
-        Finally
-            AppDomain.Unload(domain)
-            IO.File.Delete(config)
-            IO.File.Delete(dataFile)
-            IO.File.Delete(store)
-        End Try
+        Dim dataFile As String = DataFileFixture.CopyDataFile()
+        Using standIn As StandInDomain = NewStandIn()
+            Assert.AreEqual(New Integer() {0, 1}, standIn.Create(Of Runner)().ChangeVote(dataFile), "AgreeTimes and DisagreeTimes after agree, then disagree")
+        End Using
+        IO.File.Delete(dataFile)
     End Sub
 
 End Class

@@ -59,11 +59,14 @@ Friend Class WebServiceHelper
 
     Public Shared Function GetRegistrationService() As  CYVETO.Framework.Registration.CYVETOWebService.Registration
         If m_RegService Is Nothing Then
+            ' The settings are read before the proxy is made: making a proxy may change which
+            ' settings file the host reads.
+            Dim url As String = WebServiceUrl
             m_RegService = New CYVETO.Framework.Registration.CYVETOWebService.Registration()
             m_RegService.PreAuthenticate = True
 
             ' Set the Url of the webservice (Live or Dev)
-            m_RegService.Url = WebServiceUrl
+            m_RegService.Url = url
             m_RegService.Credentials = New NetworkCredential(WebServiceUserName, WebServicePassword, WebServiceDomain)
             m_RegService.Proxy = WebProxy.GetDefaultProxy
             If (Not (m_RegService.Proxy Is Nothing)) Then
@@ -75,11 +78,12 @@ Friend Class WebServiceHelper
     End Function
     Public Shared Function GetPaymentService() As  CYVETO.Framework.Registration.CYVETOPaymentSystem.PaymentSystem
         If m_PaymentService Is Nothing Then
+            Dim url As String = WebServiceUrlPaymentSystem
             m_PaymentService = New CYVETO.Framework.Registration.CYVETOPaymentSystem.PaymentSystem
             m_PaymentService.PreAuthenticate = True
 
             ' Set the Url of the webservice (Live or Dev)
-            m_PaymentService.Url = WebServiceUrlPaymentSystem
+            m_PaymentService.Url = url
             m_PaymentService.Credentials = New NetworkCredential(WebServiceUserName, WebServicePassword, WebServiceDomain)
             m_PaymentService.Proxy = WebProxy.GetDefaultProxy
             If (Not (m_PaymentService.Proxy Is Nothing)) Then

@@ -1,7 +1,5 @@
 Imports NUnit.Framework
-Imports CYVETO.Framework.Data
 Imports CYVETO.SQLAuditor.Business
-Imports CYVETO.SQLAuditor.Business.Rules
 Imports CYVETO.SQLAuditor.Common
 Imports CYVETO.SQLAuditor.WindowsUI
 
@@ -103,12 +101,9 @@ Public Class OptionsTests
 
     <Test()> _
     Public Sub StandardColumnAddedInOptionsIsKeptByOkAndNotByCancel()
-        Dim dataFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".mdb")
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "NorreTorData2002.mdb"), dataFile)
-        CYVETOGeneral.gstrCnnStrAccessAuditorData = ConnectionStringMaker.GetOleDbAccessConnectionString(dataFile)
-        Configuration.CnnStringForNorreTorData2002 = CYVETOGeneral.gstrCnnStrAccessAuditorData
+        Dim dataFile As String = DataFileFixture.CopyDataFile()
+        DataFileFixture.UseDataFile(dataFile)
         Configuration.IsNoDatabaseSelected = True
-        CYVETOGeneral.RuleCollection = New SQLAuditorRuleCollection
         ' OK reloads the rules page, which the program's start creates.
         GetType(NewOptionsForm).Assembly.GetType("CYVETO.SQLAuditor.WindowsUI.Startup").GetMethod("CreatePages", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing)
         Try
@@ -126,27 +121,12 @@ Public Class OptionsTests
 
     <Test()> _
     Public Sub LoginAndWebRegistrationAreRefusedByTheLicenceServer()
-        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        probe.Start()
-        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
-        probe.Stop()
-        Dim store As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".xml")
-        Dim server As New Threading.Thread(Sub() Global.WebServices.Program.Main(New String() {port.ToString(), store}))
-        server.IsBackground = True
-        server.Start()
-        ' The address that the settings' CYVETO.Registration.WebService names, here a free port.
-        Dim service As CYVETO.Framework.Registration.CYVETOWebService.Registration = CYVETO.Framework.Registration.WebServiceHelper.GetRegistrationService()
-        Dim url As String = service.Url
-        service.Url = "http://127.0.0.1:" & port & "/RegistrationWebService/Registration_v2.asmx"
-        Try
-            Dim result() As String = New Runner().LoginThenRegister().Split(","c)
+        Using standIn As New StandInDomain("CYVETO.Registration.WebService", "RegistrationWebService/Registration_v2.asmx")
+            Dim result() As String = standIn.Create(Of Runner)().LoginThenRegister().Split(","c)
             ' LoginForm then shows "Can't connect to CYVETO servers..." and no contact is kept.
             Assert.AreEqual(CYVETO.Framework.Registration.LoginResult.ConnectionFailed.ToString(), result(0))
             StringAssert.Contains("refuses", result(1))
-        Finally
-            service.Url = url
-            IO.File.Delete(store)
-        End Try
+        End Using
     End Sub
 
 End Class
