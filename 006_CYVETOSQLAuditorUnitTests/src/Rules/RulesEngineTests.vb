@@ -1,39 +1,16 @@
 Imports NUnit.Framework
-Imports CYVETO.Framework.Data
 Imports CYVETO.SQLAuditor.Common
 Imports CYVETO.SQLAuditor.Business
 Imports CYVETO.SQLAuditor.Business.Rules
-Imports CYVETO.SQLAuditor.Business.Schema
 
 Namespace Rules
 
 ''' <summary>
-''' Runs rules over a copy of the local data file NorreTorData2002.mdb, whose sample schema stands in
-''' for a database read from SQL Server.
+''' Runs rules, and keeps their votes and options, over a copy of the local data file.
 ''' </summary>
 <TestFixture()> _
 Public Class RulesEngineTests
-
-    Private dataFile As String
-
-    <SetUp()> _
-    Public Sub UseCopyOfDataFile()
-        dataFile = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".mdb")
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "NorreTorData2002.mdb"), dataFile)
-        CYVETOGeneral.gstrCnnStrAccessAuditorData = ConnectionStringMaker.GetOleDbAccessConnectionString(dataFile)
-        CYVETOGeneral.SQLServerCurr = New SQLSchemaServer(CYVETOGeneral.gstrCnnStrAccessAuditorData)
-        CYVETOGeneral.RuleCollection = New SQLAuditorRuleCollection
-    End Sub
-
-    <TearDown()> _
-    Public Sub DeleteCopy()
-        CYVETOGeneral.RuleCollection = Nothing
-        IO.File.Delete(dataFile)
-    End Sub
-
-    Private Shared Function Rule(ByVal ruleID As String) As SQLAuditorRuleBase
-        Return CYVETOGeneral.RuleCollection.GetRule(ruleID)
-    End Function
+    Inherits DataFileFixture
 
     ''' <summary>Selects the given rules only and runs them through the engine.</summary>
     Private Shared Function Run(ByVal ParamArray ruleIDs() As String) As Boolean
@@ -53,26 +30,6 @@ Public Class RulesEngineTests
         Next
         Return names.ToArray()
     End Function
-
-    <Test()> _
-    Public Sub ProcessRulesRecordsEachSelectedRuleWithItsCount()
-        Dim engine As New RulesEngine
-        Dim announced As New List(Of String)
-        AddHandler engine.RuleBeforeProcessing, Sub(sender, e) announced.Add(e.RuleIDCurrent & " " & e.RuleProcessedCount & "/" & e.RuleSelectedCount)
-        For Each r As SQLAuditorRuleBase In CYVETOGeneral.RuleCollection
-            r.Selected = (r.RuleID = "RuleObjectNameHasSpace" OrElse r.RuleID = "RuleTableMissingPrimaryKey")
-        Next
-
-        Assert.IsTrue(engine.ProcessRules(True))
-
-        Assert.AreEqual(New String() {"RuleObjectNameHasSpace 0/2", "RuleTableMissingPrimaryKey 1/2"}, announced.ToArray())
-        Assert.AreEqual(New String() {"Customer List", "Order Details"}, ReportNames("RuleObjectNameHasSpace"))
-        Assert.AreEqual(New String() {"Order Details"}, ReportNames("RuleTableMissingPrimaryKey"))
-        Assert.AreEqual(2, Rule("RuleObjectNameHasSpace").RuleReportGeneratedResult.RecordsAffected)
-        Assert.AreEqual("1", clsLocalDataHandling.GetScalarFromAccessDB("SELECT RecordAffected FROM tblRule WHERE RuleID = 'RuleTableMissingPrimaryKey'", CommandType.Text).ToString())
-        Assert.IsFalse(Rule("RuleTableMissingTimestamp").IsProcessed)
-        Assert.IsEmpty(ReportNames("RuleTableMissingTimestamp"))
-    End Sub
 
     <Test()> _
     Public Sub ProcessRulesStopsWhenCancelled()
@@ -133,6 +90,22 @@ Public Class RulesEngineTests
         Assert.AreEqual(agree, voted.AgreeTimes)
         Assert.AreEqual(disagree + 1, voted.DisagreeTimes)
         Assert.AreEqual(ERuleAgreement.Disagree, RuleVoteCachedDataBusiness.GetLastVote(voted.RuleIntID, 7))
+    End Sub
+
+    <Test()> _
+    Public Sub RuleOptionSavedWithTheRulesIsLoadedWithThemAgain()
+        Dim saved As RuleColumnConsistentPrimaryKey = CType(Rule("RuleColumnConsistentPrimaryKey"), RuleColumnConsistentPrimaryKey)
+        saved.MyRuleOption.OtherSuffix = "Key"
+        saved.MyRuleOption.IsDefaultSuffix = False
+        ' What the Options form's OK does; the next start makes the rules anew.
+        CYVETOGeneral.RuleCollection.SaveAll()
+        Dim loaded As RuleColumnConsistentPrimaryKey = CType(New SQLAuditorRuleCollection().GetRule("RuleColumnConsistentPrimaryKey"), RuleColumnConsistentPrimaryKey)
+        Dim suffix As String = loaded.MyRuleOption.OtherSuffix
+        Dim isDefault As Boolean = loaded.MyRuleOption.IsDefaultSuffix
+        loaded.ResetRuleOptions()
+
+        Assert.AreEqual("Key", suffix)
+        Assert.IsFalse(isDefault)
     End Sub
 
 End Class

@@ -1,8 +1,6 @@
 Imports NUnit.Framework
-Imports CYVETO.Framework.Data
 Imports CYVETO.SQLAuditor.Business
 Imports CYVETO.SQLAuditor.Business.Rules
-Imports CYVETO.SQLAuditor.Business.Schema
 Imports CYVETO.SQLAuditor.Common
 Imports CYVETO.SQLAuditor.WindowsUI
 
@@ -14,32 +12,15 @@ Namespace WindowsUITests
 ''' </summary>
 <TestFixture()> _
 Public Class RulesResultsTests
-
-    Private dataFile As String
+    Inherits DataFileFixture
 
     <SetUp()> _
-    Public Sub UseCopyOfDataFile()
-        dataFile = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".mdb")
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "NorreTorData2002.mdb"), dataFile)
-        CYVETOGeneral.gstrCnnStrAccessAuditorData = ConnectionStringMaker.GetOleDbAccessConnectionString(dataFile)
-        Configuration.CnnStringForNorreTorData2002 = CYVETOGeneral.gstrCnnStrAccessAuditorData
+    Public Sub SelectTwoRulesInNoDatabaseMode()
         Configuration.IsNoDatabaseSelected = True
-        CYVETOGeneral.SQLServerCurr = New SQLSchemaServer(CYVETOGeneral.gstrCnnStrAccessAuditorData)
-        CYVETOGeneral.RuleCollection = New SQLAuditorRuleCollection
         For Each r As SQLAuditorRuleBase In CYVETOGeneral.RuleCollection
             r.Selected = (r.RuleID = "RuleObjectNameHasSpace" OrElse r.RuleID = "RuleTableMissingPrimaryKey")
         Next
     End Sub
-
-    <TearDown()> _
-    Public Sub DeleteCopy()
-        CYVETOGeneral.RuleCollection = Nothing
-        IO.File.Delete(dataFile)
-    End Sub
-
-    Private Shared Function Rule(ByVal ruleID As String) As SQLAuditorRuleBase
-        Return CYVETOGeneral.RuleCollection.GetRule(ruleID)
-    End Function
 
     <Test()> _
     Public Sub RulesPageRunRecordsSelectedRulesUnderTheProgressForm()
@@ -48,6 +29,8 @@ Public Class RulesResultsTests
         Assert.AreEqual(2, Rule("RuleObjectNameHasSpace").RuleReportGeneratedResult.RecordsAffected)
         Assert.AreEqual(1, Rule("RuleTableMissingPrimaryKey").RuleReportGeneratedResult.RecordsAffected)
         Assert.AreEqual(3, CInt(clsLocalDataHandling.GetScalarFromAccessDB("SELECT COUNT(*) FROM tblReport", CommandType.Text)))
+        Assert.AreEqual("1", clsLocalDataHandling.GetScalarFromAccessDB("SELECT RecordAffected FROM tblRule WHERE RuleID = 'RuleTableMissingPrimaryKey'", CommandType.Text).ToString())
+        Assert.IsFalse(Rule("RuleTableMissingTimestamp").IsProcessed)
         Assert.AreEqual(2, CYVETOGeneral.RuleCollection.RuleTableForDisplay.Select("Problems > 0").Length)
     End Sub
 
