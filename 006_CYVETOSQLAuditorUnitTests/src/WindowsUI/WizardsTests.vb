@@ -1,5 +1,4 @@
 Imports NUnit.Framework
-Imports CYVETO.Framework.Data
 Imports CYVETO.SQLAuditor.Business
 Imports CYVETO.SQLAuditor.Business.Rules
 Imports CYVETO.SQLAuditor.Business.Schema
@@ -17,23 +16,7 @@ Namespace WindowsUITests
 ''' </summary>
 <TestFixture()> _
 Public Class WizardsTests
-
-    Private dataFile As String
-
-    <SetUp()> _
-    Public Sub UseCopyOfDataFile()
-        dataFile = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".mdb")
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "NorreTorData2002.mdb"), dataFile)
-        CYVETOGeneral.gstrCnnStrAccessAuditorData = ConnectionStringMaker.GetOleDbAccessConnectionString(dataFile)
-        CYVETOGeneral.SQLServerCurr = New SQLSchemaServer(CYVETOGeneral.gstrCnnStrAccessAuditorData)
-        CYVETOGeneral.RuleCollection = New SQLAuditorRuleCollection
-    End Sub
-
-    <TearDown()> _
-    Public Sub DeleteCopy()
-        CYVETOGeneral.RuleCollection = Nothing
-        IO.File.Delete(dataFile)
-    End Sub
+    Inherits DataFileFixture
 
     ''' <summary>The table list and first candidate column that the index wizard's pages 1 and 2 offer.</summary>
     Private Shared Function CandidateColumn(ByVal strategy As IndexStrategy, ByVal tableName As String) As String
@@ -64,14 +47,14 @@ Public Class WizardsTests
         Return startupModule.GetField(name, Members).GetValue(Nothing)
     End Function
 
-    ''' <summary>Shows the page on the task form and clicks Next, as the wizard host does; returns the page shown then.</summary>
-    Private Shared Function ClickNext(ByVal page As WizardPage) As WizardPage
-        Dim host As WizardHostControl = CType(Startup("TaskForm"), TaskForm).WizardHost
-        host.ActivePage = page
-        Dim e As New WizardButtonClickedEventArgs
-        page.GetType().GetMethod("OnNextClicked", Members).Invoke(page, New Object() {e})
-        If e.TargetPage IsNot Nothing Then host.ActivePage = e.TargetPage
-        Return host.ActivePage
+    ''' <summary>Shows the page on the task form and presses its Next or Back button; returns the page shown then.</summary>
+    Private Shared Function Press(ByVal page As WizardPage, ByVal button As String) As WizardPage
+        Dim form As TaskForm = CType(Startup("TaskForm"), TaskForm)
+        form.WizardHost.ActivePage = page
+        form.Show()
+        If button = "Back" Then form.WizardHost.BackButton.PerformClick() Else form.WizardHost.NextButton.PerformClick()
+        form.Hide()
+        Return form.WizardHost.ActivePage
     End Function
 
     Private Shared Function ScriptShown() As String
@@ -89,34 +72,26 @@ Public Class WizardsTests
         StringAssert.Contains("[" & column & "]", script)
     End Sub
 
+    ''' <summary>The shared script page, first for a key column of a table whose key is not clustered, then for the column that page 2 offers of a table without a key.</summary>
     <Test()> _
-    Public Sub ClusteredIndexWizardScriptsTheChosenColumn()
+    Public Sub ClusteredIndexWizardScriptsEachPassForItsOwnTable()
         ' Every sample column is 100% unique, outside the default 10-40% band, so the user widens it.
         Dim strategy As New ClusteredIndexStrategy
         strategy.ClusteredExcandidateMax = 100
         Dim column As String = CandidateColumn(strategy, "Order Details")
-        Dim rule As RuleTableMissingClusteredIndex = CType(clsLocalDataHandling.GetRuleByName("RuleTableMissingClusteredIndex"), RuleTableMissingClusteredIndex)
-        Dim script As String = rule.ScriptGenerate("Order Details", column, IndexSettings())
-        StringAssert.Contains("CLUSTERED INDEX", script)
-        StringAssert.Contains("[Order Details]", script)
-        StringAssert.Contains("[" & column & "]", script)
-    End Sub
-
-    ''' <summary>The shared script page, first for a key column of a table whose key is not clustered, then for a table without a key.</summary>
-    <Test()> _
-    Public Sub ClusteredIndexWizardScriptsEachPassForItsOwnTable()
         Dim page As Page05d3ClusteredIndexScript = CType(Startup("Page05d3ClusteredIndexScript"), Page05d3ClusteredIndexScript)
         Dim scripts As New List(Of String)
-        For Each pass As String() In New String()() {New String() {"tblEmployeeTerritoriesHistory", "EmployeeID"}, New String() {"Order Details", "ProductName"}}
+        For Each pass As String() In New String()() {New String() {"tblEmployeeTerritoriesHistory", "EmployeeID"}, New String() {"Order Details", column}}
             GetType(Page05d3ClusteredIndexScript).GetField("m_strTableName", Members).SetValue(page, pass(0))
             GetType(Page05d3ClusteredIndexScript).GetField("m_strColumnName", Members).SetValue(page, pass(1))
             Assert.IsTrue(page.SetNextPage(New WizardButtonClickedEventArgs))
-            Assert.IsInstanceOf(Of PageQueryAnalyzer)(ClickNext(page))
+            Assert.IsInstanceOf(Of PageQueryAnalyzer)(Press(page, "Next"))
             scripts.Add(ScriptShown())
         Next
         StringAssert.Contains("Recreating Primary Key as a Clustered Index", scripts(0))
         StringAssert.Contains("CLUSTERED INDEX", scripts(1))
-        StringAssert.Contains("[ProductName]", scripts(1))
+        StringAssert.Contains("[Order Details]", scripts(1))
+        StringAssert.Contains("[" & column & "]", scripts(1))
         StringAssert.DoesNotContain("Primary Key", scripts(1))
     End Sub
 
@@ -147,11 +122,13 @@ Public Class WizardsTests
             Dim cmd As New OleDb.OleDbCommand("DELETE FROM [schemaKeys]", cnn)
             cmd.ExecuteNonQuery()
         End Using
-        Dim columns As Page05f2ForeignKeyColumn = CType(Startup("Page05f2ForeignKeyColumn"), Page05f2ForeignKeyColumn)
-        Assert.IsTrue(columns.SetNextPage(New WizardButtonClickedEventArgs))
-        Dim options As WizardPage = ClickNext(columns)
+        Dim intro As WizardPage = CType(Startup("Page05f1ForeignKeyIntro"), WizardPage)
+        Assert.AreSame(intro, Press(Press(intro, "Next"), "Back"))
+        Dim columns As WizardPage = Press(intro, "Next")
+        Assert.IsInstanceOf(Of Page05f2ForeignKeyColumn)(columns)
+        Dim options As WizardPage = Press(columns, "Next")
         Assert.IsInstanceOf(Of Page05b1Relationships)(options)
-        Assert.IsInstanceOf(Of PageQueryAnalyzer)(ClickNext(options))
+        Assert.IsInstanceOf(Of PageQueryAnalyzer)(Press(options, "Next"))
 
         Dim script As String = ScriptShown()
         StringAssert.Contains("Run this script to add relationships", script)
