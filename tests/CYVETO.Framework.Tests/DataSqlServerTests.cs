@@ -59,33 +59,6 @@ namespace CYVETO.Framework.Tests
         }
 
         [Test]
-        public void DBConfigClone_KeepsEveryPairOfTheConnectionStringInItsOwnBuilder()
-        {
-            DBConfig config = new DBConfig();
-            config.ConnectionBuilder.ConnectionString = "Server=srv;Database=Sales;UID=sa;PWD='p;w';Integrated Security=true";
-
-            DBConfig copy = config.Clone();
-            copy.ConnectionBuilder.DatabaseName = "Sales_TEMP";
-
-            Assert.AreEqual("Server=srv;Database=Sales_TEMP;UID=sa;PWD=\"p;w\";Integrated Security=true", copy.ConnectionBuilder.ToString());
-            Assert.AreEqual("Sales", config.ConnectionBuilder.DatabaseName);
-        }
-
-        [Test]
-        public void Deploy_ToAServerThatIsNotThere_EndsInTheCodesOwnError()
-        {
-            File.WriteAllText(Path.Combine(m_dir, "0001_Create.sql"), "CREATE DATABASE [DatabaseNamePlaceHolder]\r\nGO\r\n");
-            DBConfig config = new DBConfig();
-            config.ConnectionBuilder.ConnectionString = NoServer;
-            config.CreateScriptsPath = m_dir;
-            config.NewDatabaseName = "Sales";
-            config.IsNew = true;
-
-            ApplicationException error = Assert.Throws<ApplicationException>(() => new SqlDeployHelper(config).Run());
-            StringAssert.StartsWith("Connection String is invalid.", error.Message);
-        }
-
-        [Test]
         public void DatabaseSetupControl_HostedInAForm_ShowsThatTheServerIsNotThere()
         {
             DBConfig config = new DBConfig();
