@@ -67,7 +67,10 @@ Friend Class LockHelper
 
     Public Shared Function GetLockKey() As String
 
-        Dim installationDate As DateTime = System.IO.Directory.GetCreationTime(Environment.SystemDirectory)
+        Dim systemDirectory As String = Environment.SystemDirectory
+        ' Mono leaves SystemDirectory empty; the runtime's own folder then dates the installation.
+        If systemDirectory = String.Empty Then systemDirectory = System.Runtime.InteropServices.RuntimeEnvironment.GetRuntimeDirectory()
+        Dim installationDate As DateTime = System.IO.Directory.GetCreationTime(systemDirectory)
 
         Return GetLockKey(GetVolumeSerialNumber("11A22B33"), installationDate)
 

@@ -63,15 +63,13 @@ namespace FuelAdvance.Components.Windows.Wizards
 
 		/// <summary>
 		/// The page shown. Setting it raises PageLeaving on the old page (which may cancel the
-		/// move) and PageEntered on the new one.
+		/// move) and PageEntered on the new one, also when it sets the page already shown.
 		/// </summary>
 		public WizardPage ActivePage
 		{
 			get { return activePage; }
 			set
 			{
-				if (value == activePage)
-					return;
 				if (activePage != null)
 				{
 					if (!activePage.Leave(this))

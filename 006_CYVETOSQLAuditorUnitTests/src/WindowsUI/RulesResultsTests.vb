@@ -72,6 +72,37 @@ Public Class RulesResultsTests
         StringAssert.Contains("Print 'End of rule " & ntext.RuleIntID.ToString.PadLeft(2, "0"c), script)
     End Sub
 
+    ''' <summary>Two limitation links of the run-script notice, one after the other, each show their own rule.</summary>
+    <Test()> _
+    Public Sub EachLimitationLinkOfTheNoticeShowsItsOwnRule()
+        Dim rules As New ArrayList
+        For Each ruleID As String In New String() {"RuleObjectNameHasSpace", "RuleTableMissingPrimaryKey"}
+            Rule(ruleID).HTMLMessageWhyScriptCantAlwaysRun = "The script of " & ruleID & " cannot always run."
+            rules.Add(Rule(ruleID))
+        Next
+        Dim taskForm As TaskForm = CType(WizardsTests.Startup("TaskForm"), TaskForm)
+        Dim limitation As Reflection.PropertyInfo = GetType(PageQueryLimitation).GetProperty("txtScriptLimitation", WizardsTests.Members)
+        Dim shown As New List(Of String)
+        ' Each link shows the task form as a dialog; the timer notes the text shown and closes it.
+        Dim closer As New Timer
+        AddHandler closer.Tick, Sub()
+                                    closer.Stop()
+                                    shown.Add(CType(limitation.GetValue(PageQueryLimitation.SingleTonPage, Nothing), RichTextBox).Text)
+                                    taskForm.Close()
+                                End Sub
+
+        Using notice As New RunScriptNoticeForm
+            notice.SetSkippedRulesDataSource(rules)
+            Dim more As DataGridViewColumn = CType(GetType(RunScriptNoticeForm).GetProperty("colMore", WizardsTests.Members).GetValue(notice, Nothing), DataGridViewColumn)
+            For row As Integer = 0 To 1
+                closer.Start()
+                GetType(RunScriptNoticeForm).GetMethod("dgvSkippedRules_CellContentClick", WizardsTests.Members).Invoke(notice, New Object() {Nothing, New DataGridViewCellEventArgs(more.Index, row)})
+            Next
+        End Using
+
+        CollectionAssert.AreEqual(New String() {"The script of RuleObjectNameHasSpace cannot always run.", "The script of RuleTableMissingPrimaryKey cannot always run."}, shown)
+    End Sub
+
 End Class
 
 End Namespace

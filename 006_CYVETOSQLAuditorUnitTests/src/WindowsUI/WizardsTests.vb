@@ -37,10 +37,10 @@ Public Class WizardsTests
         Return settings
     End Function
 
-    Private Const Members As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static Or BindingFlags.Instance
+    Friend Const Members As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static Or BindingFlags.Instance
 
     ''' <summary>A page or form of the program's Startup module, made as the program makes them at start.</summary>
-    Private Shared Function Startup(ByVal name As String) As Object
+    Friend Shared Function Startup(ByVal name As String) As Object
         CYVETO.SQLAuditor.RAD.Common.CommonFactory.ConnectionString = CYVETOGeneral.gstrCnnStrAccessAuditorData
         Dim startupModule As Type = GetType(TaskForm).Assembly.GetType("CYVETO.SQLAuditor.WindowsUI.Startup")
         If startupModule.GetField("TaskForm", Members).GetValue(Nothing) Is Nothing Then startupModule.GetMethod("CreatePages", Members).Invoke(Nothing, Nothing)

@@ -40,9 +40,18 @@ Namespace UnitTests
         <Test()> _
         Public Sub WizardWalksFromIntroToMethodAndBack()
             Using wizard As New WizardForm(NewRegistration(10))
+                wizard.Show()
                 wizard.PushPage(New ctl00Intro)
                 wizard.MoveNext()
                 Assert.IsInstanceOf(GetType(ctl02Method), wizard.CurrentPage)
+
+                ' The method page works out this machine's lock key on its own thread and shows it.
+                Dim pcID As TextBox = CType(wizard.CurrentPage, ctl02Method).txtPCID
+                Dim started As Date = Date.Now
+                Do While pcID.Text = String.Empty AndAlso Date.Now.Subtract(started).TotalSeconds < 10
+                    Application.DoEvents()
+                Loop
+                Assert.AreEqual(LockHelper.GetLockKey(), pcID.Text)
 
                 wizard.MovePrev()
                 Assert.IsInstanceOf(GetType(ctl00Intro), wizard.CurrentPage)
