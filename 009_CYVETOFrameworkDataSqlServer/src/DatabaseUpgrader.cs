@@ -101,8 +101,8 @@ namespace CYVETO.Framework.Data.SqlServer
 		}
 		protected virtual void OnSQLFileProcessFinished(SQLFileFinishedEventArgs e)
 		{
-			// bolSuccess follows the last finished event, so the value UpgradeDatabase returns
-			// after a SqlException depends on earlier runs of this instance.
+			// bolSuccess follows the last finished event. UpgradeDatabase sets it to false
+			// after a SqlException.
 			bolSuccess = e.IsSuccess;
 			if (this.sqlFileProcessFinishedHandler != null)
 			{
@@ -597,6 +597,7 @@ namespace CYVETO.Framework.Data.SqlServer
 			}
 			catch (SqlException exp)
 			{
+				bolSuccess = false;
 				mLastError = new UpgradeDatabaseErrorArgs(exp);
 				OnUpgradeDatabaseError(mLastError);
 			}
@@ -792,7 +793,7 @@ namespace CYVETO.Framework.Data.SqlServer
 							trans.Rollback();
 						}
 						// The SqlException is rethrown after rollback. UpgradeDatabase catches it,
-						// raises UpgradeDatabaseError and returns the last value of bolSuccess.
+						// raises UpgradeDatabaseError and returns false.
 						throw;
 					}
 				}
