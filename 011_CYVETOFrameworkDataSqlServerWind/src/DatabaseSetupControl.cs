@@ -268,7 +268,8 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 			
 			try
 			{
-				SqlConnection conn = new SqlConnection(Configuration.ConnectionBuilder.ConnectionString);
+				string queriedConnectionString = Configuration.ConnectionBuilder.ConnectionString;
+				SqlConnection conn = new SqlConnection(queriedConnectionString);
 				// sp_msForEachTable runs the quoted query once per table, with ? replaced by the
 				// table name. PARSENAME(..., 1) keeps only the bare table name. The temp table is
 				// created and dropped in this same batch, so each run starts empty.
@@ -295,7 +296,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 				// The background fill can finish after the user has picked another database. Rows
 				// are shown only if the connection string used for the query still matches the
 				// current configuration, so stale counts are dropped.
-				if (conn.ConnectionString.Equals(Configuration.ConnectionBuilder.ConnectionString))
+				if (queriedConnectionString.Equals(Configuration.ConnectionBuilder.ConnectionString))
 				{
 					PopulateRowCounts(ds);
 				}
