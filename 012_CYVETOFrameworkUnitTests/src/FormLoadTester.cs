@@ -60,6 +60,7 @@ namespace CYVETO.Framework.UnitTests
 		{
 			Form baseForm = new Form();
 			this.timeLimit = timeLimit;
+			slowForms.Clear();
 
 			Type[] types = asm.GetTypes();
 			
@@ -73,8 +74,12 @@ namespace CYVETO.Framework.UnitTests
 					{
 						// Create form
 						ConstructorInfo cons = frmType.GetConstructor(Type.EmptyTypes);
-						// Needs a public parameterless constructor; a type without one makes cons
-						// null and this call throws.
+						if (cons == null)
+						{
+							break;
+						}
+						// Needs a public parameterless constructor; a type without one is
+						// skipped.
 						Form frm = (Form)cons.Invoke(new object[0]);
 						// Measures only Show, not construction, using wall-clock time.
 						DateTime start = System.DateTime.Now;
@@ -96,7 +101,7 @@ namespace CYVETO.Framework.UnitTests
 				}				
 			}
 			
-			// slowForms is never cleared, so results from earlier calls still count here.
+			// slowForms is cleared at the start of each call, so only this call's results count here.
 			if (slowForms.Count > 0)
 			{
 				return false;
