@@ -41,6 +41,11 @@ namespace CYVETO.Framework.UnitTests
 					Console.WriteLine( exTemp.ToString() ); 
 					Console.WriteLine( "INNER EXCEPTION" );
 				}
+				WebException webEx = ex as WebException;
+				if(webEx != null)
+				{
+					resp = webEx.Response as HttpWebResponse;
+				}
 			}
 
 			finally
@@ -51,7 +56,7 @@ namespace CYVETO.Framework.UnitTests
 				}
 			}
 
-			return resp.StatusCode;
+			return resp != null ? resp.StatusCode : HttpStatusCode.NotFound;
 		}
 	}
 }
