@@ -345,6 +345,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
 
                     case 3:
                         this.WmMouseDown(ref msg, MouseButtons.Left, 2);
+                        this.OnDoubleClick(EventArgs.Empty);
                         return;
 
                     case 4:
@@ -369,6 +370,18 @@ namespace CYVETO.Framework.WindowsUI.Controls
                         this.WmBalloonClick();
                         return;
                 }
+            }
+            else if (msg.Msg == 0x111)
+            {
+                // A menu command carries the item id in the low word of WParam and a zero LParam.
+                if (msg.LParam == IntPtr.Zero)
+                {
+                    typeof(Control).Assembly.GetType("System.Windows.Forms.Command").InvokeMember("DispatchID", BindingFlags.Public | BindingFlags.NonPublic | BindingFlags.Static | BindingFlags.InvokeMethod, null, null, new object[] { msg.WParam.ToInt32() & 0xffff });
+                }
+            }
+            else if ((msg.Msg == 0x117) && (this.contextMenu != null))
+            {
+                this.contextMenu.GetType().InvokeMember("ProcessInitMenuPopup", BindingFlags.NonPublic | BindingFlags.Instance | BindingFlags.InvokeMethod, null, this.contextMenu, new object[] { msg.WParam });
             }
         }
 
@@ -462,8 +475,8 @@ namespace CYVETO.Framework.WindowsUI.Controls
 
         private void WmMouseDown(ref Message m, MouseButtons button, int clicks)
         {
-            // The coordinates are read from the low and high words of LParam.
-            this.OnMouseDown(new MouseEventArgs(button, clicks, (short) m.LParam, m.LParam.ToInt32() >> 16, 0)); 
+            // The coordinates are taken from the current cursor position.
+            this.OnMouseDown(new MouseEventArgs(button, clicks, Control.MousePosition.X, Control.MousePosition.Y, 0)); 
         }
 
         private void WmMouseUp(ref Message m, MouseButtons button, int clicks)
@@ -481,14 +494,14 @@ namespace CYVETO.Framework.WindowsUI.Controls
                     this.OnDoubleClick(EventArgs.Empty);
                 }
             }
-            this.OnMouseUp(new MouseEventArgs(button, clicks, (short) m.LParam, m.LParam.ToInt32() >> 16, 0));
+            this.OnMouseUp(new MouseEventArgs(button, clicks, Control.MousePosition.X, Control.MousePosition.Y, 0));
         }
 
         private void WmMouseMove(ref Message m)
         {
             // The button state comes from Control.MouseButtons, because the callback itself
             // carries no button information.
-            this.OnMouseMove(new MouseEventArgs(Control.MouseButtons, 0, (short) m.LParam, m.LParam.ToInt32() >> 16, 0));
+            this.OnMouseMove(new MouseEventArgs(Control.MouseButtons, 0, Control.MousePosition.X, Control.MousePosition.Y, 0));
         }
 
         private void WmBalloonClick()
