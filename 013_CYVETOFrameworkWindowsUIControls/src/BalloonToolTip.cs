@@ -454,9 +454,11 @@ namespace CYVETO.Framework.WindowsUI.Controls
 				{
 					//Since we can't modify a created tootlip class style, we recreate the whole tooltip.
 					this.DestroyHandle();
-					// Recreate before hooking events so that the new control is added to a fresh
-					// window by control_HandleCreated.
+					this.created.Clear();
+					// Recreate and re-add the existing tips before hooking events; the new control
+					// is added to the fresh window as soon as its handles exist.
 					this.CreateHandle();
+					this.CreateAllRegions();
 				}
 				
 				// Hooking up some events to capture control_HandleCreated & control_HandleDestroyed
@@ -726,8 +728,8 @@ namespace CYVETO.Framework.WindowsUI.Controls
 				}
 			}
 
-			// Runs on every call, even when the tool was not added, and re-hooks events each time.
-			if (this.showAlways) 
+			// Runs on every call once the tool has been added, and re-hooks events each time.
+			if (this.showAlways && this.created.ContainsKey(control)) 
 			{
 				this.SetTrackActive(control);
 			}
