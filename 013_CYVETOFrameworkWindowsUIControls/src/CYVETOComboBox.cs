@@ -238,8 +238,8 @@ namespace CYVETO.Framework.WindowsUI.Controls
 			else
 			{
 				// For non-string items the text shows the value, not the display text;
-				// SelectedValue must be non-null here or ToString throws.
-				m_TextBox.Text = m_ComboBox.SelectedValue.ToString();
+				// without a value (no DataSource) the item itself is shown.
+				m_TextBox.Text = (m_ComboBox.SelectedValue != null ? m_ComboBox.SelectedValue : m_ComboBox.SelectedItem).ToString();
 			}
 			// Focus goes back to the text box so the user can keep typing after picking an item.
 			m_TextBox.Select();
