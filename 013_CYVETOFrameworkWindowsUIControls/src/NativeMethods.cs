@@ -56,7 +56,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
         public static extern COLORREF SetTextColor(HandleRef hdc, COLORREF crColor);
 
         /// <summary>
-        /// Pass TRANSPARENT (defined below as 0) to draw text without filling its background.
+        /// Pass TRANSPARENT (defined below as 1) to draw text without filling its background.
         /// </summary>
         [DllImport("gdi32.dll", CharSet = CharSet.Auto)]
         public static extern int SetBkMode(HandleRef hdc, int nBkMode);
@@ -432,7 +432,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
         CBS_MIXEDPRESSED = 11,
         CBS_MIXEDDISABLED = 12,
 
-        TRANSPARENT = 0;
+        TRANSPARENT = 1;
 
         /// <summary>
         /// Wraps -1 into an unsigned value (0xFFFFFFFF) because MessageBeep takes a UINT; the
@@ -495,7 +495,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
         /// <summary>
         /// Set the tooltip title.
         /// </summary>
-        TTM_SETTITLE = WM_USER + 32,
+        TTM_SETTITLE = WM_USER + 33,
 
         /// <summary>
         /// Show the tooltip for a control.
