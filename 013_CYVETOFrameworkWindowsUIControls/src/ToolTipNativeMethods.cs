@@ -29,7 +29,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
         public IntPtr hbm;
         public Int32 cchTextMax;
         public Int32 fmt;
-        public Int32 lParam;
+        public IntPtr lParam;
         // _WIN32_IE >= 0x0300
         public Int32 iImage;
         /// <summary>
@@ -177,17 +177,17 @@ namespace CYVETO.Framework.WindowsUI.Controls
 
         #region TPMPARAMS
     /// <summary>
-    /// Native layout is cbSize followed by a RECT of left, top, right, bottom; field names here do
-    /// not follow that order, so the positions decide what is passed.
+    /// Native layout is cbSize followed by a RECT of left, top, right, bottom; fields here follow
+    /// that order, since the positions decide what is passed.
     /// </summary>
     [StructLayout(LayoutKind.Sequential, CharSet = CharSet.Auto)]
     internal struct TPMPARAMS
     {
         public int cbSize;
-        public int rcExclude_bottom;
         public int rcExclude_left;
-        public int rcExclude_right;
         public int rcExclude_top;
+        public int rcExclude_right;
+        public int rcExclude_bottom;
     }
     #endregion
 
