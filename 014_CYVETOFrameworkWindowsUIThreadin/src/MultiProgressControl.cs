@@ -42,6 +42,8 @@ namespace CYVETO.Framework.WindowsUI.Threading
 
 		private bool useRetryAbortCancelOnFailed;
 
+		private bool tasksCompletedRaised;
+
 		#region Public TaskCompleted and TasksCompleted Event Members
 
 		/// <summary>
@@ -565,6 +567,7 @@ namespace CYVETO.Framework.WindowsUI.Threading
 
 			//add items to view collection based on the process collection
 			TaskDetails = new TaskDetail[tasks.Count];
+			tasksCompletedRaised = false;
 
 			//refresh the controls (buttons etc)
 			taskDetailsListView_SelectedIndexChanged(null, System.EventArgs.Empty);
@@ -691,8 +694,8 @@ namespace CYVETO.Framework.WindowsUI.Threading
 			}
 			finally
 			{
-				// Set only on Retry, so the ordered chain does not also start the next task while
-				// the failed one is running again.
+				// Set on Retry or Abort, so the ordered chain does not also start the next task
+				// while the failed one is running again or after the rest were cancelled.
 				bool actionChosen = false;
 
 				//a background worker failed, decide what to do.
@@ -723,6 +726,7 @@ namespace CYVETO.Framework.WindowsUI.Threading
 
 						case (DialogResult.Abort):
 							//cancel all remaining tasks
+							actionChosen = true;
 							for (int i = index + 1; i < Tasks.Count; i++)
 								CancelTask(i, false);
 							// Abort cancels only the tasks after this one; in an unordered run,
@@ -872,9 +876,13 @@ namespace CYVETO.Framework.WindowsUI.Threading
 				mainProgressBar.Value = progress;
 				if (errorsListView.Items.Count > 0)
 					mTabControl.SelectedTab = errorsTabPage;
-				// This can fire more than once, because every later progress refresh that finds
-				// the same end state raises the completed event again.
-				OnTasksCompleted();
+				// Fires once per batch; later refreshes that find the same end state do not raise
+				// the completed event again.
+				if (!tasksCompletedRaised)
+				{
+					tasksCompletedRaised = true;
+					OnTasksCompleted();
+				}
 			}
 
 			//display completed summary
