@@ -25,6 +25,9 @@ namespace CYVETO.Framework.WindowsUI.Threading
         [DllImport("gdi32.dll")]
         static extern IntPtr SelectObject(HandleRef hdc, HandleRef hgdiobj);
 
+        [DllImport("gdi32.dll")]
+        static extern bool DeleteObject(HandleRef hObject);
+
         /// <summary>
         /// Windows API method used to determine what is the text length 
         /// that can fit on the “hortizontal” space of the control
@@ -62,18 +65,21 @@ namespace CYVETO.Framework.WindowsUI.Threading
                     // get handles for windows
                     HandleRef hdc = new HandleRef(g, ptrToGraphics);
 
-                    // ToHfont creates a GDI font handle that this method never deletes, so each
-                    // call keeps one more handle.
+                    // ToHfont creates a GDI font handle, which is deleted once the text is measured.
                     HandleRef hFont = new HandleRef(font, font.ToHfont());
 
                     // select object into device (g)
-                    SelectObject(hdc, hFont);
+                    IntPtr oldFont = SelectObject(hdc, hFont);
 
                     //  get length
-                    int length = System.Text.Encoding.Unicode.GetBytes(text).Length;
+                    int length = text.Length;
 
                     // call extern function
                     valid = GetTextExtentPoint32(hdc, text, length, ref size);
+
+                    // restore the previous font and delete the one created above
+                    SelectObject(hdc, new HandleRef(null, oldFont));
+                    DeleteObject(hFont);
                 }
                 finally
                 {
