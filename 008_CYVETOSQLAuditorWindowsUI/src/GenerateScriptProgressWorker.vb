@@ -64,6 +64,7 @@ Public Class GenerateScriptProgressWorker : Implements IProgressWorker
         ScriptBuilder.AppendLine(String.Format("Print 'End of rule {0} {1}'", rule.RuleIntID.ToString.PadLeft(2, "0"c), "-".PadLeft(32, "-"c)))
       End If
     Next
+    Return Not IsCancelled
   End Function
 
   Private Sub ChangeProgress(ByVal title As String, ByVal position As Integer)

@@ -283,6 +283,8 @@ namespace CYVETO.Framework.WindowsUI.Threading
 			// Reset the clock and the display before the worker starts, so the first tick and the
 			// first report don't mix with old values.
 			timeStarted = DateTime.Now;
+			taskState = TaskState.InProgress;
+			cancelButton.Text = "Cancel";
 			timeTakenTimer.Start();
 			detailsLabel.Text = String.Empty;
 			mainProgressBar.Value = mainProgressBar.Minimum;
@@ -351,8 +353,8 @@ namespace CYVETO.Framework.WindowsUI.Threading
 			TaskState state = TaskState.Completed;
 			try
 			{				
-				dlgt.EndInvoke(iar);
-				state = iar.IsCompleted ? TaskState.Completed : TaskState.Failed;
+				bool succeeded = dlgt.EndInvoke(iar);
+				state = succeeded ? TaskState.Completed : TaskState.Failed;
 				if(taskState != TaskState.InProgress)
 					state = taskState;  //Error from cancel or failure
 			}
