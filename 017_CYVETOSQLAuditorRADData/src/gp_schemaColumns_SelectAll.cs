@@ -385,6 +385,7 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			// Commit the transaction
 			this.trnIn.Commit();
+			this.sqlConIn.Close();
 		}
 		#endregion
 
@@ -401,7 +402,8 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		public void rollback_gp_schemaColumns_SelectAll(string savePtName)
 		{
 			// Roll back the transaction
-			this.trnIn.Rollback(savePtName);
+			this.trnIn.Rollback();
+			this.sqlConIn.Close();
 		}
 		#endregion		
 		#endregion
