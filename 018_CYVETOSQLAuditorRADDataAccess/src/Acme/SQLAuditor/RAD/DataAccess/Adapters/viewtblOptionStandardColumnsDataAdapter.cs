@@ -22,7 +22,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
         static viewtblOptionStandardColumnsDataAdapter() 
 		{
 			// Uses the default constructor, so the shared instance has no connection given to it
-			// here. Building it also resets the static identity command used by all instances.
+			// here.
 			m_Instance = new viewtblOptionStandardColumnsDataAdapter();
 		}
 

@@ -21,11 +21,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
     public abstract class viewtblOptionStandardColumnsDataAdapterBase : DataAccessObject
     {
 		/// <summary>
-		/// Shared by every instance because it is static, and every constructor call replaces it
-		/// with a new command, so the latest adapter built decides which command all instances use
-		/// to read back the identity.
+		/// Held by each instance, so every adapter reads back the identity with its own command.
 		/// </summary>
-		private static IDbCommand m_GetIdentityCommand;
+		private IDbCommand m_GetIdentityCommand;
 
 		/// <summary>
 		/// Runs the default constructor first, so the command names, table mapping and identity
@@ -86,6 +84,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			{
 				// Associate the Connection with the command and Retrieve Identity value
 				m_GetIdentityCommand.Connection = e.Command.Connection;
+				m_GetIdentityCommand.Transaction = e.Command.Transaction;
 				// Uses the connection of the insert that just ran, because the identity value only
 				// exists on that session. A null result, such as when no identity was made, fails
 				// here on ToString, and a value above the int range fails in int.Parse.
