@@ -24,9 +24,6 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 
         private static gp_tblOptionStandardColumns_SelectAllDataAdapter m_Instance;
 
-        /// <summary>
-        /// Creating the shared instance also resets the static identity command of the base class.
-        /// </summary>
         static gp_tblOptionStandardColumns_SelectAllDataAdapter()
         {
             m_Instance = new gp_tblOptionStandardColumns_SelectAllDataAdapter();

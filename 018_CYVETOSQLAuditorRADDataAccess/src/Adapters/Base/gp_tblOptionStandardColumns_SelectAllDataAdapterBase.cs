@@ -16,10 +16,10 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
     public abstract class gp_tblOptionStandardColumns_SelectAllDataAdapterBase : DataAccessObject
     {
         /// <summary>
-        /// Shared across all instances; each constructor call swaps it for a new command, and any
-        /// instance's handler then uses the newest one.
+        /// Owned by this instance; created in the constructor and used only by this instance's
+        /// handler.
         /// </summary>
-        private static IDbCommand m_GetIdentityCommand;
+        private IDbCommand m_GetIdentityCommand;
         protected gp_tblOptionStandardColumns_SelectAllDataAdapterBase(DatabaseConnection dbconnection)
             : this()
         {
@@ -52,6 +52,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
                 // @@IDENTITY only sees inserts on the same session, so the insert's own connection
                 // is used; a trigger inserting elsewhere would change the value.
                 m_GetIdentityCommand.Connection = e.Command.Connection;
+                m_GetIdentityCommand.Transaction = e.Command.Transaction;
                 // Throws FormatException when the insert made no identity value, since DBNull
                 // becomes an empty string.
                 e.Row["ColumnID"] =
