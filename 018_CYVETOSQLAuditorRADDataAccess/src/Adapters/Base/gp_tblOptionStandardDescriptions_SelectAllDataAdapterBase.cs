@@ -57,6 +57,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				// The identity query must run on the same connection as the insert, because
 				// @@IDENTITY is tracked per connection.
 				m_GetIdentityCommand.Connection = e.Command.Connection;
+				m_GetIdentityCommand.Transaction = e.Command.Transaction;
 				e.Row["ID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());
 				// Accepting changes marks the row unchanged, so setting the new ID does not queue
 				// it for another save.
