@@ -70,6 +70,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				// Must run on the same connection as the insert, since @@IDENTITY is scoped to the
 				// connection.
 				m_GetIdentityCommand.Connection = e.Command.Connection;
+				m_GetIdentityCommand.Transaction = e.Command.Transaction;
 				// Parsing the scalar's text throws if it is null, which happens when nothing was
 				// inserted with an identity.
 				e.Row["DataTypeID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());
