@@ -60,6 +60,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				// The identity query must run on the insert's own connection, or @@IDENTITY would
 				// report another session's value.
 				m_GetIdentityCommand.Connection = e.Command.Connection;
+				m_GetIdentityCommand.Transaction = e.Command.Transaction;
 				// int.Parse throws if the scalar is null or not an integer, for example when the
 				// insert produced no identity.
 				e.Row["ReportItemID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString()); 
