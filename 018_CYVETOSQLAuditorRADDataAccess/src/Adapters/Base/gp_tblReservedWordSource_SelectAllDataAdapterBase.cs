@@ -52,6 +52,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
                 // inserted. If an insert fires a trigger that inserts into another identity table,
                 // it returns that table's value instead.
                 m_GetIdentityCommand.Connection = e.Command.Connection;
+                m_GetIdentityCommand.Transaction = e.Command.Transaction;
                 // int.Parse throws when no identity exists, since ExecuteScalar then gives DBNull
                 // and it becomes an empty string.
                 e.Row["KeywordSourceID"] =
