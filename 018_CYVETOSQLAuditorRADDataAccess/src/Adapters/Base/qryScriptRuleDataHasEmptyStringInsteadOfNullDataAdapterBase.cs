@@ -67,8 +67,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			{
 				
 				// The query must run on the same connection as the insert, because @@IDENTITY is
-				// per connection; it sets no transaction of its own.
+				// per connection; it joins the insert's transaction as well.
 				m_GetIdentityCommand.Connection = e.Command.Connection;
+				m_GetIdentityCommand.Transaction = e.Command.Transaction;
 				// The scalar is read as text and parsed as int, so a null result or a value
 				// outside the int range throws here.
 				e.Row["ReportItemID"]= int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());
