@@ -27,10 +27,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 
 		protected string SelectByReportItemIDCommandName	= "gp_qryScriptRuleDatatypeDatetimeToSmalldatetime_SelectByReportItemID";
 		/// <summary>
-		/// Static, so every instance shares this one command, and each new instance replaces it
-		/// when its constructor runs.
+		/// Each instance has its own command, created when its constructor runs.
 		/// </summary>
-		static IDbCommand m_GetIdentityCommand;
+		IDbCommand m_GetIdentityCommand;
 
 		#region Constructor
         
@@ -67,6 +66,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			if (e.Status == UpdateStatus.Continue && e.StatementType == StatementType.Insert)
 			{
 				m_GetIdentityCommand.Connection = e.Command.Connection;
+				m_GetIdentityCommand.Transaction = e.Command.Transaction;
 				// The identity comes back as an object; it is turned into text and parsed, so a
 				// null result fails here.
 				e.Row["ReportItemID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());
