@@ -149,9 +149,11 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		/// <params name="IDbCommand">datbase command that will need the parameters</params>
 		protected override void AddDeleteCommandParameters( IDbCommand deleteCommand ) 
 		{
-			// Only the base parameters are added, so the delete procedure receives no values from
-			// this adapter to pick the row.
+			// The owner, object and column name identify the row for the delete procedure.
 			base.AddDeleteCommandParameters( deleteCommand );
+			deleteCommand.Parameters.Add( DataObjectFactory.CreateCommandParameter("@ObjectOwner", "ObjectOwner", OleDbType.VarWChar, 255 ) );
+			deleteCommand.Parameters.Add( DataObjectFactory.CreateCommandParameter("@ObjectName", "ObjectName", OleDbType.VarWChar, 255 ) );
+			deleteCommand.Parameters.Add( DataObjectFactory.CreateCommandParameter("@Name", "Name", OleDbType.VarWChar, 255 ) );
 			
 		}
 		
