@@ -71,6 +71,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 
                 // use the connection from after update event
                 m_GetIdentityCommand.Connection = e.Command.Connection;
+                m_GetIdentityCommand.Transaction = e.Command.Transaction;
 
                 // add the returning value to the row passed by the event
                 e.Row["ColumnID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());
