@@ -44,8 +44,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
             // value instead.
             m_GetIdentityCommand.CommandText = "SELECT @@IDENTITY";
 
-            // Subscribed per instance, but every handler writes through the one static command
-            // below.
+            // Subscribed per instance; each handler uses its own instance's command below.
             RowUpdated += new RowUpdatedEventHandler(Adapter_RowUpdated);
 		}
 		#endregion
@@ -53,10 +52,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		#region Insert Identity Method
 
         /// <summary>
-        /// Static, so all instances share it; each use repoints its Connection, and two adapters
-        /// running inserts at once would race on that field.
+        /// One per instance; each use repoints its Connection to the insert's connection.
         /// </summary>
-        private static IDbCommand m_GetIdentityCommand;
+        private IDbCommand m_GetIdentityCommand;
 
         private void Adapter_RowUpdated(object sender, System.Data.Common.RowUpdatedEventArgs e)
         {
@@ -64,10 +62,10 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
             // were skipped are left alone.
             if (e.Status == UpdateStatus.Continue && e.StatementType == StatementType.Insert)
             {
-                // Must run on the insert's own connection, since @@IDENTITY is per connection. The
-                // transaction is not set here, so on a connection with an open transaction the
-                // provider may refuse the command.
+                // Must run on the insert's own connection, since @@IDENTITY is per connection, and
+                // in the insert's transaction so the provider accepts the command.
                 m_GetIdentityCommand.Connection = e.Command.Connection;
+                m_GetIdentityCommand.Transaction = e.Command.Transaction;
                 // Goes through ToString and int.Parse, so a DBNull result (no identity made yet)
                 // becomes an empty string and throws FormatException; a value above Int32.MaxValue
                 // throws OverflowException.
