@@ -75,6 +75,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
         // @@IDENTITY is per connection, so the lookup must run on the same connection that
         // performed the insert or it returns another session's value.
         m_GetIdentityCommand.Connection = e.Command.Connection;
+        m_GetIdentityCommand.Transaction = e.Command.Transaction;
         // ExecuteScalar returns DBNull when no identity was generated on this connection, and
         // int.Parse then throws.
         e.Row["KeywordSourceID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());
