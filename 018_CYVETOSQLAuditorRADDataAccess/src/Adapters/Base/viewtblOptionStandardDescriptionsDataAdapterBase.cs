@@ -70,6 +70,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				// The identity query must run on the connection that did the insert. @@IDENTITY is
 				// kept per connection in SQL Server.
 				m_GetIdentityCommand.Connection = e.Command.Connection;
+				m_GetIdentityCommand.Transaction = e.Command.Transaction;
 				// The scalar is read through its text form. For example, a returned 42 becomes
 				// "42" and then the int 42.
 				e.Row["ID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());
