@@ -72,6 +72,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
                 // The query runs on the same connection as the insert, because @@IDENTITY is
                 // scoped to the connection it is read on.
                 m_GetIdentityCommand.Connection = e.Command.Connection;
+                m_GetIdentityCommand.Transaction = e.Command.Transaction;
                 // The scalar is converted through its string form; a null result would throw here
                 // instead of producing a key.
                 e.Row["KeywordSourceID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());	
