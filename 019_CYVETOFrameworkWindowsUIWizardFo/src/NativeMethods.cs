@@ -64,7 +64,7 @@ namespace CYVETO.Framework.WindowsUI.WizardForms
 
 		#region SetBkMode Constants
 
-		public const int TRANSPARENT = 0;
+		public const int TRANSPARENT = 1;
 
 		#endregion
 
