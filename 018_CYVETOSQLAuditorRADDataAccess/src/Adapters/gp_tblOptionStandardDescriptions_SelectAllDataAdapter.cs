@@ -15,10 +15,6 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 		{
 		}
 
-		/// <summary>
-		/// Creating this instance also runs the base constructor, which replaces the shared
-		/// identity command, as does creating any other instance.
-		/// </summary>
 		static gp_tblOptionStandardDescriptions_SelectAllDataAdapter()
 		{
 			m_Instance = new gp_tblOptionStandardDescriptions_SelectAllDataAdapter();

@@ -23,8 +23,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters
 		}
 	
 		/// <summary>
-		/// Creates the shared instance once; this also sets the static identity command in the base
-		/// class.
+		/// Creates the shared instance once.
 		/// </summary>
 		static gp_tblReport_SelectAllDataAdapter()
 		{

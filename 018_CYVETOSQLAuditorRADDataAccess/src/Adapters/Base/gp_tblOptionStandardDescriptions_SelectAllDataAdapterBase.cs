@@ -18,10 +18,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		}
 
 		/// <summary>
-		/// This field is static but reassigned by every constructor, so all instances share the
-		/// command created most recently.
+		/// Each instance has its own command, created by its constructor.
 		/// </summary>
-		private		static	IDbCommand m_GetIdentityCommand;
+		private		IDbCommand m_GetIdentityCommand;
 		
 		protected	string			SelectByIDCommandName	=	"gp_gp_tblOptionStandardDescriptions_SelectAll_SelectByID";
 

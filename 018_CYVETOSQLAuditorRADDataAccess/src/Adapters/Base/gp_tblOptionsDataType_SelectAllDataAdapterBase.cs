@@ -15,7 +15,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 	{
 
 		//Manages access to the db
-		private static IDbCommand m_GetIdentityCommand;
+		private IDbCommand m_GetIdentityCommand;
 
 		/// <summary>
 		/// The factory decides the provider, so every command and parameter made here follows its
@@ -51,8 +51,6 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			// updates land in the right table in the DataSet.
 			Adapter.TableMappings.Add("Table", "gp_tblOptionsDataType_SelectAll");
 
-			// The command is static, so every instance of this adapter shares it and the most
-			// recently constructed instance's factory supplies it.
 			m_GetIdentityCommand = this.DataObjectFactory.CreateCommand(CommandType.Text);
 			// SELECT @@IDENTITY returns the last identity made on the connection in any scope, so
 			// a trigger that inserts elsewhere could change the value read back.

@@ -17,10 +17,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 	public abstract class gp_tblReport_SelectAllDataAdapterBase : DataAccessObject
 	{	
 		/// <summary>
-		/// Static, so every instance shares one identity command; each new instance replaces it and
-		/// adds its own handler.
+		/// Each instance has its own identity command and adds its own handler.
 		/// </summary>
-		private static IDbCommand m_GetIdentityCommand; 
+		private IDbCommand m_GetIdentityCommand; 
 		protected gp_tblReport_SelectAllDataAdapterBase(DatabaseConnection dbconnection) : this()
 		{
 			this.UseConnectionAndTransaction(dbconnection);

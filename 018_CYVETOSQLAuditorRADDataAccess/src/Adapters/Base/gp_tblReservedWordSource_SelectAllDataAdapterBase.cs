@@ -16,10 +16,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
     public abstract class gp_tblReservedWordSource_SelectAllDataAdapterBase : DataAccessObject
     {
         /// <summary>
-        /// Static, so every instance shares one identity command; each new instance rebuilds it and
-        /// points it at its own connection.
+        /// Each instance has its own identity command, pointed at the insert's connection.
         /// </summary>
-        private static IDbCommand m_GetIdentityCommand;
+        private IDbCommand m_GetIdentityCommand;
         protected gp_tblReservedWordSource_SelectAllDataAdapterBase(DatabaseConnection dbconnection)
             : this()
         {

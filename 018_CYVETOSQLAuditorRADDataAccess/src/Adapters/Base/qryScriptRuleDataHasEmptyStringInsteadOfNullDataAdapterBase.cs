@@ -15,10 +15,10 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 	public abstract class qryScriptRuleDataHasEmptyStringInsteadOfNullDataAdapterBase : DataAccessObject
 	{
 		/// <summary>
-		/// Static, so every instance shares one command, and each constructor call replaces it; its
-		/// Connection is set from the current row's command just before it runs.
+		/// Each instance has its own command; its Connection is set from the current row's command
+		/// just before it runs.
 		/// </summary>
-		private static IDbCommand m_GetIdentityCommand;
+		private IDbCommand m_GetIdentityCommand;
 
 
 

@@ -34,7 +34,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		protected string SelectByColumnIDCommandName = "gp_tblOptionStandardColumns_SelectByColumnID";
        
         // get ole db auto incremented primary key
-        private static IDbCommand m_GetIdentityCommand;
+        private IDbCommand m_GetIdentityCommand;
 
 		public tblOptionStandardColumnsDataAdapterBase()
 		{

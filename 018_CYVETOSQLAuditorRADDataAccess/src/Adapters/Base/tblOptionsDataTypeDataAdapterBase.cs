@@ -16,10 +16,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 	public abstract class tblOptionsDataTypeDataAdapterBase : DataAccessObject
 	{
     /// <summary>
-    /// This field is static, so all instances share it. Every new instance replaces it, and each
-    /// insert rebinds its connection.
+    /// Each instance has its own command, and each insert rebinds its connection.
     /// </summary>
-    private static IDbCommand m_GetIdentityCommand;
+    private IDbCommand m_GetIdentityCommand;
 
 		#region Constructor
 		/// <summary>
@@ -67,6 +66,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
       if (e.Status == System.Data.UpdateStatus.Continue && e.StatementType == System.Data.StatementType.Insert)
       {
         m_GetIdentityCommand.Connection = e.Command.Connection;
+        m_GetIdentityCommand.Transaction = e.Command.Transaction;
         e.Row["DataTypeID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());
         // AcceptChanges marks the row unchanged, so setting the key does not make it look modified
         // and get sent again as an update.

@@ -13,10 +13,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 public abstract class tblReportDataAdapterBase :DataAccessObject
 {
 	/// <summary>
-	/// Static, so every tblReport adapter shares one identity command and each constructor run
-	/// replaces it with a fresh one.
+	/// Each tblReport adapter has its own identity command, made by its constructor.
 	/// </summary>
-	private static IDbCommand m_GetIdentityCommand = null;
+	private IDbCommand m_GetIdentityCommand = null;
 		
 	// Constructors
 	public tblReportDataAdapterBase () :base() 
@@ -71,9 +70,9 @@ public abstract class tblReportDataAdapterBase :DataAccessObject
 		// Get the Identity and update the key field in the row
 		if (e.Status == UpdateStatus.Continue && e.StatementType == StatementType.Insert)
 		{
-			// Bound to the insert's own connection at the moment of use, since the shared command
-			// may last have been bound by another adapter.
+			// Bound to the insert's own connection and transaction at the moment of use.
 			m_GetIdentityCommand.Connection = e.Command.Connection;
+			m_GetIdentityCommand.Transaction = e.Command.Transaction;
 			// ExecuteScalar result goes through ToString and int.Parse, so a null identity or a
 			// value past Int32 range throws here and stops the update.
 			e.Row["ReportItemID"] =  int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());

@@ -50,8 +50,6 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
       //This will match columns to the generated dataset
       Adapter.TableMappings.Add("Table", "tblReservedWordSource");		
       
-      // One static command is shared by every instance, and each new instance replaces it, so the
-      // identity lookup always uses whichever instance was built last.
       m_GetIdentityCommand = DataObjectFactory.CreateCommand(CommandType.Text);
       m_GetIdentityCommand.CommandText = "SELECT @@IDENTITY";
       // Without this handler, inserted rows would keep their client-side KeywordSourceID rather
@@ -61,7 +59,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 
     #endregion //Constructor
 
-    private static IDbCommand m_GetIdentityCommand = null;
+    private IDbCommand m_GetIdentityCommand = null;
     /// <summary>
     /// After a successful insert, reads the generated key and writes it into the row, so child rows
     /// and later updates see the real KeywordSourceID.

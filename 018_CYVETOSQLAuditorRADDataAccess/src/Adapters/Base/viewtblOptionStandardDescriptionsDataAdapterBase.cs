@@ -48,8 +48,6 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			DeleteCommandName = "gp_viewtblOptionStandardDescriptions_Delete";
 			SelectAllCommandName = "gp_viewtblOptionStandardDescriptions_SelectAll";
 			this.Adapter.TableMappings.Add("Table","viewtblOptionStandardDescriptions");
-			// m_GetIdentityCommand is static, so all instances share one command. Each constructor
-			// call replaces it.
 			m_GetIdentityCommand = DataObjectFactory.CreateCommand(CommandType.Text);
 			m_GetIdentityCommand.CommandText = "SELECT @@IDENTITY";
 			// After each row is sent, the handler copies the new identity into that row.
@@ -59,7 +57,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		#endregion
 
 		#region Identity Handling Code
-		private static IDbCommand m_GetIdentityCommand;
+		private IDbCommand m_GetIdentityCommand;
 
 		private void Adapter_RowUpdated(object sender, System.Data.Common.RowUpdatedEventArgs e)
 		{

@@ -23,9 +23,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 	{
 		#region SetIdentity...
 		/// <summary>
-		/// Static, so every instance shares this command, and each constructor call replaces it.
+		/// Each instance has its own command, made by its constructor.
 		/// </summary>
-		private static IDbCommand m_GetIdentityCommand;
+		private IDbCommand m_GetIdentityCommand;
 		#endregion
 
 		#region Constructors...
@@ -69,6 +69,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				// @@IDENTITY is scoped to the connection, so the query has to run on the same
 				// connection as the insert.
 				m_GetIdentityCommand.Connection = e.Command.Connection;
+				m_GetIdentityCommand.Transaction = e.Command.Transaction;
 				// The scalar is turned into text and parsed as an int, so a null result fails
 				// here.
 				e.Row["DataTypeID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());

@@ -17,8 +17,8 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 	{
 		#region Contructor
 		
-		///<summary>Static identity command object.</summary>
-		static private IDbCommand m_GetIdentityCommand;
+		///<summary>Identity command object.</summary>
+		private IDbCommand m_GetIdentityCommand;
 		
 		///<summary>The datbase-access class constructor</summary>
 		///<param name="dbconnection">A rad database connection object.</param>
@@ -68,6 +68,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			// set the connection of the command
 			// since our command is not bound to a connection
 			m_GetIdentityCommand.Connection = e.Command.Connection;
+			m_GetIdentityCommand.Transaction = e.Command.Transaction;
 			// set the identity field of the new record
 			// the database will have already set its value
 			e.Row["ReportItemID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());

@@ -20,7 +20,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
     public abstract class viewtblReservedWordSourceDataAdapterBase : DataAccessObject 
     {
         /// <summary>Cache a command object that reads back the last generated identity. </summary>
-        private static IDbCommand m_GetIdentityCommand;
+        private IDbCommand m_GetIdentityCommand;
         /// <summary>
         /// Initializes a new instance of Adapters.viewtblReservedWordSourceDataAdapterBase and assigns a database connection to it
         /// </summary>
@@ -55,8 +55,6 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
             // Result sets from the provider arrive under the name "Table" and are mapped here into
             // the viewtblReservedWordSource table of the dataset.
             base.Adapter.TableMappings.Add("Table", "viewtblReservedWordSource");
-            // The identity command is static and is replaced each time an instance is built, so
-            // all instances share whichever command was created last.
             m_GetIdentityCommand = DataObjectFactory.CreateCommand(CommandType.Text);
             m_GetIdentityCommand.CommandText = "SELECT @@IDENTITY";
             // After each row is sent, this handler reads the generated key back for inserted rows.
