@@ -23,6 +23,14 @@ namespace CYVETO.Framework.Tests
             }
         }
 
+        private class FailingWorker : ProgressWorker
+        {
+            public override bool Run()
+            {
+                return false;
+            }
+        }
+
         [Test, Timeout(60000)]
         public void ProgressForm_RunsWorkerToItsEndAndCloses()
         {
@@ -32,6 +40,32 @@ namespace CYVETO.Framework.Tests
                 Assert.AreEqual(DialogResult.OK, form.ShowDialog());
             }
             Assert.AreEqual(4, worker.Steps);
+        }
+
+        [Test, Timeout(60000)]
+        public void ProgressForm_ReportsAWorkerThatReturnsFalseAsFailed()
+        {
+            using (ProgressForm form = new ProgressForm(new FailingWorker(), true, true))
+            {
+                Assert.AreEqual(DialogResult.Abort, form.ShowDialog());
+            }
+        }
+
+        [Test, Timeout(60000)]
+        public void MultiProgressForm_RaisesCompletedOnceWhenAFailedStepCancelsTheRest()
+        {
+            ProgressWorkerCollection tasks = new ProgressWorkerCollection();
+            tasks.Add(new FailingWorker());
+            tasks.Add(new CountingWorker());
+            int completed = 0;
+            using (MultiProgressForm form = new MultiProgressForm(tasks, true, true))
+            {
+                form.UseOrderedDependancy = true;
+                form.UseOrderedExecution = true;
+                form.MultiTasksCompleted += delegate { completed++; };
+                Assert.AreEqual(DialogResult.Abort, form.ShowDialog());
+            }
+            Assert.AreEqual(1, completed);
         }
 
         [Test]
