@@ -167,7 +167,7 @@ Public Class DataAnalysisManager
 #Region " Public Methods "
 
 
-    Public Sub LogDatabaseAndStatsAsync(ByVal shcemaDataSet As DataSet)
+    Public Sub LogDatabaseAndStatsAsync(ByVal schemaDataSet As DataSet)
 
         ' Stats have no offline queue; when offline they are simply not sent.
         If Not Me.IsConnectedToInternet Then Exit Sub
@@ -182,7 +182,7 @@ Public Class DataAnalysisManager
         End If
 
         '1. Add schema
-        logDataSet.Tables.Add(CType(MyBase.GenerateDatabaseSchemaTable(shcemaDataSet), DataTable))
+        logDataSet.Tables.Add(CType(MyBase.GenerateDatabaseSchemaTable(schemaDataSet), DataTable))
 
         Try
             Dim webservice As RuleUsageLoggingService = Me.CreateWebService()

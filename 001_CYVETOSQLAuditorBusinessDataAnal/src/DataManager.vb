@@ -184,15 +184,15 @@ Public Class DataManager
     Protected Shared Function GetSQLServerName(ByVal datasource As String) As String
         datasource = datasource.ToLower()
 
-        Dim typicallLocalServerNameIndicators As String() = New String() {".", "(local)", "(localhost)"}
-        Dim localServerNameIndicatir As String
+        Dim typicalLocalServerNameIndicators As String() = New String() {".", "(local)", "(localhost)"}
+        Dim localServerNameIndicator As String
 
-        For Each localServerNameIndicatir In typicallLocalServerNameIndicators
-            If datasource.StartsWith(localServerNameIndicatir) Then
+        For Each localServerNameIndicator In typicalLocalServerNameIndicators
+            If datasource.StartsWith(localServerNameIndicator) Then
                 Dim computerName As String = My.Computer.Name
                 ' Only a leading indicator is replaced: "(local)\sql2005" becomes
                 ' "<machine>\sql2005". "." is tested first.
-                datasource = computerName & datasource.Substring(datasource.IndexOf(localServerNameIndicatir) + localServerNameIndicatir.Length)
+                datasource = computerName & datasource.Substring(datasource.IndexOf(localServerNameIndicator) + localServerNameIndicator.Length)
                 Exit For
             End If
         Next
