@@ -34,10 +34,10 @@ Public Class DataManager
             Dim adapter As New OleDbDataAdapter(selectCmd)
             ' If anything fails, the Catch falls through and the function returns the default
             ' 0.
-            Dim i As Integer = adapter.Fill(p_table)
+            Dim rowCount As Integer = adapter.Fill(p_table)
 
             FormatDataTable(p_table)
-            Return i
+            Return rowCount
         Catch
             'nothing
         End Try
@@ -74,7 +74,7 @@ Public Class DataManager
 
     Private Shared Sub FormatDataTable(ByRef table As DataTable)
         For Each col As DataColumn In table.Columns
-            If IsDigitalDataType(col.DataType) Then
+            If IsNumericDataType(col.DataType) Then
                 For Each row As DataRow In table.Rows
                     If row(col.ColumnName) Is Nothing OrElse row(col.ColumnName) Is DBNull.Value Then
                         row(col.ColumnName) = 0
@@ -87,7 +87,7 @@ Public Class DataManager
         table.AcceptChanges()
     End Sub
 
-    Private Shared Function IsDigitalDataType(ByVal t As Type) As Boolean
+    Private Shared Function IsNumericDataType(ByVal t As Type) As Boolean
         ' Byte and unsigned columns are not listed, so their nulls stay DBNull.
         If (t Is GetType(Int16)) OrElse _
         (t Is GetType(Int32)) OrElse _
