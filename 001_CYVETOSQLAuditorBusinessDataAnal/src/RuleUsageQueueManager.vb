@@ -21,27 +21,27 @@ Public Class RuleUsageQueueManager
 
     Public Sub AddToQueue(ByVal ruleUsageTable As RuleUsageDataSet.RuleUsageDataTable)
 
-        Dim rucTable As RuleUsageQueueDataSet.RuleUsageQueueDataTable = RuleUsageDataTable_TO_RuleUsageQueueDataTable(ruleUsageTable)
-        UpdateDataTable(rucTable, rucTable.TableName)
+        Dim queueTable As RuleUsageQueueDataSet.RuleUsageQueueDataTable = RuleUsageDataTable_TO_RuleUsageQueueDataTable(ruleUsageTable)
+        UpdateDataTable(queueTable, queueTable.TableName)
 
     End Sub
 
     Public Sub AddToQueue(ByVal ruleID As Integer, ByVal opinionID As Integer, ByVal cyvetoContactID As Integer)
 
-        Dim rucTable As New RuleUsageQueueDataSet.RuleUsageQueueDataTable, rucRow As RuleUsageQueueDataSet.RuleUsageQueueRow = rucTable.NewRuleUsageQueueRow()
-        rucRow.IsImplemented = False
-        rucRow.IsSelected = False
-        rucRow.RuleOpinionID = opinionID
+        Dim queueTable As New RuleUsageQueueDataSet.RuleUsageQueueDataTable, queueRow As RuleUsageQueueDataSet.RuleUsageQueueRow = queueTable.NewRuleUsageQueueRow()
+        queueRow.IsImplemented = False
+        queueRow.IsSelected = False
+        queueRow.RuleOpinionID = opinionID
         ' CShort throws an OverflowException for rule IDs outside -32768 to 32767.
-        rucRow.RuleIntID = CShort(ruleID)
-        rucRow.SQLServerName = m_dataAnalysisManager.SQLServerName
-        rucRow.DatabaseName = m_dataAnalysisManager.DatabaseName
-        rucRow.CYVETOContactID = cyvetoContactID
+        queueRow.RuleIntID = CShort(ruleID)
+        queueRow.SQLServerName = m_dataAnalysisManager.SQLServerName
+        queueRow.DatabaseName = m_dataAnalysisManager.DatabaseName
+        queueRow.CYVETOContactID = cyvetoContactID
         ' The fixed "-" is stored only locally. The conversion for sending does not copy the login
         ' string.
-        rucRow.CYVETOLoginString = "-"
-        rucTable.AddRuleUsageQueueRow(rucRow)
-        UpdateDataTable(rucTable, rucTable.TableName)
+        queueRow.CYVETOLoginString = "-"
+        queueTable.AddRuleUsageQueueRow(queueRow)
+        UpdateDataTable(queueTable, queueTable.TableName)
 
     End Sub
 
@@ -78,11 +78,11 @@ Public Class RuleUsageQueueManager
             dsUpdate.Tables.Add(ruleUsageTable)
 
             Try
-                Dim rulUseLoggingWebserviceMethod As RuleUsageLoggingService = WebserviceFactory.CreateWebService()
+                Dim webservice As RuleUsageLoggingService = WebserviceFactory.CreateWebService()
 
-                AddHandler rulUseLoggingWebserviceMethod.InsertDatabaseAndRuleUsageCompleted, AddressOf SubmitQueueDataCallback
+                AddHandler webservice.InsertDatabaseAndRuleUsageCompleted, AddressOf SubmitQueueDataCallback
 
-                rulUseLoggingWebserviceMethod.InsertDatabaseAndRuleUsageAsync(dsUpdate)
+                webservice.InsertDatabaseAndRuleUsageAsync(dsUpdate)
             Catch
                 ' If the call cannot be started, the rows stay in storage and are sent on a later
                 ' call.
