@@ -85,7 +85,7 @@ Public Class DataAnalysisManager
                             ' null column on the typed row.
                             rule.RuleAgreementState = CType(analysisRow.RuleOpinionID, Common.ERuleAgreement)
                         Catch
-                            rule.RuleAgreementState = CType(-1, Common.ERuleAgreement)
+                            rule.RuleAgreementState = Common.ERuleAgreement.Unknown
                         End Try
                     End If
                 Next
@@ -182,7 +182,7 @@ Public Class DataAnalysisManager
         End If
 
         '1. Add schema
-        logDataSet.Tables.Add(CType(MyBase.GenerateDatabaseSchemaTable(schemaDataSet), DataTable))
+        logDataSet.Tables.Add(MyBase.GenerateDatabaseSchemaTable(schemaDataSet))
 
         Try
             Dim webservice As RuleUsageLoggingService = Me.CreateWebService()
