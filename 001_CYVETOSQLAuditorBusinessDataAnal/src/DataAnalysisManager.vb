@@ -344,8 +344,7 @@ Public Class DataAnalysisManager
     Public Function Clone() As DataAnalysisManager
         ' Only the two names are copied; the downloaded analysis table and any event handlers
         ' are not.
-        Dim returnDataAnalysisManager As New DataAnalysisManager(Me.m_sqlServerName, Me.m_databaseName)
-        Return returnDataAnalysisManager
+        Return New DataAnalysisManager(Me.m_sqlServerName, Me.m_databaseName)
     End Function
 
 #End Region
