@@ -25,7 +25,7 @@ Friend Class MS_SQL_2000
     ''' </summary>
     Friend Function ProcessDB(ByRef LocalDataset As System.Data.DataSet, ByVal DatabaseServerName As String, ByVal DatabaseName As String, ByVal UserID As String, ByVal Password As String) As Boolean
         Dim SQLServerServer As New SQLDMO.SQLServer2
-        Dim SQLSerervDatabase As SQLDMO.Database2
+        Dim SQLServerDatabase As SQLDMO.Database2
 
         ProgressInfo = New ProcessSchema
 
@@ -58,38 +58,38 @@ Friend Class MS_SQL_2000
                 ' goodconn stays False if the database lookup below throws, for example on an
                 ' unknown DatabaseName, so no later step runs.
                 goodconn = False
-                SQLSerervDatabase = SQLServerServer.Databases.Item(DatabaseName)
-                goodconn = ProcessDatabase_for_2000(SQLSerervDatabase, LocalDataset, DatabaseServerName, DatabaseName)
+                SQLServerDatabase = SQLServerServer.Databases.Item(DatabaseName)
+                goodconn = ProcessDatabase_for_2000(SQLServerDatabase, LocalDataset, DatabaseServerName, DatabaseName)
                 ' Cancel is checked between steps. Rows added by earlier steps stay in the dataset
                 ' when this returns False.
                 If MSSQL.HasCanceled Then
                     Return False
                 End If
-                If goodconn Then goodconn = ProcessTables_for_2000(SQLSerervDatabase, LocalDataset)
+                If goodconn Then goodconn = ProcessTables_for_2000(SQLServerDatabase, LocalDataset)
                 If MSSQL.HasCanceled Then
                     Return False
                 End If
-                If goodconn Then goodconn = ProcessViews_for_2000(SQLSerervDatabase, LocalDataset)
+                If goodconn Then goodconn = ProcessViews_for_2000(SQLServerDatabase, LocalDataset)
                 If MSSQL.HasCanceled Then
                     Return False
                 End If
-                If goodconn Then goodconn = ProcessStoredProcedures_for_2000(SQLSerervDatabase, LocalDataset)
+                If goodconn Then goodconn = ProcessStoredProcedures_for_2000(SQLServerDatabase, LocalDataset)
                 If MSSQL.HasCanceled Then
                     Return False
                 End If
-                If goodconn Then goodconn = ProcessUserDefinedFunction_For_2000(SQLSerervDatabase, LocalDataset)
+                If goodconn Then goodconn = ProcessUserDefinedFunction_For_2000(SQLServerDatabase, LocalDataset)
                 If MSSQL.HasCanceled Then
                     Return False
                 End If
-                If goodconn Then goodconn = ProcessDefaults_for_2000(SQLSerervDatabase, LocalDataset)
+                If goodconn Then goodconn = ProcessDefaults_for_2000(SQLServerDatabase, LocalDataset)
                 If MSSQL.HasCanceled Then
                     Return False
                 End If
-                If goodconn Then goodconn = ProcessRules_for_2000(SQLSerervDatabase, LocalDataset)
+                If goodconn Then goodconn = ProcessRules_for_2000(SQLServerDatabase, LocalDataset)
                 If MSSQL.HasCanceled Then
                     Return False
                 End If
-                If goodconn Then goodconn = ProcessUserDataType_for_2000(SQLSerervDatabase, LocalDataset)
+                If goodconn Then goodconn = ProcessUserDataType_for_2000(SQLServerDatabase, LocalDataset)
             Catch ex As Exception
                 Dim err As String
                 err = ex.Message
@@ -102,7 +102,7 @@ Friend Class MS_SQL_2000
         End Try
     End Function
 
-    Private Function ProcessUserDefinedFunction_For_2000(ByRef SQLSerervDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
+    Private Function ProcessUserDefinedFunction_For_2000(ByRef SQLServerDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
         Try
             Dim SQLUserDefineFunction As SQLDMO.UserDefinedFunction
             Dim SQLNew_Store_Proc_Row As System.Data.DataRow
@@ -113,12 +113,12 @@ Friend Class MS_SQL_2000
             Dim Rowidx As Integer
             Dim newRow As DataRow
             If MSSQL.HasCanceled Then Return False
-            For Each SQLUserDefineFunction In SQLSerervDatabase.UserDefinedFunctions
+            For Each SQLUserDefineFunction In SQLServerDatabase.UserDefinedFunctions
                 If MSSQL.HasCanceled Then Return False
                 ' System functions are skipped, and only user functions produce rows.
                 If SQLUserDefineFunction.SystemObject = False Then
 
-                    Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLUserDefineFunction.Owner, "FUNCTION", SQLUserDefineFunction.Name, "", "")
+                    Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLUserDefineFunction.Owner, "FUNCTION", SQLUserDefineFunction.Name, "", "")
                     SQLNew_Store_Proc_Row = LocalDataset.Tables("UserDefinedFunctions").NewRow()
 
                     SQLNew_Store_Proc_Row("ID") = SQLUserDefineFunction.ID
@@ -160,7 +160,7 @@ Friend Class MS_SQL_2000
                         For Rowidx = 1 To udpq.Rows
 
                             If MSSQL.HasCanceled Then Return False
-                            Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLUserDefineFunction.Owner, "FUNCTION", SQLUserDefineFunction.Name, "PARAMETER", udpq.GetColumnString(Rowidx, 1))
+                            Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLUserDefineFunction.Owner, "FUNCTION", SQLUserDefineFunction.Name, "PARAMETER", udpq.GetColumnString(Rowidx, 1))
                             newRow = LocalDataset.Tables("StoredProceduresParameters").NewRow
                             newRow.Item("ID") = SQLUserDefineFunction.ID
                             newRow.Item("Order") = udpq.GetColumnLong(Rowidx, 4)
@@ -185,7 +185,7 @@ Friend Class MS_SQL_2000
                             ' stored as "@RETURN_VALUE".
                             If udpq.GetColumnString(Rowidx, 1) = "" Then newRow.Item("ParameterName") = "@RETURN_VALUE"
 
-                            Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLUserDefineFunction.Owner, "FUNCTION", SQLUserDefineFunction.Name, "COLUMN", udpq.GetColumnString(Rowidx, 1))
+                            Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLUserDefineFunction.Owner, "FUNCTION", SQLUserDefineFunction.Name, "COLUMN", udpq.GetColumnString(Rowidx, 1))
                             newRow.Item("ParameterType") = udpq.GetColumnString(Rowidx, 2)
                             newRow.Item("ParameterLength") = udpq.GetColumnLong(Rowidx, 3)
                             newRow.Item("OutputParameter") = True
@@ -208,7 +208,7 @@ Friend Class MS_SQL_2000
                         newRow.Item("ParentDep") = False
                         newRow.Item("ObjectName") = newDependantArray(lIdx).Name
                         newRow.Item("ObjectOwner") = newDependantArray(lIdx).Owner
-                        newRow.Item("Sequence") = newDependantArray(lIdx).Sqeuence
+                        newRow.Item("Sequence") = newDependantArray(lIdx).Sequence
                         newRow.Item("ObjectType") = ConvertObjectType(newDependantArray(lIdx).Type)
 
                         LocalDataset.Tables("Dependants").Rows.Add(newRow)
@@ -224,7 +224,7 @@ Friend Class MS_SQL_2000
                         newRow.Item("ParentDep") = True
                         newRow.Item("ObjectName") = newDependantArray(lIdx).Name
                         newRow.Item("ObjectOwner") = newDependantArray(lIdx).Owner
-                        newRow.Item("Sequence") = newDependantArray(lIdx).Sqeuence
+                        newRow.Item("Sequence") = newDependantArray(lIdx).Sequence
                         newRow.Item("ObjectType") = ConvertObjectType(newDependantArray(lIdx).Type)
 
                         LocalDataset.Tables("Dependants").Rows.Add(newRow)
@@ -242,7 +242,7 @@ Friend Class MS_SQL_2000
         Dim Owner As String
         Dim Name As String
         Dim Type As Integer
-        Dim Sqeuence As Integer
+        Dim Sequence As Integer
     End Structure
 
     Friend Function ConvertObjectType(ByVal ObjectType As Long) As Long
@@ -296,19 +296,19 @@ Friend Class MS_SQL_2000
                     Case "oObjName"
                         newDependant(UBound(newDependant)).Name = DepQueryResults.GetColumnString(ColIdx, 1)
                         newDependant(UBound(newDependant)).Owner = DepQueryResults.GetColumnString(ColIdx, 2)
-                        newDependant(UBound(newDependant)).Sqeuence = DepQueryResults.GetColumnLong(ColIdx, 3)
+                        newDependant(UBound(newDependant)).Sequence = DepQueryResults.GetColumnLong(ColIdx, 3)
                         ' Integer.Parse throws on a non-numeric type string. The exception reaches
                         ' the caller's Catch, and that whole step returns False.
                         newDependant(UBound(newDependant)).Type = Integer.Parse(DepQueryResults.GetColumnString(ColIdx, 4))
                     Case "oOwner"
                         newDependant(UBound(newDependant)).Name = DepQueryResults.GetColumnString(ColIdx, 2)
                         newDependant(UBound(newDependant)).Owner = DepQueryResults.GetColumnString(ColIdx, 1)
-                        newDependant(UBound(newDependant)).Sqeuence = DepQueryResults.GetColumnLong(ColIdx, 3)
+                        newDependant(UBound(newDependant)).Sequence = DepQueryResults.GetColumnLong(ColIdx, 3)
                         newDependant(UBound(newDependant)).Type = Integer.Parse(DepQueryResults.GetColumnString(ColIdx, 4))
                     Case "oType"
                         newDependant(UBound(newDependant)).Name = DepQueryResults.GetColumnString(ColIdx, 2)
                         newDependant(UBound(newDependant)).Owner = DepQueryResults.GetColumnString(ColIdx, 3)
-                        newDependant(UBound(newDependant)).Sqeuence = DepQueryResults.GetColumnLong(ColIdx, 4)
+                        newDependant(UBound(newDependant)).Sequence = DepQueryResults.GetColumnLong(ColIdx, 4)
                         newDependant(UBound(newDependant)).Type = Integer.Parse(DepQueryResults.GetColumnString(ColIdx, 1))
 
                 End Select
@@ -317,7 +317,7 @@ Friend Class MS_SQL_2000
         Return newDependant
     End Function
 
-    Private Function ProcessViews_for_2000(ByRef SQLSerervDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
+    Private Function ProcessViews_for_2000(ByRef SQLServerDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
         Try
             Dim SQLView_Objects As SQLDMO.View2
             Dim ViewRow As DataRow
@@ -334,13 +334,13 @@ Friend Class MS_SQL_2000
             Dim newRow As DataRow
             ProgressInfo.Text = "Retrieve schema information for views"
             ProgressInfo.Show()
-            For Each SQLView_Objects In SQLSerervDatabase.Views
+            For Each SQLView_Objects In SQLServerDatabase.Views
                 ProgressInfo.txtProgress.AppendText("Retrieve schema information for " & SQLView_Objects.Name)
                 ' Cancel is polled per object and inside the row loops, so a cancel stops between
                 ' rows and leaves earlier rows in place.
                 If MSSQL.HasCanceled Then Return False
                 If SQLView_Objects.SystemObject = False Then
-                    Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLView_Objects.Owner, "View", SQLView_Objects.Name, "", "")
+                    Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLView_Objects.Owner, "View", SQLView_Objects.Name, "", "")
                     ViewRow = LocalDataset.Tables("Views").NewRow
                     'New Views...
 
@@ -354,7 +354,7 @@ Friend Class MS_SQL_2000
                     ' indexed column with a 1-based ColumnOrder.
                     For Each SQL_VIEW_INDEX In SQLView_Objects.Indexes
                         If MSSQL.HasCanceled Then Return False
-                        Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLView_Objects.Owner, "View", SQLView_Objects.Name, "INDEX", SQL_VIEW_INDEX.Name)
+                        Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLView_Objects.Owner, "View", SQLView_Objects.Name, "INDEX", SQL_VIEW_INDEX.Name)
                         lIDX = 0
                         For Each SQLView_Column In SQL_VIEW_INDEX.ListIndexedColumns
                             If MSSQL.HasCanceled Then Return False
@@ -417,7 +417,7 @@ Friend Class MS_SQL_2000
                     For Each SQLView_Column In SQLView_Objects.ListColumns
                         If MSSQL.HasCanceled Then Return False
                         Try
-                            Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLView_Objects.Owner, "View", SQLView_Objects.Name, "COLUMN", SQLView_Column.Name)
+                            Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLView_Objects.Owner, "View", SQLView_Objects.Name, "COLUMN", SQLView_Column.Name)
 
                             newRow = LocalDataset.Tables("Columns").NewRow
                             newRow.Item("ObjectName") = SQLView_Objects.Name
@@ -465,7 +465,7 @@ Friend Class MS_SQL_2000
                         newRow.Item("ParentDep") = False
                         newRow.Item("ObjectName") = newDependant(lIDX).Name
                         newRow.Item("ObjectOwner") = newDependant(lIDX).Owner
-                        newRow.Item("Sequence") = newDependant(lIDX).Sqeuence
+                        newRow.Item("Sequence") = newDependant(lIDX).Sequence
                         newRow.Item("ObjectType") = ConvertObjectType(newDependant(lIDX).Type)
 
                         LocalDataset.Tables("Dependants").Rows.Add(newRow)
@@ -481,7 +481,7 @@ Friend Class MS_SQL_2000
                         newRow.Item("ParentDep") = True
                         newRow.Item("ObjectName") = newDependant(lIDX).Name
                         newRow.Item("ObjectOwner") = newDependant(lIDX).Owner
-                        newRow.Item("Sequence") = newDependant(lIDX).Sqeuence
+                        newRow.Item("Sequence") = newDependant(lIDX).Sequence
                         newRow.Item("ObjectType") = ConvertObjectType(newDependant(lIDX).Type)
 
                         LocalDataset.Tables("Dependants").Rows.Add(newRow)
@@ -497,7 +497,7 @@ Friend Class MS_SQL_2000
                             ' name.
                             newRow = LocalDataset.Tables("Triggers").NewRow
 
-                            Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLView_Objects.Owner, "Table", SQLView_Objects.Name, "TRIGGER", SQL_VIEW_TRIGGER.Name)
+                            Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLView_Objects.Owner, "Table", SQLView_Objects.Name, "TRIGGER", SQL_VIEW_TRIGGER.Name)
                             newRow.Item("TriggerFor") = "View"
                             newRow.Item("TriggerForOwner") = SQLView_Objects.Owner
                             newRow.Item("TriggerForName") = SQLView_Objects.Name
@@ -546,7 +546,7 @@ Friend Class MS_SQL_2000
                                 newRow.Item("ParentDep") = False
                                 newRow.Item("ObjectName") = newDependant(lIDX).Name
                                 newRow.Item("ObjectOwner") = newDependant(lIDX).Owner
-                                newRow.Item("Sequence") = newDependant(lIDX).Sqeuence
+                                newRow.Item("Sequence") = newDependant(lIDX).Sequence
                                 newRow.Item("ObjectType") = ConvertObjectType(newDependant(lIDX).Type)
 
                                 LocalDataset.Tables("Dependants").Rows.Add(newRow)
@@ -563,7 +563,7 @@ Friend Class MS_SQL_2000
                                 newRow.Item("ParentDep") = True
                                 newRow.Item("ObjectName") = newDependant(lIDX).Name
                                 newRow.Item("ObjectOwner") = newDependant(lIDX).Owner
-                                newRow.Item("Sequence") = newDependant(lIDX).Sqeuence
+                                newRow.Item("Sequence") = newDependant(lIDX).Sequence
                                 newRow.Item("ObjectType") = ConvertObjectType(newDependant(lIDX).Type)
 
                                 LocalDataset.Tables("Dependants").Rows.Add(newRow)
@@ -586,7 +586,7 @@ Friend Class MS_SQL_2000
 
     End Function
 
-    Private Function ProcessTables_for_2000(ByRef SQLSerervDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
+    Private Function ProcessTables_for_2000(ByRef SQLServerDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
         Dim SQLTable_Objects As SQLDMO.Table2
         Dim newDependant() As DepInformationType
         Dim lIDX As Integer
@@ -596,7 +596,7 @@ Friend Class MS_SQL_2000
         Dim SQLTable_TableCheck As SQLDMO.Check
         Dim SQLTable_Column As SQLDMO.Column2
         Dim SQL_Table_Index As SQLDMO.Index2
-        Dim SQLTable_Tigger As SQLDMO.Trigger2
+        Dim SQLTable_Trigger As SQLDMO.Trigger2
         Dim TableTriggerRow As DataRow
         Dim NewRow As DataRow
         Dim _SQL_KEY As SQLDMO.Key
@@ -610,7 +610,7 @@ Friend Class MS_SQL_2000
             ProgressInfo.Text = "Retrieve schema information for tables"
             ProgressInfo.Show()
             ProgressInfo.BringToFront()
-            For Each SQLTable_Objects In SQLSerervDatabase.Tables
+            For Each SQLTable_Objects In SQLServerDatabase.Tables
 
                 ProgressInfo.txtProgress.AppendText("Retrieving schema information for " & SQLTable_Objects.Name & "...")
                 If MSSQL.HasCanceled Then Return False
@@ -620,7 +620,7 @@ Friend Class MS_SQL_2000
                 If IsSystemTable(SQLTable_Objects.Name) Then Continue For
                 If SQLTable_Objects.SystemObject = False Then
 
-                    Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "", "")
+                    Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "", "")
                     Dim TableRow As DataRow = LocalDataset.Tables("Tables").NewRow
                     'New Table...
                     TableRow("Name") = SQLTable_Objects.Name
@@ -643,7 +643,7 @@ Friend Class MS_SQL_2000
 
                     For Each SQLTable_TableCheck In SQLTable_Objects.Checks
                         If MSSQL.HasCanceled Then Return False
-                        Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "CONSTRAINT", SQLTable_TableCheck.Name)
+                        Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "CONSTRAINT", SQLTable_TableCheck.Name)
                         NewRow = LocalDataset.Tables("Constraints").NewRow
                         ' One Constraints row is written per check constraint, linked to its table
                         ' by owner and name.
@@ -666,7 +666,7 @@ Friend Class MS_SQL_2000
                         ' rows at all.
                         For ix = 1 To _SQL_KEY.ReferencedColumns.Count
 
-                            Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "CONSTRAINT", _SQL_KEY.Name)
+                            Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "CONSTRAINT", _SQL_KEY.Name)
                             NewRow = LocalDataset.Tables("Keys").NewRow
                             NewRow("ObjectName") = SQLTable_Objects.Name
 
@@ -704,7 +704,7 @@ Friend Class MS_SQL_2000
                     ' primary key.
                     For Each SQLTable_Column In SQLTable_Objects.Columns
                         If MSSQL.HasCanceled Then Return False
-                        Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "COLUMN", SQLTable_Column.Name)
+                        Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "COLUMN", SQLTable_Column.Name)
 
                         NewRow = LocalDataset.Tables("Columns").NewRow
                         NewRow.Item("ObjectName") = SQLTable_Objects.Name
@@ -751,8 +751,8 @@ Friend Class MS_SQL_2000
                         ' extended-property lookups.
                         If SQL_Table_Index.StatisticsIndex Then Continue For
 
-                        Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "INDEX", SQL_Table_Index.Name)
-                        Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "CONSTRAINT", SQL_Table_Index.Name)
+                        Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "INDEX", SQL_Table_Index.Name)
+                        Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "CONSTRAINT", SQL_Table_Index.Name)
 
                         lIDX = 0
                         ' One Indexes row is written per indexed column. Every index-level value
@@ -846,7 +846,7 @@ Friend Class MS_SQL_2000
                         NewRow.Item("ParentDep") = False
                         NewRow.Item("ObjectName") = newDependant(lIDX).Name
                         NewRow.Item("ObjectOwner") = newDependant(lIDX).Owner
-                        NewRow.Item("Sequence") = newDependant(lIDX).Sqeuence
+                        NewRow.Item("Sequence") = newDependant(lIDX).Sequence
                         NewRow.Item("ObjectType") = ConvertObjectType(newDependant(lIDX).Type)
 
                         LocalDataset.Tables("Dependants").Rows.Add(NewRow)
@@ -863,84 +863,84 @@ Friend Class MS_SQL_2000
                         NewRow.Item("ParentDep") = True
                         NewRow.Item("ObjectName") = newDependant(lIDX).Name
                         NewRow.Item("ObjectOwner") = newDependant(lIDX).Owner
-                        NewRow.Item("Sequence") = newDependant(lIDX).Sqeuence
+                        NewRow.Item("Sequence") = newDependant(lIDX).Sequence
                         NewRow.Item("ObjectType") = ConvertObjectType(newDependant(lIDX).Type)
 
                         LocalDataset.Tables("Dependants").Rows.Add(NewRow)
                     Next lIDX
                     ' get the trigger
 
-                    For Each SQLTable_Tigger In SQLTable_Objects.Triggers
+                    For Each SQLTable_Trigger In SQLTable_Objects.Triggers
                         If MSSQL.HasCanceled Then Return False
-                        If SQLTable_Tigger.SystemObject = False Then
+                        If SQLTable_Trigger.SystemObject = False Then
                             TableTriggerRow = LocalDataset.Tables("Triggers").NewRow
-                            Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "TRIGGER", SQLTable_Tigger.Name)
+                            Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLTable_Objects.Owner, "Table", SQLTable_Objects.Name, "TRIGGER", SQLTable_Trigger.Name)
                             TableTriggerRow("TriggerFor") = "Table"
                             TableTriggerRow("TriggerForOwner") = SQLTable_Objects.Owner
                             TableTriggerRow("TriggerForName") = SQLTable_Objects.Name
-                            TableTriggerRow("TriggerName") = SQLTable_Tigger.Name
-                            TableTriggerRow("TriggerOwner") = SQLTable_Tigger.Owner
-                            TableTriggerRow("CreateDate") = SQLTable_Tigger.CreateDate
+                            TableTriggerRow("TriggerName") = SQLTable_Trigger.Name
+                            TableTriggerRow("TriggerOwner") = SQLTable_Trigger.Owner
+                            TableTriggerRow("CreateDate") = SQLTable_Trigger.CreateDate
                             Const SQLDMOTrigger_Insert As Integer = &H1
                             Const SQLDMOTrigger_Delete As Integer = &H4
                             Const SQLDMOTrigger_Update As Integer = &H2
 
                             ' Same bit test as for view triggers. A Type of 3 gives Insert and
                             ' Update True and Delete False.
-                            TypeBit2 = SQLTable_Tigger.Type And SQLDMOTrigger_Insert
+                            TypeBit2 = SQLTable_Trigger.Type And SQLDMOTrigger_Insert
                             If TypeBit2 = SQLDMOTrigger_Insert Then
                                 TableTriggerRow("Insert") = True
                             Else
                                 TableTriggerRow("Insert") = False
                             End If
 
-                            TypeBit2 = SQLTable_Tigger.Type And SQLDMOTrigger_Delete
+                            TypeBit2 = SQLTable_Trigger.Type And SQLDMOTrigger_Delete
                             If TypeBit2 = SQLDMOTrigger_Delete Then
                                 TableTriggerRow("Delete") = (True)
                             Else
                                 TableTriggerRow("Delete") = (False)
                             End If
-                            TypeBit2 = SQLTable_Tigger.Type And SQLDMOTrigger_Update
+                            TypeBit2 = SQLTable_Trigger.Type And SQLDMOTrigger_Update
                             If TypeBit2 = SQLDMOTrigger_Update Then
                                 TableTriggerRow("Update") = True
                             Else
                                 TableTriggerRow("Update") = False
                             End If
-                            If SQLTable_Tigger.AfterTrigger Then
+                            If SQLTable_Trigger.AfterTrigger Then
                                 TableTriggerRow("Type") = "After"
                             Else
                                 TableTriggerRow("Type") = "Insted Of"
                             End If
-                            TableTriggerRow("SQLScript") = SQLTable_Tigger.Script(SQLDMO.SQLDMO_SCRIPT_TYPE.SQLDMOScript_Default, , SQLDMO.SQLDMO_SCRIPT2_TYPE.SQLDMOScript2_ExtendedProperty)
+                            TableTriggerRow("SQLScript") = SQLTable_Trigger.Script(SQLDMO.SQLDMO_SCRIPT_TYPE.SQLDMOScript_Default, , SQLDMO.SQLDMO_SCRIPT2_TYPE.SQLDMOScript2_ExtendedProperty)
                             LocalDataset.Tables("Triggers").Rows.Add(TableTriggerRow)
 
-                            newDependant = ProcessDepList(SQLTable_Tigger.EnumDependencies(SQLDMO.SQLDMO_DEPENDENCY_TYPE.SQLDMODep_Parents))
+                            newDependant = ProcessDepList(SQLTable_Trigger.EnumDependencies(SQLDMO.SQLDMO_DEPENDENCY_TYPE.SQLDMODep_Parents))
                             For lIDX = 1 To UBound(newDependant)
                                 NewRow = LocalDataset.Tables("Dependants").NewRow
                                 ' Table trigger dependants are keyed by the trigger's own owner
                                 ' and name, with DepFor "TableTrigger".
                                 NewRow.Item("DepFor") = "TableTrigger"
-                                NewRow.Item("Owner") = SQLTable_Tigger.Owner
-                                NewRow.Item("Name") = SQLTable_Tigger.Name
+                                NewRow.Item("Owner") = SQLTable_Trigger.Owner
+                                NewRow.Item("Name") = SQLTable_Trigger.Name
                                 NewRow.Item("ParentDep") = False
                                 NewRow.Item("ObjectName") = newDependant(lIDX).Name
                                 NewRow.Item("ObjectOwner") = newDependant(lIDX).Owner
-                                NewRow.Item("Sequence") = newDependant(lIDX).Sqeuence
+                                NewRow.Item("Sequence") = newDependant(lIDX).Sequence
                                 NewRow.Item("ObjectType") = ConvertObjectType(newDependant(lIDX).Type)
 
                                 LocalDataset.Tables("Dependants").Rows.Add(NewRow)
                             Next lIDX
 
-                            newDependant = ProcessDepList(SQLTable_Tigger.EnumDependencies(SQLDMO.SQLDMO_DEPENDENCY_TYPE.SQLDMODep_Children))
+                            newDependant = ProcessDepList(SQLTable_Trigger.EnumDependencies(SQLDMO.SQLDMO_DEPENDENCY_TYPE.SQLDMODep_Children))
                             For lIDX = 1 To UBound(newDependant)
                                 NewRow = LocalDataset.Tables("Dependants").NewRow
                                 NewRow.Item("DepFor") = "TableTrigger"
-                                NewRow.Item("Owner") = SQLTable_Tigger.Owner
-                                NewRow.Item("Name") = SQLTable_Tigger.Name
+                                NewRow.Item("Owner") = SQLTable_Trigger.Owner
+                                NewRow.Item("Name") = SQLTable_Trigger.Name
                                 NewRow.Item("ParentDep") = True
                                 NewRow.Item("ObjectName") = newDependant(lIDX).Name
                                 NewRow.Item("ObjectOwner") = newDependant(lIDX).Owner
-                                NewRow.Item("Sequence") = newDependant(lIDX).Sqeuence
+                                NewRow.Item("Sequence") = newDependant(lIDX).Sequence
                                 NewRow.Item("ObjectType") = ConvertObjectType(newDependant(lIDX).Type)
 
                                 LocalDataset.Tables("Dependants").Rows.Add(NewRow)
@@ -960,7 +960,7 @@ Friend Class MS_SQL_2000
         Return True
     End Function
 
-    Private Function ProcessUserDataType_for_2000(ByRef SQLSerervDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
+    Private Function ProcessUserDataType_for_2000(ByRef SQLServerDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
         Try
             Dim SQLUserDefineDatatype As SQLDMO.UserDefinedDatatype2
             Dim SQLStringBuilders_New_Rule As New StringBuilder
@@ -969,12 +969,12 @@ Friend Class MS_SQL_2000
             ProgressInfo.Show()
             ' User data types have no system filter, so every entry in UserDefinedDatatypes is
             ' written.
-            For Each SQLUserDefineDatatype In SQLSerervDatabase.UserDefinedDatatypes
+            For Each SQLUserDefineDatatype In SQLServerDatabase.UserDefinedDatatypes
                 ProgressInfo.txtProgress.AppendText("Retrieve schema information for user datatype" & SQLUserDefineDatatype.Name & "...")
                 If MSSQL.HasCanceled Then Return False
                 ' User types are addressed at level 0 as "TYPE" by name, unlike the owner-based
                 ' "USER" lookups used for other objects.
-                Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "TYPE", SQLUserDefineDatatype.Name, "", "", "", "")
+                Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "TYPE", SQLUserDefineDatatype.Name, "", "", "", "")
                 Dim SQLNew_DefDataType_Row As DataRow = LocalDataset.Tables("UserDataTypes").NewRow
 
                 SQLNew_DefDataType_Row("Name") = SQLUserDefineDatatype.Name
@@ -1004,16 +1004,16 @@ Friend Class MS_SQL_2000
         Return True
     End Function
 
-    Private Function ProcessRules_for_2000(ByRef SQLSerervDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
+    Private Function ProcessRules_for_2000(ByRef SQLServerDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
         Try
             Dim SQLDataBase_Rule As SQLDMO.Rule2
             Dim SQLStringBuilders_New_Rule As New StringBuilder
             ProgressInfo.Text = "Retrieve schema information for rules"
             ProgressInfo.Show()
-            For Each SQLDataBase_Rule In SQLSerervDatabase.Rules
+            For Each SQLDataBase_Rule In SQLServerDatabase.Rules
                 ProgressInfo.txtProgress.AppendText("Retrieve schema information for " & SQLDataBase_Rule.Name & "...")
                 If MSSQL.HasCanceled Then Return False
-                Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLDataBase_Rule.Owner, "RULE", SQLDataBase_Rule.Name, "", "")
+                Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLDataBase_Rule.Owner, "RULE", SQLDataBase_Rule.Name, "", "")
                 Dim New_Rule_Row As DataRow = LocalDataset.Tables("Rules").NewRow
 
                 New_Rule_Row("Name") = SQLDataBase_Rule.Name
@@ -1035,19 +1035,19 @@ Friend Class MS_SQL_2000
 
     End Function
 
-    Private Function ProcessDatabase_for_2000(ByRef SQLSerervDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet, ByVal DatabaseServerName As String, ByVal DatabaseName As String) As Boolean
+    Private Function ProcessDatabase_for_2000(ByRef SQLServerDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet, ByVal DatabaseServerName As String, ByVal DatabaseName As String) As Boolean
         Try
             ' Values are set by position, so the order of the first four columns of the Databases
             ' table must stay server, database, compatibility level, collation.
             Dim New_Database_Row As DataRow = LocalDataset.Tables("Databases").NewRow
             New_Database_Row(0) = DatabaseServerName
             New_Database_Row(1) = DatabaseName
-            New_Database_Row(2) = SQLSerervDatabase.CompatibilityLevel
-            New_Database_Row(3) = SQLSerervDatabase.Collation
+            New_Database_Row(2) = SQLServerDatabase.CompatibilityLevel
+            New_Database_Row(3) = SQLServerDatabase.Collation
             LocalDataset.Tables("Databases").Rows.Add(New_Database_Row)
             ' Empty level types and names ask for properties of the database itself rather than of
             ' an object.
-            Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "", "", "", "", "", "")
+            Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "", "", "", "", "", "")
         Catch ex As Exception
             Return False
         End Try
@@ -1055,16 +1055,16 @@ Friend Class MS_SQL_2000
     End Function
 
 
-    Private Function ProcessDefaults_for_2000(ByRef SQLSerervDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
+    Private Function ProcessDefaults_for_2000(ByRef SQLServerDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
         Try
             Dim SQLDataBase_Default As SQLDMO.Default2
             Dim SQLStringBuilders_New_Rule As New StringBuilder
             ProgressInfo.Text = "Retrieve schema information for defaults"
             ProgressInfo.Show()
-            For Each SQLDataBase_Default In SQLSerervDatabase.Defaults
+            For Each SQLDataBase_Default In SQLServerDatabase.Defaults
                 ProgressInfo.txtProgress.AppendText("Retrieve schema information for " & SQLDataBase_Default.Name & "...")
                 If MSSQL.HasCanceled Then Return False
-                Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLDataBase_Default.Owner, "DEFAULT", SQLDataBase_Default.Name, "", "")
+                Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLDataBase_Default.Owner, "DEFAULT", SQLDataBase_Default.Name, "", "")
 
                 Dim New_Default_Row As DataRow = LocalDataset.Tables("Defaults").NewRow
 
@@ -1085,11 +1085,11 @@ Friend Class MS_SQL_2000
         Return True
 
     End Function
-    Private Function Get_ExtendedProperties(ByRef SQLSerervDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet, ByVal Level0Type As String, ByVal Level0Name As String, ByVal Level1Type As String, ByVal Level1Name As String, ByVal Level2Type As String, ByVal Level2Name As String) As Long
+    Private Function Get_ExtendedProperties(ByRef SQLServerDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet, ByVal Level0Type As String, ByVal Level0Name As String, ByVal Level1Type As String, ByVal Level1Name As String, ByVal Level2Type As String, ByVal Level2Name As String) As Long
         Return 0
     End Function
 
-	Private Function ProcessStoredProcedures_for_2000(ByRef SQLSerervDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
+	Private Function ProcessStoredProcedures_for_2000(ByRef SQLServerDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
 
 		Try
 
@@ -1104,7 +1104,7 @@ Friend Class MS_SQL_2000
 			Dim newRow As DataRow
 			ProgressInfo.Text = "Retrieve schema information for stored procedures"
 			ProgressInfo.Show()
-			For Each SQLDataBase_Store_Proc In SQLSerervDatabase.StoredProcedures
+			For Each SQLDataBase_Store_Proc In SQLServerDatabase.StoredProcedures
 
 				ProgressInfo.txtProgress.AppendText("Retrieve schema information for " & SQLDataBase_Store_Proc.Name & "...")
 
@@ -1114,7 +1114,7 @@ Friend Class MS_SQL_2000
 				If IsSystemStoredProcedure(SQLDataBase_Store_Proc.Name) Then Continue For
 
 				If SQLDataBase_Store_Proc.SystemObject = False Then
-					Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLDataBase_Store_Proc.Owner, "PROCEDURE", SQLDataBase_Store_Proc.Name, "", "")
+					Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLDataBase_Store_Proc.Owner, "PROCEDURE", SQLDataBase_Store_Proc.Name, "", "")
 					SQLNew_Store_Proc_Row = LocalDataset.Tables("StoredProcedures").NewRow
 					' ID links this row to its parameter rows in StoredProceduresParameters.
 					SQLNew_Store_Proc_Row("ID") = SQLDataBase_Store_Proc.ID
@@ -1138,7 +1138,7 @@ Friend Class MS_SQL_2000
                     For Rowidx = 1 To udpq.Rows
 
                         If MSSQL.HasCanceled Then Return False
-                        Get_ExtendedProperties(SQLSerervDatabase, LocalDataset, "USER", SQLDataBase_Store_Proc.Owner, "PROCEDURE", SQLDataBase_Store_Proc.Name, "PARAMETER", udpq.GetColumnString(Rowidx, 1))
+                        Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLDataBase_Store_Proc.Owner, "PROCEDURE", SQLDataBase_Store_Proc.Name, "PARAMETER", udpq.GetColumnString(Rowidx, 1))
                         newRow = LocalDataset.Tables("StoredProceduresParameters").NewRow
                         newRow.Item("ID") = SQLDataBase_Store_Proc.ID
                         newRow.Item("Order") = udpq.GetColumnLong(Rowidx, 4)
@@ -1166,7 +1166,7 @@ Friend Class MS_SQL_2000
                         newRow.Item("ParentDep") = False
                         newRow.Item("ObjectName") = newDependantArray(lIDX).Name
                         newRow.Item("ObjectOwner") = newDependantArray(lIDX).Owner
-                        newRow.Item("Sequence") = newDependantArray(lIDX).Sqeuence
+                        newRow.Item("Sequence") = newDependantArray(lIDX).Sequence
                         newRow.Item("ObjectType") = ConvertObjectType(newDependantArray(lIDX).Type)
 
                         LocalDataset.Tables("Dependants").Rows.Add(newRow)
@@ -1182,7 +1182,7 @@ Friend Class MS_SQL_2000
                         newRow.Item("ParentDep") = True
                         newRow.Item("ObjectName") = newDependantArray(lIDX).Name
                         newRow.Item("ObjectOwner") = newDependantArray(lIDX).Owner
-                        newRow.Item("Sequence") = newDependantArray(lIDX).Sqeuence
+                        newRow.Item("Sequence") = newDependantArray(lIDX).Sequence
                         newRow.Item("ObjectType") = ConvertObjectType(newDependantArray(lIDX).Type)
 
                         LocalDataset.Tables("Dependants").Rows.Add(newRow)

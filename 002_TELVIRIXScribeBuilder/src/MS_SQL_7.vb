@@ -13,7 +13,7 @@ Friend Class MS_SQL_7
         Dim Owner As String
         Dim Name As String
         Dim Type As Integer
-        Dim Sqeuence As Integer
+        Dim Sequence As Integer
     End Structure
 
     ''' <summary>
@@ -23,8 +23,8 @@ Friend Class MS_SQL_7
     ''' the caller.
     ''' </summary>
     Friend Function ProcessDB(ByRef LocalDataset As DataSet, ByVal DatabaseServerName As String, ByVal DatabaseName As String, ByVal UserID As String, ByVal Password As String) As Boolean
-        Dim SQLSerervDatabase As SQLDMO.Database
-        Dim SQLSerervServer As New SQLDMO.SQLServer
+        Dim SQLServerDatabase As SQLDMO.Database
+        Dim SQLServerServer As New SQLDMO.SQLServer
         Try
             Dim ReturnCode As Boolean
             Dim ConnectToSQLServer As Exception
@@ -33,7 +33,7 @@ Friend Class MS_SQL_7
             ' UserID and Password must not be Nothing, because both are trimmed. A UserID made
             ' only of spaces counts as blank and selects Windows authentication.
             If UserID.Trim.Length > 0 Then
-                With SQLSerervServer
+                With SQLServerServer
                     .LoginSecure = False
                     Try
                         .Connect(DatabaseServerName, UserID.Trim(), Password.Trim())
@@ -44,7 +44,7 @@ Friend Class MS_SQL_7
                     End Try
                 End With
             Else
-                With SQLSerervServer
+                With SQLServerServer
                     .LoginSecure = True
                     Try
                         .Connect(DatabaseServerName)
@@ -61,25 +61,25 @@ Friend Class MS_SQL_7
             System.Threading.Thread.CurrentThread.Sleep(1)
             ' This lookup sits outside the stage functions, so an unknown DatabaseName raises an
             ' error to the caller instead of returning False.
-            SQLSerervDatabase = CType(SQLSerervServer.Databases.Item(DatabaseName), SQLDMO.Database)
+            SQLServerDatabase = CType(SQLServerServer.Databases.Item(DatabaseName), SQLDMO.Database)
 
             ' The Databases row is written first. Each later stage adds to the dataset, so on a
             ' False result the dataset holds whatever the earlier stages and the failed stage had
             ' already added.
-            ReturnCode = ProcessDatabase_for_7(SQLSerervDatabase, LocalDataset, DatabaseServerName, DatabaseName)
-            If ReturnCode Then ReturnCode = ProcessTables_for_7(SQLSerervDatabase, LocalDataset)
-            If ReturnCode Then ReturnCode = ProcessViews_for_7(SQLSerervDatabase, LocalDataset)
-            If ReturnCode Then ReturnCode = ProcessStoredProcedures_for_7(SQLSerervDatabase, LocalDataset)
-            If ReturnCode Then ReturnCode = ProcessDefaults_for_7(SQLSerervDatabase, LocalDataset)
-            If ReturnCode Then ReturnCode = ProcessRules_for_7(SQLSerervDatabase, LocalDataset)
-            If ReturnCode Then ReturnCode = ProcessUserDataType_for_7(SQLSerervDatabase, LocalDataset)
+            ReturnCode = ProcessDatabase_for_7(SQLServerDatabase, LocalDataset, DatabaseServerName, DatabaseName)
+            If ReturnCode Then ReturnCode = ProcessTables_for_7(SQLServerDatabase, LocalDataset)
+            If ReturnCode Then ReturnCode = ProcessViews_for_7(SQLServerDatabase, LocalDataset)
+            If ReturnCode Then ReturnCode = ProcessStoredProcedures_for_7(SQLServerDatabase, LocalDataset)
+            If ReturnCode Then ReturnCode = ProcessDefaults_for_7(SQLServerDatabase, LocalDataset)
+            If ReturnCode Then ReturnCode = ProcessRules_for_7(SQLServerDatabase, LocalDataset)
+            If ReturnCode Then ReturnCode = ProcessUserDataType_for_7(SQLServerDatabase, LocalDataset)
 
             Return ReturnCode
         Finally
             ' Runs on every exit, including cancellation, a failed stage and the rethrown login
             ' errors.
-            SQLSerervServer.DisConnect()
-            SQLSerervServer.Close()
+            SQLServerServer.DisConnect()
+            SQLServerServer.Close()
         End Try
     End Function
     ''' <summary>
@@ -123,7 +123,7 @@ Friend Class MS_SQL_7
         ' set before Rows or a column is read.
         For ResultCount As Integer = 1 To DepQueryResults.ResultSets
             DepQueryResults.CurrentResultSet = ResultCount
-            For ZZRowCount As Integer = 1 To DepQueryResults.Rows
+            For RowCount As Integer = 1 To DepQueryResults.Rows
                 ReDim Preserve DepList(UBound(DepList) + 1)
                 ' The column layout is chosen from the name of the first column, and each of the
                 ' three layouts puts name, owner, sequence and type in different positions. A
@@ -131,23 +131,23 @@ Friend Class MS_SQL_7
                 ' its default.
                 Select Case DepQueryResults.ColumnName(1)
                     Case "oObjName"
-                        DepList(UBound(DepList)).Name = DepQueryResults.GetColumnString(ZZRowCount, 1)
-                        DepList(UBound(DepList)).Owner = DepQueryResults.GetColumnString(ZZRowCount, 2)
-                        DepList(UBound(DepList)).Sqeuence = DepQueryResults.GetColumnLong(ZZRowCount, 3)
+                        DepList(UBound(DepList)).Name = DepQueryResults.GetColumnString(RowCount, 1)
+                        DepList(UBound(DepList)).Owner = DepQueryResults.GetColumnString(RowCount, 2)
+                        DepList(UBound(DepList)).Sequence = DepQueryResults.GetColumnLong(RowCount, 3)
                         ' Type arrives as a string and is parsed. A non-numeric value throws, and
                         ' the calling stage's Catch then returns False.
-                        DepList(UBound(DepList)).Type = Integer.Parse(DepQueryResults.GetColumnString(ZZRowCount, 4))
+                        DepList(UBound(DepList)).Type = Integer.Parse(DepQueryResults.GetColumnString(RowCount, 4))
                     Case "oOwner"
-                        DepList(UBound(DepList)).Name = DepQueryResults.GetColumnString(ZZRowCount, 2)
-                        DepList(UBound(DepList)).Owner = DepQueryResults.GetColumnString(ZZRowCount, 1)
-                        DepList(UBound(DepList)).Sqeuence = DepQueryResults.GetColumnLong(ZZRowCount, 3)
-                        DepList(UBound(DepList)).Type = Integer.Parse(DepQueryResults.GetColumnString(ZZRowCount, 4))
+                        DepList(UBound(DepList)).Name = DepQueryResults.GetColumnString(RowCount, 2)
+                        DepList(UBound(DepList)).Owner = DepQueryResults.GetColumnString(RowCount, 1)
+                        DepList(UBound(DepList)).Sequence = DepQueryResults.GetColumnLong(RowCount, 3)
+                        DepList(UBound(DepList)).Type = Integer.Parse(DepQueryResults.GetColumnString(RowCount, 4))
 
                     Case "oType"
-                        DepList(UBound(DepList)).Name = DepQueryResults.GetColumnString(ZZRowCount, 2)
-                        DepList(UBound(DepList)).Owner = DepQueryResults.GetColumnString(ZZRowCount, 3)
-                        DepList(UBound(DepList)).Sqeuence = DepQueryResults.GetColumnLong(ZZRowCount, 4)
-                        DepList(UBound(DepList)).Type = Integer.Parse(DepQueryResults.GetColumnString(ZZRowCount, 1))
+                        DepList(UBound(DepList)).Name = DepQueryResults.GetColumnString(RowCount, 2)
+                        DepList(UBound(DepList)).Owner = DepQueryResults.GetColumnString(RowCount, 3)
+                        DepList(UBound(DepList)).Sequence = DepQueryResults.GetColumnLong(RowCount, 4)
+                        DepList(UBound(DepList)).Type = Integer.Parse(DepQueryResults.GetColumnString(RowCount, 1))
                 End Select
                 System.Threading.Thread.CurrentThread.Sleep(1)
             Next
@@ -159,7 +159,7 @@ Friend Class MS_SQL_7
     ''' Adds every non-system view with its columns and its child and parent dependencies. Any
     ''' exception outside the per-column Try returns False and keeps the rows already added.
     ''' </summary>
-    Private Function ProcessViews_for_7(ByRef SQLSerervDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet) As Boolean
+    Private Function ProcessViews_for_7(ByRef SQLServerDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet) As Boolean
         ' For each views in the database - Add them to the Views Dataset table
         Try
             Dim RowView As DataRow
@@ -170,7 +170,7 @@ Friend Class MS_SQL_7
             Dim DepList() As DepInformationType
             Dim DepListRow As DataRow
 
-            For Each TViews In SQLSerervDatabase.Views
+            For Each TViews In SQLServerDatabase.Views
                 If TViews.SystemObject = False Then
                     RowView = LocalDataset.Tables("Views").NewRow
                     RowView.Item("Name") = TViews.Name
@@ -233,7 +233,7 @@ Friend Class MS_SQL_7
                         DepListRow.Item("ParentDep") = False
                         DepListRow.Item("ObjectName") = DepList(dataLoop).Name
                         DepListRow.Item("ObjectOwner") = DepList(dataLoop).Owner
-                        DepListRow.Item("Sequence") = DepList(dataLoop).Sqeuence
+                        DepListRow.Item("Sequence") = DepList(dataLoop).Sequence
                         DepListRow.Item("ObjectType") = ConvertObjectType(DepList(dataLoop).Type)
 
                         LocalDataset.Tables("Dependants").Rows.Add(DepListRow)
@@ -248,7 +248,7 @@ Friend Class MS_SQL_7
                         DepListRow.Item("ParentDep") = True
                         DepListRow.Item("ObjectName") = DepList(dataLoop).Name
                         DepListRow.Item("ObjectOwner") = DepList(dataLoop).Owner
-                        DepListRow.Item("Sequence") = DepList(dataLoop).Sqeuence
+                        DepListRow.Item("Sequence") = DepList(dataLoop).Sequence
                         DepListRow.Item("ObjectType") = ConvertObjectType(DepList(dataLoop).Type)
 
                         LocalDataset.Tables("Dependants").Rows.Add(DepListRow)
@@ -266,7 +266,7 @@ Friend Class MS_SQL_7
     ''' Adds every non-system table with its check constraints, keys, columns, indexes, dependencies
     ''' and triggers. Cancellation or any exception returns False and keeps the rows already added.
     ''' </summary>
-    Private Function ProcessTables_for_7(ByRef SQLSerervDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet) As Boolean
+    Private Function ProcessTables_for_7(ByRef SQLServerDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet) As Boolean
         ' For each Table in the database - Add them to the tables Dataset table
         Try
             Dim RowTable As DataRow
@@ -288,7 +288,7 @@ Friend Class MS_SQL_7
             Dim RowKeysA As DataRow
             Dim RowConstraintA As DataRow
 
-            For Each TTables In SQLSerervDatabase.Tables
+            For Each TTables In SQLServerDatabase.Tables
                 ' Detect if the user wants to cancel Ths large operation
                 If MSSQL.HasCanceled = True Then Return False
 
@@ -509,7 +509,7 @@ Friend Class MS_SQL_7
                         DepListRow.Item("ParentDep") = False
                         DepListRow.Item("ObjectName") = DepList(dataLoop).Name
                         DepListRow.Item("ObjectOwner") = DepList(dataLoop).Owner
-                        DepListRow.Item("Sequence") = DepList(dataLoop).Sqeuence
+                        DepListRow.Item("Sequence") = DepList(dataLoop).Sequence
                         DepListRow.Item("ObjectType") = ConvertObjectType(DepList(dataLoop).Type)
 
                         LocalDataset.Tables("Dependants").Rows.Add(DepListRow)
@@ -525,7 +525,7 @@ Friend Class MS_SQL_7
                         DepListRow.Item("ParentDep") = True
                         DepListRow.Item("ObjectName") = DepList(dataLoop).Name
                         DepListRow.Item("ObjectOwner") = DepList(dataLoop).Owner
-                        DepListRow.Item("Sequence") = DepList(dataLoop).Sqeuence
+                        DepListRow.Item("Sequence") = DepList(dataLoop).Sequence
                         DepListRow.Item("ObjectType") = ConvertObjectType(DepList(dataLoop).Type)
 
                         LocalDataset.Tables("Dependants").Rows.Add(DepListRow)
@@ -583,7 +583,7 @@ Friend Class MS_SQL_7
                                 RowTriggerA.Item("ParentDep") = False
                                 RowTriggerA.Item("ObjectName") = DepList(dataLoop).Name
                                 RowTriggerA.Item("ObjectOwner") = DepList(dataLoop).Owner
-                                RowTriggerA.Item("Sequence") = DepList(dataLoop).Sqeuence
+                                RowTriggerA.Item("Sequence") = DepList(dataLoop).Sequence
                                 RowTriggerA.Item("ObjectType") = ConvertObjectType(DepList(dataLoop).Type)
 
                                 LocalDataset.Tables("Dependants").Rows.Add(RowTriggerA)
@@ -599,7 +599,7 @@ Friend Class MS_SQL_7
                                 RowTriggerA.Item("ParentDep") = True
                                 RowTriggerA.Item("ObjectName") = DepList(dataLoop).Name
                                 RowTriggerA.Item("ObjectOwner") = DepList(dataLoop).Owner
-                                RowTriggerA.Item("Sequence") = DepList(dataLoop).Sqeuence
+                                RowTriggerA.Item("Sequence") = DepList(dataLoop).Sequence
                                 RowTriggerA.Item("ObjectType") = ConvertObjectType(DepList(dataLoop).Type)
 
                                 LocalDataset.Tables("Dependants").Rows.Add(RowTriggerA)
@@ -620,12 +620,12 @@ Friend Class MS_SQL_7
     ''' Adds every user-defined data type. Cancellation or any exception returns False and keeps the
     ''' rows already added.
     ''' </summary>
-    Private Function ProcessUserDataType_for_7(ByRef SQLSerervDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet) As Boolean
+    Private Function ProcessUserDataType_for_7(ByRef SQLServerDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet) As Boolean
         Try
             Dim RowRules As DataRow
             Dim TRules As SQLDMO.UserDefinedDatatype
 
-            For Each TRules In SQLSerervDatabase.UserDefinedDatatypes
+            For Each TRules In SQLServerDatabase.UserDefinedDatatypes
                 If MSSQL.HasCanceled = True Then Return False
                 RowRules = LocalDataset.Tables("UserDataTypes").NewRow
                 RowRules.Item("Name") = TRules.Name
@@ -653,12 +653,12 @@ Friend Class MS_SQL_7
     ''' Adds every rule object. Cancellation or any exception returns False and keeps the rows
     ''' already added.
     ''' </summary>
-    Private Function ProcessRules_for_7(ByRef SQLSerervDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet) As Boolean
+    Private Function ProcessRules_for_7(ByRef SQLServerDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet) As Boolean
         Try
             Dim RowRules As DataRow
             Dim TRules As SQLDMO.Rule
 
-            For Each TRules In SQLSerervDatabase.Rules
+            For Each TRules In SQLServerDatabase.Rules
                 If MSSQL.HasCanceled = True Then Return False
                 RowRules = LocalDataset.Tables("Rules").NewRow
                 RowRules.Item("Name") = TRules.Name
@@ -674,7 +674,7 @@ Friend Class MS_SQL_7
         End Try
         Return True
     End Function
-    Private Function ProcessDatabase_for_7(ByRef SQLSerervDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet, ByVal DatabaseServerName As String, ByVal DatabaseName As String) As Boolean
+    Private Function ProcessDatabase_for_7(ByRef SQLServerDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet, ByVal DatabaseServerName As String, ByVal DatabaseName As String) As Boolean
         Try
             Dim RowDatabase As DataRow
             ' Columns are set by position, so reordering the Databases table's columns would store
@@ -682,7 +682,7 @@ Friend Class MS_SQL_7
             RowDatabase = LocalDataset.Tables("Databases").NewRow
             RowDatabase.Item(0) = DatabaseServerName
             RowDatabase.Item(1) = DatabaseName
-            RowDatabase.Item(2) = SQLSerervDatabase.CompatibilityLevel
+            RowDatabase.Item(2) = SQLServerDatabase.CompatibilityLevel
             RowDatabase.Item(3) = ""
             LocalDataset.Tables("Databases").Rows.Add(RowDatabase)
         Catch
@@ -694,12 +694,12 @@ Friend Class MS_SQL_7
     ''' Adds every default object. Cancellation or any exception returns False and keeps the rows
     ''' already added.
     ''' </summary>
-    Private Function ProcessDefaults_for_7(ByRef SQLSerervDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet) As Boolean
+    Private Function ProcessDefaults_for_7(ByRef SQLServerDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet) As Boolean
         Try
             Dim RowDefault As DataRow
             Dim TDefault As SQLDMO.Default
 
-            For Each TDefault In SQLSerervDatabase.Defaults
+            For Each TDefault In SQLServerDatabase.Defaults
                 If MSSQL.HasCanceled = True Then Return False
                 RowDefault = LocalDataset.Tables("Defaults").NewRow
                 RowDefault.Item("Name") = TDefault.Name
@@ -719,7 +719,7 @@ Friend Class MS_SQL_7
     ''' Adds every non-system stored procedure with its parameters and its dependencies.
     ''' Cancellation or any exception returns False and keeps the rows already added.
     ''' </summary>
-    Private Function ProcessStoredProcedures_for_7(ByRef SQLSerervDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet) As Boolean
+    Private Function ProcessStoredProcedures_for_7(ByRef SQLServerDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet) As Boolean
         ' For each Stored Procedure in the database - Add them to the Stored Procedure Dataset table
         Try
             Dim RowStoredProcedure As DataRow
@@ -730,7 +730,7 @@ Friend Class MS_SQL_7
             Dim ParameterInfo As SQLDMO.QueryResults
             Dim RowStoredProcedureParameters As DataRow
 
-            For Each TStoredProcedure In SQLSerervDatabase.StoredProcedures
+            For Each TStoredProcedure In SQLServerDatabase.StoredProcedures
                 If MSSQL.HasCanceled = True Then Return False
                 If TStoredProcedure.SystemObject = False Then
                     ' If it is not a system stored Procedure - Scan it
@@ -783,7 +783,7 @@ Friend Class MS_SQL_7
                         DepListRow.Item("ParentDep") = False
                         DepListRow.Item("ObjectName") = DepList(dataLoop).Name
                         DepListRow.Item("ObjectOwner") = DepList(dataLoop).Owner
-                        DepListRow.Item("Sequence") = DepList(dataLoop).Sqeuence
+                        DepListRow.Item("Sequence") = DepList(dataLoop).Sequence
                         DepListRow.Item("ObjectType") = ConvertObjectType(DepList(dataLoop).Type)
                         LocalDataset.Tables("Dependants").Rows.Add(DepListRow)
                         System.Threading.Thread.CurrentThread.Sleep(1)
@@ -798,7 +798,7 @@ Friend Class MS_SQL_7
                         DepListRow.Item("ParentDep") = True
                         DepListRow.Item("ObjectName") = DepList(dataLoop).Name
                         DepListRow.Item("ObjectOwner") = DepList(dataLoop).Owner
-                        DepListRow.Item("Sequence") = DepList(dataLoop).Sqeuence
+                        DepListRow.Item("Sequence") = DepList(dataLoop).Sequence
                         DepListRow.Item("ObjectType") = ConvertObjectType(DepList(dataLoop).Type)
                         LocalDataset.Tables("Dependants").Rows.Add(DepListRow)
                         System.Threading.Thread.CurrentThread.Sleep(1)
