@@ -138,7 +138,7 @@ Friend Class SchemaQuery
     Private Sub CreateTableTable(ByRef LocalDataset As DataSet)
         Dim DataSetTable As DataTable
         DataSetTable = New DataTable
-        Dim ColumnName As DataColumn = New DataColumn()
+        Dim TableName As DataColumn = New DataColumn()
         Dim Owner As DataColumn = New DataColumn()
         Dim CreateDate As DataColumn = New DataColumn()
         Dim DataSpaceUsed As DataColumn = New DataColumn()
@@ -146,15 +146,14 @@ Friend Class SchemaQuery
         Dim TableID As DataColumn = New DataColumn()
         Dim SQLScript As DataColumn = New DataColumn()
         LocalDataset.Tables.AddRange(New DataTable() {DataSetTable})
-        DataSetTable.Columns.AddRange(New DataColumn() {ColumnName, Owner, CreateDate, DataSpaceUsed, Rows, TableID, SQLScript})
+        DataSetTable.Columns.AddRange(New DataColumn() {TableName, Owner, CreateDate, DataSpaceUsed, Rows, TableID, SQLScript})
         ' The key is Name plus Owner, so two owners may each have a table with the same name.
-        ' The variable ColumnName holds the "Name" column here.
-        DataSetTable.Constraints.Add("PrimaryKey", New DataColumn() {ColumnName, Owner}, True)
+        DataSetTable.Constraints.Add("PrimaryKey", New DataColumn() {TableName, Owner}, True)
         ' ****** this must be added before the go to SetProblemFlag ****** '
-        DataSetTable.PrimaryKey = New DataColumn() {ColumnName, Owner}
+        DataSetTable.PrimaryKey = New DataColumn() {TableName, Owner}
         DataSetTable.TableName = "Tables"
-        ColumnName.AllowDBNull = False
-        ColumnName.ColumnName = "Name"
+        TableName.AllowDBNull = False
+        TableName.ColumnName = "Name"
         Owner.AllowDBNull = False
         Owner.ColumnName = "Owner"
         CreateDate.ColumnName = "CreateDate"
@@ -381,35 +380,30 @@ Friend Class SchemaQuery
     End Sub
 
     ''' <summary>
-    ''' The variable names differ from the column names: SProcID is the "ID" column and ID is
-    ''' the "Order" column. Rows here are matched to StoredProcedures only by value, because no
-    ''' DataRelation is defined.
+    ''' Rows here are matched to StoredProcedures only by value, because no DataRelation is
+    ''' defined.
     ''' </summary>
     Private Sub CreateStoredProceduresParametersTable(ByRef LocalDataset As DataSet)
         Dim dstParameters As DataTable
         dstParameters = New DataTable("StoredProceduresParameters")
         Dim SProcID As DataColumn = New DataColumn("ID")
-        Dim ID As DataColumn = New DataColumn("Order")
+        Dim ParameterOrder As DataColumn = New DataColumn("Order")
         Dim ParameterName As DataColumn = New DataColumn("ParameterName")
         Dim DataType As DataColumn = New DataColumn("ParameterType")
         Dim Length As DataColumn = New DataColumn("ParameterLength")
         Dim OutputParameter As DataColumn = New DataColumn("OutputParameter")
         LocalDataset.Tables.AddRange(New DataTable() {dstParameters})
-        dstParameters.Columns.AddRange(New DataColumn() {SProcID, ID, ParameterName, DataType, Length, OutputParameter})
+        dstParameters.Columns.AddRange(New DataColumn() {SProcID, ParameterOrder, ParameterName, DataType, Length, OutputParameter})
     End Sub
 
-    ''' <summary>
-    ''' The variable TriggerOwner holds the "TriggerFor" column, and TriggerOwner1 holds the
-    ''' "TriggerOwner" column.
-    ''' </summary>
     Private Sub CreateTriggersTable(ByRef LocalDataset As DataSet)
         Dim dstTriggers As DataTable
         dstTriggers = New DataTable("Triggers")
-        Dim TriggerOwner As DataColumn = New DataColumn("TriggerFor")
+        Dim TriggerFor As DataColumn = New DataColumn("TriggerFor")
         Dim TriggeredOwner As DataColumn = New DataColumn("TriggerForOwner")
         Dim TriggeredName As DataColumn = New DataColumn("TriggerForName")
         Dim TriggerName As DataColumn = New DataColumn("TriggerName")
-        Dim TriggerOwner1 As DataColumn = New DataColumn("TriggerOwner")
+        Dim TriggerOwner As DataColumn = New DataColumn("TriggerOwner")
         Dim CreateDate As DataColumn = New DataColumn("CreateDate")
         Dim Insert As DataColumn = New DataColumn("Insert")
         Dim UpDate As DataColumn = New DataColumn("Update")
@@ -417,7 +411,7 @@ Friend Class SchemaQuery
         Dim Type As DataColumn = New DataColumn("Type")
         Dim SQLScript As DataColumn = New DataColumn("SQLScript")
         LocalDataset.Tables.AddRange(New DataTable() {dstTriggers})
-        dstTriggers.Columns.AddRange(New DataColumn() {TriggerOwner, TriggeredOwner, TriggeredName, TriggerName, TriggerOwner1, CreateDate, Insert, UpDate, Delete, Type, SQLScript})
+        dstTriggers.Columns.AddRange(New DataColumn() {TriggerFor, TriggeredOwner, TriggeredName, TriggerName, TriggerOwner, CreateDate, Insert, UpDate, Delete, Type, SQLScript})
     End Sub
 
     Private Sub CreateUserDataTypesTable(ByRef LocalDataset As DataSet)
