@@ -105,11 +105,11 @@ Friend Class MS_SQL_2000
     Private Function ProcessUserDefinedFunction_For_2000(ByRef SQLServerDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
         Try
             Dim SQLUserDefineFunction As SQLDMO.UserDefinedFunction
-            Dim SQLNew_Store_Proc_Row As System.Data.DataRow
+            Dim SQLNew_Function_Row As System.Data.DataRow
             Dim newDependantArray() As DepInformationType
 
             Dim lIdx As Integer
-            Dim udpq As SQLDMO.QueryResults
+            Dim ParameterQuery As SQLDMO.QueryResults
             Dim Rowidx As Integer
             Dim newRow As DataRow
             If MSSQL.HasCanceled Then Return False
@@ -119,27 +119,27 @@ Friend Class MS_SQL_2000
                 If SQLUserDefineFunction.SystemObject = False Then
 
                     Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLUserDefineFunction.Owner, "FUNCTION", SQLUserDefineFunction.Name, "", "")
-                    SQLNew_Store_Proc_Row = LocalDataset.Tables("UserDefinedFunctions").NewRow()
+                    SQLNew_Function_Row = LocalDataset.Tables("UserDefinedFunctions").NewRow()
 
-                    SQLNew_Store_Proc_Row("ID") = SQLUserDefineFunction.ID
-                    SQLNew_Store_Proc_Row("Name") = SQLUserDefineFunction.Name
-                    SQLNew_Store_Proc_Row("Owner") = SQLUserDefineFunction.Owner
-                    SQLNew_Store_Proc_Row("CreateDate") = SQLUserDefineFunction.CreateDate
-                    SQLNew_Store_Proc_Row("Encrypted") = SQLUserDefineFunction.Encrypted
-                    SQLNew_Store_Proc_Row("IsDeterministic") = SQLUserDefineFunction.IsDeterministic
-                    SQLNew_Store_Proc_Row("IsSchemaBound") = SQLUserDefineFunction.IsSchemaBound
+                    SQLNew_Function_Row("ID") = SQLUserDefineFunction.ID
+                    SQLNew_Function_Row("Name") = SQLUserDefineFunction.Name
+                    SQLNew_Function_Row("Owner") = SQLUserDefineFunction.Owner
+                    SQLNew_Function_Row("CreateDate") = SQLUserDefineFunction.CreateDate
+                    SQLNew_Function_Row("Encrypted") = SQLUserDefineFunction.Encrypted
+                    SQLNew_Function_Row("IsDeterministic") = SQLUserDefineFunction.IsDeterministic
+                    SQLNew_Function_Row("IsSchemaBound") = SQLUserDefineFunction.IsSchemaBound
                     With SQLUserDefineFunction
                         ' Any type value outside the three known ones is stored as "Unknown
                         ' function type" instead of failing.
                         Select Case SQLUserDefineFunction.Type
                             Case SQLDMO.SQLDMO_UDF_TYPE.SQLDMOUDF_Inline
-                                SQLNew_Store_Proc_Row("Type") = "Inline function"
+                                SQLNew_Function_Row("Type") = "Inline function"
                             Case SQLDMO.SQLDMO_UDF_TYPE.SQLDMOUDF_Scalar
-                                SQLNew_Store_Proc_Row("Type") = "Scalar function"
+                                SQLNew_Function_Row("Type") = "Scalar function"
                             Case SQLDMO.SQLDMO_UDF_TYPE.SQLDMOUDF_Table
-                                SQLNew_Store_Proc_Row("Type") = "Table function"
+                                SQLNew_Function_Row("Type") = "Table function"
                             Case Else
-                                SQLNew_Store_Proc_Row("Type") = "Unknown function type"
+                                SQLNew_Function_Row("Type") = "Unknown function type"
                         End Select
 
                     End With
@@ -147,47 +147,47 @@ Friend Class MS_SQL_2000
                     ' A function that cannot be scripted still gets a row, with placeholder text
                     ' in SQLScript.
                     Try
-                        SQLNew_Store_Proc_Row("SQLScript") = SQLUserDefineFunction.Script(SQLDMO.SQLDMO_SCRIPT_TYPE.SQLDMOScript_Default, , SQLDMO.SQLDMO_SCRIPT2_TYPE.SQLDMOScript2_ExtendedProperty)
+                        SQLNew_Function_Row("SQLScript") = SQLUserDefineFunction.Script(SQLDMO.SQLDMO_SCRIPT_TYPE.SQLDMOScript_Default, , SQLDMO.SQLDMO_SCRIPT2_TYPE.SQLDMOScript2_ExtendedProperty)
                     Catch
 
-                        SQLNew_Store_Proc_Row("SQLScript") = "Error scripting object"
+                        SQLNew_Function_Row("SQLScript") = "Error scripting object"
                     End Try
 
-                    LocalDataset.Tables("UserDefinedFunctions").Rows.Add(SQLNew_Store_Proc_Row)
+                    LocalDataset.Tables("UserDefinedFunctions").Rows.Add(SQLNew_Function_Row)
                     ' now to the parameters
                     Try
-                        udpq = SQLUserDefineFunction.EnumParameters()
-                        For Rowidx = 1 To udpq.Rows
+                        ParameterQuery = SQLUserDefineFunction.EnumParameters()
+                        For Rowidx = 1 To ParameterQuery.Rows
 
                             If MSSQL.HasCanceled Then Return False
-                            Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLUserDefineFunction.Owner, "FUNCTION", SQLUserDefineFunction.Name, "PARAMETER", udpq.GetColumnString(Rowidx, 1))
+                            Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLUserDefineFunction.Owner, "FUNCTION", SQLUserDefineFunction.Name, "PARAMETER", ParameterQuery.GetColumnString(Rowidx, 1))
                             newRow = LocalDataset.Tables("StoredProceduresParameters").NewRow
                             newRow.Item("ID") = SQLUserDefineFunction.ID
-                            newRow.Item("Order") = udpq.GetColumnLong(Rowidx, 4)
-                            newRow.Item("ParameterName") = udpq.GetColumnString(Rowidx, 1)
-                            newRow.Item("ParameterType") = udpq.GetColumnString(Rowidx, 2)
-                            newRow.Item("ParameterLength") = udpq.GetColumnLong(Rowidx, 3)
+                            newRow.Item("Order") = ParameterQuery.GetColumnLong(Rowidx, 4)
+                            newRow.Item("ParameterName") = ParameterQuery.GetColumnString(Rowidx, 1)
+                            newRow.Item("ParameterType") = ParameterQuery.GetColumnString(Rowidx, 2)
+                            newRow.Item("ParameterLength") = ParameterQuery.GetColumnLong(Rowidx, 3)
                             ' Function parameters share the StoredProceduresParameters table with
                             ' procedures and are linked by the object ID. EnumParameters rows are
                             ' stored as inputs and EnumOutputs rows as outputs.
                             newRow.Item("OutputParameter") = False
                             LocalDataset.Tables("StoredProceduresParameters").Rows.Add(newRow)
                         Next
-                        udpq = SQLUserDefineFunction.EnumOutputs
+                        ParameterQuery = SQLUserDefineFunction.EnumOutputs
                         If MSSQL.HasCanceled Then Return False
-                        For Rowidx = 1 To udpq.Rows
+                        For Rowidx = 1 To ParameterQuery.Rows
                             If MSSQL.HasCanceled Then Return False
                             newRow = LocalDataset.Tables("StoredProceduresParameters").NewRow
                             newRow.Item("ID") = SQLUserDefineFunction.ID
-                            newRow.Item("Order") = udpq.GetColumnLong(Rowidx, 4)
-                            newRow.Item("ParameterName") = udpq.GetColumnString(Rowidx, 1)
+                            newRow.Item("Order") = ParameterQuery.GetColumnLong(Rowidx, 4)
+                            newRow.Item("ParameterName") = ParameterQuery.GetColumnString(Rowidx, 1)
                             ' An output with an empty name is the function's return value and is
                             ' stored as "@RETURN_VALUE".
-                            If udpq.GetColumnString(Rowidx, 1) = "" Then newRow.Item("ParameterName") = "@RETURN_VALUE"
+                            If ParameterQuery.GetColumnString(Rowidx, 1) = "" Then newRow.Item("ParameterName") = "@RETURN_VALUE"
 
-                            Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLUserDefineFunction.Owner, "FUNCTION", SQLUserDefineFunction.Name, "COLUMN", udpq.GetColumnString(Rowidx, 1))
-                            newRow.Item("ParameterType") = udpq.GetColumnString(Rowidx, 2)
-                            newRow.Item("ParameterLength") = udpq.GetColumnLong(Rowidx, 3)
+                            Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLUserDefineFunction.Owner, "FUNCTION", SQLUserDefineFunction.Name, "COLUMN", ParameterQuery.GetColumnString(Rowidx, 1))
+                            newRow.Item("ParameterType") = ParameterQuery.GetColumnString(Rowidx, 2)
+                            newRow.Item("ParameterLength") = ParameterQuery.GetColumnLong(Rowidx, 3)
                             newRow.Item("OutputParameter") = True
                             LocalDataset.Tables("StoredProceduresParameters").Rows.Add(newRow)
                         Next
@@ -1099,7 +1099,7 @@ Friend Class MS_SQL_2000
 			Dim lIDX As Integer
 			Dim SQLStringBuilders_New_Store_Proc As New StringBuilder
 			Dim SQLNew_Store_Proc_Row As DataRow
-			Dim udpq As SQLDMO.QueryResults
+			Dim ParameterQuery As SQLDMO.QueryResults
 			Dim Rowidx As Integer
 			Dim newRow As DataRow
 			ProgressInfo.Text = "Retrieve schema information for stored procedures"
@@ -1134,20 +1134,20 @@ Friend Class MS_SQL_2000
 
 					LocalDataset.Tables("StoredProcedures").Rows.Add(SQLNew_Store_Proc_Row)
 
-					udpq = SQLDataBase_Store_Proc.EnumParameters()
-                    For Rowidx = 1 To udpq.Rows
+					ParameterQuery = SQLDataBase_Store_Proc.EnumParameters()
+                    For Rowidx = 1 To ParameterQuery.Rows
 
                         If MSSQL.HasCanceled Then Return False
-                        Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLDataBase_Store_Proc.Owner, "PROCEDURE", SQLDataBase_Store_Proc.Name, "PARAMETER", udpq.GetColumnString(Rowidx, 1))
+                        Get_ExtendedProperties(SQLServerDatabase, LocalDataset, "USER", SQLDataBase_Store_Proc.Owner, "PROCEDURE", SQLDataBase_Store_Proc.Name, "PARAMETER", ParameterQuery.GetColumnString(Rowidx, 1))
                         newRow = LocalDataset.Tables("StoredProceduresParameters").NewRow
                         newRow.Item("ID") = SQLDataBase_Store_Proc.ID
-                        newRow.Item("Order") = udpq.GetColumnLong(Rowidx, 4)
-                        newRow.Item("ParameterName") = udpq.GetColumnString(Rowidx, 1)
-                        newRow.Item("ParameterType") = udpq.GetColumnString(Rowidx, 2)
-                        newRow.Item("ParameterLength") = udpq.GetColumnLong(Rowidx, 3)
+                        newRow.Item("Order") = ParameterQuery.GetColumnLong(Rowidx, 4)
+                        newRow.Item("ParameterName") = ParameterQuery.GetColumnString(Rowidx, 1)
+                        newRow.Item("ParameterType") = ParameterQuery.GetColumnString(Rowidx, 2)
+                        newRow.Item("ParameterLength") = ParameterQuery.GetColumnLong(Rowidx, 3)
                         ' Column 5 of EnumParameters is stored as the output flag, while column 4
                         ' gives the parameter's order.
-                        newRow.Item("OutputParameter") = udpq.GetColumnLong(Rowidx, 5)
+                        newRow.Item("OutputParameter") = ParameterQuery.GetColumnLong(Rowidx, 5)
                         LocalDataset.Tables("StoredProceduresParameters").Rows.Add(newRow)
 
                     Next

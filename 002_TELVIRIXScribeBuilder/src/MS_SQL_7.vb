@@ -622,26 +622,26 @@ Friend Class MS_SQL_7
     ''' </summary>
     Private Function ProcessUserDataType_for_7(ByRef SQLServerDatabase As SQLDMO.Database, ByRef LocalDataset As DataSet) As Boolean
         Try
-            Dim RowRules As DataRow
-            Dim TRules As SQLDMO.UserDefinedDatatype
+            Dim RowUserDataType As DataRow
+            Dim TUserDataType As SQLDMO.UserDefinedDatatype
 
-            For Each TRules In SQLServerDatabase.UserDefinedDatatypes
+            For Each TUserDataType In SQLServerDatabase.UserDefinedDatatypes
                 If MSSQL.HasCanceled = True Then Return False
-                RowRules = LocalDataset.Tables("UserDataTypes").NewRow
-                RowRules.Item("Name") = TRules.Name
-                RowRules.Item("Owner") = TRules.Owner
-                RowRules.Item("AllowNulls") = TRules.AllowNulls
-                RowRules.Item("AllowIdentity") = TRules.AllowIdentity
-                RowRules.Item("BaseType") = TRules.BaseType
-                RowRules.Item("Length") = TRules.Length
-                RowRules.Item("NumericPrecision") = TRules.NumericPrecision
-                RowRules.Item("NumericScale") = TRules.NumericScale
-                RowRules.Item("Rule") = TRules.Rule
-                RowRules.Item("RuleOwner") = TRules.RuleOwner
-                RowRules.Item("Default") = TRules.Default
-                RowRules.Item("DefaultOwner") = TRules.DefaultOwner
-                RowRules.Item("SQLScript") = TRules.Script(SQLDMO.SQLDMO_SCRIPT_TYPE.SQLDMOScript_Default)
-                LocalDataset.Tables("UserDataTypes").Rows.Add(RowRules)
+                RowUserDataType = LocalDataset.Tables("UserDataTypes").NewRow
+                RowUserDataType.Item("Name") = TUserDataType.Name
+                RowUserDataType.Item("Owner") = TUserDataType.Owner
+                RowUserDataType.Item("AllowNulls") = TUserDataType.AllowNulls
+                RowUserDataType.Item("AllowIdentity") = TUserDataType.AllowIdentity
+                RowUserDataType.Item("BaseType") = TUserDataType.BaseType
+                RowUserDataType.Item("Length") = TUserDataType.Length
+                RowUserDataType.Item("NumericPrecision") = TUserDataType.NumericPrecision
+                RowUserDataType.Item("NumericScale") = TUserDataType.NumericScale
+                RowUserDataType.Item("Rule") = TUserDataType.Rule
+                RowUserDataType.Item("RuleOwner") = TUserDataType.RuleOwner
+                RowUserDataType.Item("Default") = TUserDataType.Default
+                RowUserDataType.Item("DefaultOwner") = TUserDataType.DefaultOwner
+                RowUserDataType.Item("SQLScript") = TUserDataType.Script(SQLDMO.SQLDMO_SCRIPT_TYPE.SQLDMOScript_Default)
+                LocalDataset.Tables("UserDataTypes").Rows.Add(RowUserDataType)
                 System.Threading.Thread.CurrentThread.Sleep(1)
             Next
         Catch

@@ -35,11 +35,11 @@ Public Module SQLDMOWorker
         Dim retVal As ESQLDMOTester
 
         'Try to create object without much processing power
-        Dim SQLDMO As Object
+        Dim SQLDMOApplication As Object
         Try
             ' Late-bound creation only probes whether the component is registered; any failure
             ' means SQLDMONotRegister and no connection is tried.
-            SQLDMO = CreateObject("SQLDMO.Application")
+            SQLDMOApplication = CreateObject("SQLDMO.Application")
         Catch ex As Exception
             retVal = ESQLDMOTester.SQLDMONotRegister
             GoTo BailOutFromFunction
