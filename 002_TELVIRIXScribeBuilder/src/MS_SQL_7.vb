@@ -433,15 +433,15 @@ Friend Class MS_SQL_7
                                 ' Index Type is a bit mask, and each flag is tested on its own.
                                 ' For example, Type 2064 (2048 + 16) sets both Clustered and
                                 ' PrimaryKey, and Type 0 leaves every flag False.
-                                lWork = TIndex.Type And CLng(16)
-                                If lWork = 16 Then
+                                lWork = TIndex.Type And SQLDMO.SQLDMO_INDEX_TYPE.SQLDMOIndex_Clustered
+                                If lWork = SQLDMO.SQLDMO_INDEX_TYPE.SQLDMOIndex_Clustered Then
                                     RowIndexA.Item("Clustered") = True
                                 Else
                                     RowIndexA.Item("Clustered") = False
                                 End If
 
-                                lWork = TIndex.Type And CLng(2048)
-                                If lWork = 2048 Then
+                                lWork = TIndex.Type And SQLDMO.SQLDMO_INDEX_TYPE.SQLDMOIndex_DRIPrimaryKey
+                                If lWork = SQLDMO.SQLDMO_INDEX_TYPE.SQLDMOIndex_DRIPrimaryKey Then
                                     RowIndexA.Item("PrimaryKey") = True
                                     ' The primary-key index is scripted through the table's
                                     ' PrimaryKey object, so the stored script is the key
@@ -453,29 +453,29 @@ Friend Class MS_SQL_7
                                     RowIndexA.Item("PrimaryKey") = False
                                 End If
 
-                                lWork = TIndex.Type And CLng(4096)
-                                If lWork = 4096 Then
+                                lWork = TIndex.Type And SQLDMO.SQLDMO_INDEX_TYPE.SQLDMOIndex_DRIUniqueKey
+                                If lWork = SQLDMO.SQLDMO_INDEX_TYPE.SQLDMOIndex_DRIUniqueKey Then
                                     RowIndexA.Item("UniqueIndex") = True
                                 Else
                                     RowIndexA.Item("UniqueIndex") = False
                                 End If
 
-                                lWork = TIndex.Type And CLng(2)
-                                If lWork = 2 Then
+                                lWork = TIndex.Type And SQLDMO.SQLDMO_INDEX_TYPE.SQLDMOIndex_Unique
+                                If lWork = SQLDMO.SQLDMO_INDEX_TYPE.SQLDMOIndex_Unique Then
                                     RowIndexA.Item("UniqueConstraint") = True
                                 Else
                                     RowIndexA.Item("UniqueConstraint") = False
                                 End If
 
-                                lWork = TIndex.Type And CLng(256)
-                                If lWork = 256 Then
+                                lWork = TIndex.Type And SQLDMO.SQLDMO_INDEX_TYPE.SQLDMOIndex_PadIndex
+                                If lWork = SQLDMO.SQLDMO_INDEX_TYPE.SQLDMOIndex_PadIndex Then
                                     RowIndexA.Item("pad") = True
                                 Else
                                     RowIndexA.Item("pad") = False
                                 End If
 
-                                lWork = TIndex.Type And CLng(1)
-                                If lWork = 1 Then
+                                lWork = TIndex.Type And SQLDMO.SQLDMO_INDEX_TYPE.SQLDMOIndex_IgnoreDupKey
+                                If lWork = SQLDMO.SQLDMO_INDEX_TYPE.SQLDMOIndex_IgnoreDupKey Then
                                     RowIndexA.Item("Ignoredup") = True
                                 Else
                                     RowIndexA.Item("Ignoredup") = False
@@ -545,21 +545,21 @@ Friend Class MS_SQL_7
 
                             ' Trigger Type is a bit mask here: 1 for insert, 2 for update and 4
                             ' for delete. For example, 5 marks Insert and Delete but not Update.
-                            lWork = TTrigger.Type And CLng(1)
+                            lWork = TTrigger.Type And 1
                             If lWork = 1 Then
                                 RowTriggerB.Item("Insert") = True
                             Else
                                 RowTriggerB.Item("Insert") = False
                             End If
 
-                            lWork = TTrigger.Type And CLng(4)
+                            lWork = TTrigger.Type And 4
                             If lWork = 4 Then
                                 RowTriggerB.Item("Delete") = True
                             Else
                                 RowTriggerB.Item("Delete") = False
                             End If
 
-                            lWork = TTrigger.Type And CLng(2)
+                            lWork = TTrigger.Type And 2
                             If lWork = 2 Then
                                 RowTriggerB.Item("Update") = True
                             Else
