@@ -18,12 +18,8 @@ Public Class MSSQL
     ByVal integratedSecurity As String, ByVal NeedTestSQLDMO As Boolean) As DataSet
         Dim _SchemaQuery As New SchemaQuery
 
-        Dim MyDataSet As New DataSet
-
         ' A new SchemaQuery per call keeps query state apart between builds.
-        MyDataSet = _SchemaQuery.BuildDataSet(DatabaseServerName, DatabaseName, UserID, Password, integratedSecurity, NeedTestSQLDMO)
-
-        Return MyDataSet
+        Return _SchemaQuery.BuildDataSet(DatabaseServerName, DatabaseName, UserID, Password, integratedSecurity, NeedTestSQLDMO)
     End Function
     ''' <summary>
     ''' Same build, with the SQL-DMO check always on.

@@ -91,8 +91,6 @@ Friend Class MS_SQL_2000
                 End If
                 If goodconn Then goodconn = ProcessUserDataType_for_2000(SQLServerDatabase, LocalDataset)
             Catch ex As Exception
-                Dim err As String
-                err = ex.Message
             End Try
         Finally
             ' The Finally runs on every exit, including the cancel returns, so the server
@@ -328,7 +326,6 @@ Friend Class MS_SQL_2000
             Dim lIDX As Integer
             Dim TypeBit As Integer
             Dim newDependant() As DepInformationType
-            Dim TmpSQLScript As New StringBuilder
 
 
             Dim newRow As DataRow
@@ -591,8 +588,6 @@ Friend Class MS_SQL_2000
         Dim newDependant() As DepInformationType
         Dim lIDX As Integer
         Dim TypeBit2 As Integer
-        Dim TmpSQLScript As New StringBuilder
-        Dim CRArray As String
         Dim SQLTable_TableCheck As SQLDMO.Check
         Dim SQLTable_Column As SQLDMO.Column2
         Dim SQL_Table_Index As SQLDMO.Index2
@@ -603,7 +598,6 @@ Friend Class MS_SQL_2000
         Dim ix As Integer
         Dim tmpstr As String
 
-        Dim lDummyLong As Long
 
         Try
 
@@ -963,7 +957,6 @@ Friend Class MS_SQL_2000
     Private Function ProcessUserDataType_for_2000(ByRef SQLServerDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
         Try
             Dim SQLUserDefineDatatype As SQLDMO.UserDefinedDatatype2
-            Dim SQLStringBuilders_New_Rule As New StringBuilder
 
             ProgressInfo.Text = "Retrieve schema information for user datatype"
             ProgressInfo.Show()
@@ -1007,7 +1000,6 @@ Friend Class MS_SQL_2000
     Private Function ProcessRules_for_2000(ByRef SQLServerDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
         Try
             Dim SQLDataBase_Rule As SQLDMO.Rule2
-            Dim SQLStringBuilders_New_Rule As New StringBuilder
             ProgressInfo.Text = "Retrieve schema information for rules"
             ProgressInfo.Show()
             For Each SQLDataBase_Rule In SQLServerDatabase.Rules
@@ -1058,7 +1050,6 @@ Friend Class MS_SQL_2000
     Private Function ProcessDefaults_for_2000(ByRef SQLServerDatabase As SQLDMO.Database2, ByRef LocalDataset As System.Data.DataSet) As Boolean
         Try
             Dim SQLDataBase_Default As SQLDMO.Default2
-            Dim SQLStringBuilders_New_Rule As New StringBuilder
             ProgressInfo.Text = "Retrieve schema information for defaults"
             ProgressInfo.Show()
             For Each SQLDataBase_Default In SQLServerDatabase.Defaults
@@ -1097,7 +1088,6 @@ Friend Class MS_SQL_2000
 
 			Dim newDependantArray() As DepInformationType
 			Dim lIDX As Integer
-			Dim SQLStringBuilders_New_Store_Proc As New StringBuilder
 			Dim SQLNew_Store_Proc_Row As DataRow
 			Dim ParameterQuery As SQLDMO.QueryResults
 			Dim Rowidx As Integer

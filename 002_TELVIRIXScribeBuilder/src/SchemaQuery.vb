@@ -580,13 +580,13 @@ Friend Class SchemaQuery
                     ' given the same server name, database name and credentials.
                     SQLServer.Close()
                     Dim MSSQL7 As MS_SQL_7 = New MS_SQL_7
-                    Dim DBProcessGood As Boolean = MSSQL7.ProcessDB(LocalDataset, DatabaseServerName, DatabaseName, UserID, Password)
+                    MSSQL7.ProcessDB(LocalDataset, DatabaseServerName, DatabaseName, UserID, Password)
 
                 Case SQLDMO.SQLDMO_COMP_LEVEL_TYPE.SQLDMOCompLevel_80
                     SQLServer.Close()
                     Dim MSSQL2000 As MS_SQL_2000
                     MSSQL2000 = New MS_SQL_2000
-                    Dim DBProcessGood As Boolean = MSSQL2000.ProcessDB(LocalDataset, DatabaseServerName, DatabaseName, UserID, Password)
+                    MSSQL2000.ProcessDB(LocalDataset, DatabaseServerName, DatabaseName, UserID, Password)
 
                 ' Any level not listed above, such as a newer server, is handled by the 2000
                 ' worker.
@@ -594,7 +594,7 @@ Friend Class SchemaQuery
                     SQLServer.Close()
                     Dim MSSQL2000 As MS_SQL_2000
                     MSSQL2000 = New MS_SQL_2000
-                    Dim DBProcessGood As Boolean = MSSQL2000.ProcessDB(LocalDataset, DatabaseServerName, DatabaseName, UserID, Password)
+                    MSSQL2000.ProcessDB(LocalDataset, DatabaseServerName, DatabaseName, UserID, Password)
             End Select
         Catch ex As Exception
             Throw New Exception("Database  " & DatabaseName & " does not exist on this server " & DatabaseServerName & vbCrLf & ex.Message, ex.InnerException)
@@ -610,8 +610,7 @@ Friend Class SchemaQuery
             Dim cmd As New SqlCommand("SELECT @@VERSION", Conn)
             Conn.Open()
 
-            Dim Ver As Object = cmd.ExecuteScalar()
-            Dim VerString As String = CType(Ver, String)
+            Dim VerString As String = CType(cmd.ExecuteScalar(), String)
 
             ' Returning from inside the Try still runs the Finally block, so the connection is
             ' closed on this path too.
