@@ -566,7 +566,7 @@ Friend Class SchemaQuery
             ' Item fails when DatabaseName is not on the server. Any error raised inside this
             ' Try, including those from the 6.5 case and ProcessDB, is reported with the "does
             ' not exist" text and the original message added after it.
-            Select Case CType(SQLServer.Databases.Item(DatabaseName).CompatibilityLevel, SQLDMO.SQLDMO_COMP_LEVEL_TYPE)
+            Select Case SQLServer.Databases.Item(DatabaseName).CompatibilityLevel
 
                 ' No action is taken for compatibility level 60, so the data set comes back
                 ' with its tables created but empty.
