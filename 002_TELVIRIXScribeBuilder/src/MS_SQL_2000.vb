@@ -275,15 +275,15 @@ Friend Class MS_SQL_2000
 
         Dim newDependant() As DepInformationType
 
-        Dim Rowidx As Integer
-        Dim ColIdx As Integer
+        Dim ResultSetIdx As Integer
+        Dim RowIdx As Integer
 
         ReDim newDependant(0)
-        For Rowidx = 1 To DepQueryResults.ResultSets
+        For ResultSetIdx = 1 To DepQueryResults.ResultSets
             ' Rows and ColumnName refer to the current result set, so the set must be selected
             ' before either is read. For example, sets of 3 and 2 rows give UBound 5.
-            DepQueryResults.CurrentResultSet = Rowidx
-            For ColIdx = 1 To DepQueryResults.Rows
+            DepQueryResults.CurrentResultSet = ResultSetIdx
+            For RowIdx = 1 To DepQueryResults.Rows
                 ' The array grows by one slot per row before the row is read, so UBound always
                 ' points at the entry being filled.
                 ReDim Preserve newDependant(UBound(newDependant) + 1)
@@ -292,22 +292,22 @@ Friend Class MS_SQL_2000
                 ' and type.
                 Select Case DepQueryResults.ColumnName(1)
                     Case "oObjName"
-                        newDependant(UBound(newDependant)).Name = DepQueryResults.GetColumnString(ColIdx, 1)
-                        newDependant(UBound(newDependant)).Owner = DepQueryResults.GetColumnString(ColIdx, 2)
-                        newDependant(UBound(newDependant)).Sequence = DepQueryResults.GetColumnLong(ColIdx, 3)
+                        newDependant(UBound(newDependant)).Name = DepQueryResults.GetColumnString(RowIdx, 1)
+                        newDependant(UBound(newDependant)).Owner = DepQueryResults.GetColumnString(RowIdx, 2)
+                        newDependant(UBound(newDependant)).Sequence = DepQueryResults.GetColumnLong(RowIdx, 3)
                         ' Integer.Parse throws on a non-numeric type string. The exception reaches
                         ' the caller's Catch, and that whole step returns False.
-                        newDependant(UBound(newDependant)).Type = Integer.Parse(DepQueryResults.GetColumnString(ColIdx, 4))
+                        newDependant(UBound(newDependant)).Type = Integer.Parse(DepQueryResults.GetColumnString(RowIdx, 4))
                     Case "oOwner"
-                        newDependant(UBound(newDependant)).Name = DepQueryResults.GetColumnString(ColIdx, 2)
-                        newDependant(UBound(newDependant)).Owner = DepQueryResults.GetColumnString(ColIdx, 1)
-                        newDependant(UBound(newDependant)).Sequence = DepQueryResults.GetColumnLong(ColIdx, 3)
-                        newDependant(UBound(newDependant)).Type = Integer.Parse(DepQueryResults.GetColumnString(ColIdx, 4))
+                        newDependant(UBound(newDependant)).Name = DepQueryResults.GetColumnString(RowIdx, 2)
+                        newDependant(UBound(newDependant)).Owner = DepQueryResults.GetColumnString(RowIdx, 1)
+                        newDependant(UBound(newDependant)).Sequence = DepQueryResults.GetColumnLong(RowIdx, 3)
+                        newDependant(UBound(newDependant)).Type = Integer.Parse(DepQueryResults.GetColumnString(RowIdx, 4))
                     Case "oType"
-                        newDependant(UBound(newDependant)).Name = DepQueryResults.GetColumnString(ColIdx, 2)
-                        newDependant(UBound(newDependant)).Owner = DepQueryResults.GetColumnString(ColIdx, 3)
-                        newDependant(UBound(newDependant)).Sequence = DepQueryResults.GetColumnLong(ColIdx, 4)
-                        newDependant(UBound(newDependant)).Type = Integer.Parse(DepQueryResults.GetColumnString(ColIdx, 1))
+                        newDependant(UBound(newDependant)).Name = DepQueryResults.GetColumnString(RowIdx, 2)
+                        newDependant(UBound(newDependant)).Owner = DepQueryResults.GetColumnString(RowIdx, 3)
+                        newDependant(UBound(newDependant)).Sequence = DepQueryResults.GetColumnLong(RowIdx, 4)
+                        newDependant(UBound(newDependant)).Type = Integer.Parse(DepQueryResults.GetColumnString(RowIdx, 1))
 
                 End Select
             Next
