@@ -198,7 +198,7 @@ Public Class RuleCheckInvalidCharactersInData
     ''' ReportGenerate run.
     ''' </summary>
     Public Overrides Function ScriptGenerate() As String
-        Dim s As SQLScript = GetSQLScirptBuilder()
+        Dim s As SQLScript = GetSQLScriptBuilder()
         'Prepare
         s.AppendHeader(RuleTitle, ScriptActionDescription, Nothing, True)
 

@@ -166,7 +166,7 @@ Partial Public Class RuleObjectNameInvalidCharacters
 #Region " ScriptGenerate "
 
     Public Overrides Function ScriptGenerate() As String
-        Dim script As SQLScript = Me.GetSQLScirptBuilder()
+        Dim script As SQLScript = Me.GetSQLScriptBuilder()
         ' The header and footer are written even when no object matches.
         script.AppendHeader(Me.RuleTitle, ScriptActionDescription)
         Dim database As CYVETO.SQLAuditor.Business.Schema.SQLSchemaDatabase = CYVETOGeneral.SQLServerCurr.Databases.Current

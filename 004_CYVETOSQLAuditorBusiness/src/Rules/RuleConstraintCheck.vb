@@ -387,7 +387,7 @@ skipColumn:
             Dim htReapplyDefaults As Hashtable
 
             Cursor.Current = Cursors.WaitCursor
-            Dim objScript As SQLScript = GetSQLScirptBuilder()
+            Dim objScript As SQLScript = GetSQLScriptBuilder()
 
             objDatabase = SQLServerCurr.Databases.Current
 

@@ -49,7 +49,7 @@ Namespace Rules
         Public Overrides Function ScriptGenerate() As String
 
             'Create and Script the Header for this Scipt
-            Dim objScript As SQLScript = GetSQLScirptBuilder()
+            Dim objScript As SQLScript = GetSQLScriptBuilder()
 
             objScript.AppendHeader(RuleTitle, ScriptActionDescription, Nothing, True)
 

@@ -62,7 +62,7 @@ Namespace Rules
 
         Public Overrides Function ScriptGenerate() As String
             'Create and Script the Header for this Scipt
-            Dim objScript As SQLScript = GetSQLScirptBuilder()
+            Dim objScript As SQLScript = GetSQLScriptBuilder()
             ' Names Management Studio only when the detected server version is SQL2005, and
             ' Enterprise Manager otherwise.
             Dim strNote As String = String.Format("Note: SQL Auditor only generate SELECT script for you, please use SQL Server {0} to update data.", _

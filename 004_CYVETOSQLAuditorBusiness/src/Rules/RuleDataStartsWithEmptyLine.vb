@@ -131,7 +131,7 @@ Namespace Rules
             intCount = clsLocalDataHandling.GetTableFromAccessDB(tblDataStartsWithEmptyLine, "qryScriptRuleDataStartsWithEmptyLine", CommandType.StoredProcedure)
 
             'Create and Script the Header for this Scipt
-            Dim objScript As SQLScript = GetSQLScirptBuilder()
+            Dim objScript As SQLScript = GetSQLScriptBuilder()
 
             objScript.AppendHeader(RuleTitle, ScriptActionDescription, Nothing, True)
 

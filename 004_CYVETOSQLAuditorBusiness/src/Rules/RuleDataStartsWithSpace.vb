@@ -123,7 +123,7 @@ Namespace Rules
             intCount = clsLocalDataHandling.GetTableFromAccessDB(tblDataStartsWithSpace, "qryScriptRuleDataStartsWithSpace", CommandType.StoredProcedure)
 
             'Create and Script the Header for this Scipt
-            Dim objScript As SQLScript = GetSQLScirptBuilder()
+            Dim objScript As SQLScript = GetSQLScriptBuilder()
 
             ' LTRIM does not accept text or ntext, so those columns get SUBSTRING, which removes
             ' one space per run. For example, '   abc' needs three runs.

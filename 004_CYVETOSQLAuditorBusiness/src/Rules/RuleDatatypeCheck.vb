@@ -198,7 +198,7 @@ Namespace Rules
 
             End If
 
-            Dim sqlScript As SQLScript = Me.GetSQLScirptBuilder
+            Dim sqlScript As SQLScript = Me.GetSQLScriptBuilder
             Dim db As SQLSchemaDatabase
             Dim tbl As SQLSchemaTable
             Dim col As SQLSchemaColumn

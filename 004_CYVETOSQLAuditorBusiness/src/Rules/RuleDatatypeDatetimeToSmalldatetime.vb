@@ -131,10 +131,10 @@ Namespace Rules
 
             Dim sa, saReversal As SQLScript
 
-            sa = GetSQLScirptBuilder()
+            sa = GetSQLScriptBuilder()
 
             'Reserve for Off-line Script
-            saReversal = GetSQLScirptBuilder()
+            saReversal = GetSQLScriptBuilder()
 
             'Hash tables
             reDefE = New Collections.Hashtable()

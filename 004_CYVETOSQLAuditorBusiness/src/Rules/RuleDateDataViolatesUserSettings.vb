@@ -173,7 +173,7 @@ Namespace Rules
 
             Cursor.Current = Cursors.WaitCursor
 
-            Dim strScript As SQLScript = GetSQLScirptBuilder()
+            Dim strScript As SQLScript = GetSQLScriptBuilder()
 
             Dim dt As New DataTable
             Dim numrows As Integer = clsLocalDataHandling.GetTableFromAccessDB(dt, "qryReportRuleDateDataViolatesUserSettings", CommandType.StoredProcedure)

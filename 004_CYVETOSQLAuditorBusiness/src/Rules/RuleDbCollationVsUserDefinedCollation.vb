@@ -91,8 +91,8 @@ Partial Public Class RuleDbCollationVsUserDefinedCollation
 	''' instead of a report row.
 	''' </summary>
 	Public Overrides Function ScriptGenerate() As String
-		Dim scirptBuilder As SQLScript = GetSQLScirptBuilder()
-		scirptBuilder.AppendHeader(RuleTitle, ScriptActionDescription, New String() {WARNING1}, True)
+		Dim scriptBuilder As SQLScript = GetSQLScriptBuilder()
+		scriptBuilder.AppendHeader(RuleTitle, ScriptActionDescription, New String() {WARNING1}, True)
 		Dim strServerName As String = SQLServerCurr.ServerName
 		Dim strUserDefinedCollation As String = Configuration.DatabaseCollation
 		Dim errorCount As Integer = 0
@@ -108,14 +108,14 @@ Partial Public Class RuleDbCollationVsUserDefinedCollation
 			For Each objSchemaDatabase As schemaDatabasesDataSet.schemaDatabasesRow In dsSchemaDatabase.schemaDatabases.Rows()
 				If objSchemaDatabase.Collation.ToLower <> strUserDefinedCollation.ToLower And (objSchemaDatabase.DatabaseServer = strServerName) Then
 					Dim errorText As String = String.Format("Database [{0}] collation '{1}' is different from collation '{2}' defined in Tools > Options", objSchemaDatabase.DatabaseName, objSchemaDatabase.Collation, strUserDefinedCollation)
-					scirptBuilder.AppendPrintStatement(errorText)
+					scriptBuilder.AppendPrintStatement(errorText)
 				End If
 			Next
 		Else
 			Dim objSchemaDatabase As SQLSchemaDatabase = SQLServerCurr.Databases.Current
 			If objSchemaDatabase.Collation <> strUserDefinedCollation And (objSchemaDatabase.ServerName = strServerName) Then
 				Dim errorText As String = String.Format("Current database collation [{0}] is different from collation [{1}] defined in Tools > Options", objSchemaDatabase.Collation, strUserDefinedCollation)
-				scirptBuilder.AppendPrintStatement(errorText)
+				scriptBuilder.AppendPrintStatement(errorText)
 			End If
 
 			If MyRuleOption.CheckColumnCollation Then
@@ -123,14 +123,14 @@ Partial Public Class RuleDbCollationVsUserDefinedCollation
 					For Each objSchemaColumn As SQLSchemaColumn In objSchemaTable.Columns
 						If objSchemaColumn.Collation <> String.Empty AndAlso objSchemaColumn.Collation <> strUserDefinedCollation Then
 							Dim errorText As String = String.Format("[{2}].[{3}] collation [{0}] is different from collation [{1}] defined in Tools > Options", objSchemaDatabase.Collation, strUserDefinedCollation, objSchemaTable.Name, objSchemaColumn.Name)
-							scirptBuilder.AppendPrintStatement(errorText)
+							scriptBuilder.AppendPrintStatement(errorText)
 						End If
 					Next
 				Next
 			End If
 		End If
 
-		Return scirptBuilder.ToString
+		Return scriptBuilder.ToString
 	End Function
 
 	Public Overrides ReadOnly Property CanGenerateScript() As Boolean

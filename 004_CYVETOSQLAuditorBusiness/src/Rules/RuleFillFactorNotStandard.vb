@@ -89,7 +89,7 @@ Public Class RuleFillFactorNotStandard
 		'If there are only constraints with Fillfactor <> 90
 		'show a warning that constraints willing be deleted and restored.
 		Cursor.Current = Cursors.WaitCursor
-		Dim objScriptBuilder As SQLScript = GetSQLScirptBuilder()
+		Dim objScriptBuilder As SQLScript = GetSQLScriptBuilder()
 
 		objScriptBuilder.AppendHeader(RuleTitle, ScriptActionDescription, New String() {FILLFACTOR_WARNING}, True)
 		Dim objDb As SQLSchemaDatabase = SQLServerCurr.Databases.Current

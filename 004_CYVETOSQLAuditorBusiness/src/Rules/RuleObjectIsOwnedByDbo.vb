@@ -63,7 +63,7 @@ Public Class RuleObjectIsOwnedByDbo
 
 	Public Overrides Function ScriptGenerate() As String
 		Cursor.Current = Cursors.WaitCursor
-		Dim objScriptBuilder As SQLScript = GetSQLScirptBuilder()
+		Dim objScriptBuilder As SQLScript = GetSQLScriptBuilder()
 		objScriptBuilder.AppendHeader(RuleTitle, ScriptActionDescription, Nothing, True)
 
 		Dim objSchemaDatabase As SQLSchemaDatabase = SQLServerCurr.Databases.Current

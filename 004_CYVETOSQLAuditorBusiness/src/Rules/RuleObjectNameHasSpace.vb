@@ -55,7 +55,7 @@ Namespace Rules
         End Function
 
         Public Overrides Function ScriptGenerate() As String
-            Dim script As SQLScript = GetSQLScirptBuilder()
+            Dim script As SQLScript = GetSQLScriptBuilder()
             Dim rowCount As Int32
             Dim qryScriptRuleObjectNameHasSpace As CYVETO.SQLAuditor.RAD.BusinessService.qryScriptRuleObjectNameHasSpaceService = New CYVETO.SQLAuditor.RAD.BusinessService.qryScriptRuleObjectNameHasSpaceService
             Dim qryScriptRuleObjectNameHasSpace_DS As New CYVETO.SQLAuditor.RAD.Data.qryScriptRuleObjectNameHasSpaceDataSet()

@@ -75,14 +75,14 @@ Namespace Rules
             Dim dtReservedKeywords As DataTable
             Dim iNumObjects As Integer
             Dim objCurrentDB As SQLSchemaDatabase
-            Dim sqlScirpt As SQLScript
+            Dim sqlScript As SQLScript
             Dim dr As DataRow
 
             ' Paired with the reset to Cursors.Default just before the return; no path returns
             ' early, so the reset is always reached unless an exception escapes.
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
-            sqlScirpt = GetSQLScirptBuilder()
+            sqlScript = GetSQLScriptBuilder()
 
             dtReservedKeywords = New DataTable("ObjectNames")
             ' The script path uses its own query when the option is set, and otherwise the same
@@ -95,11 +95,11 @@ Namespace Rules
             End If
 
             ' With no rows, neither header nor footer is appended, so the returned text is only
-            ' what the builder from GetSQLScirptBuilder already held.
+            ' what the builder from GetSQLScriptBuilder already held.
             If iNumObjects > 0 Then
                 'Append the header to the script
                 strHeader = New String() {WARNING1, WARNING2}
-                sqlScirpt.AppendHeader(RuleTitle, ScriptActionDescription, strHeader, True)
+                sqlScript.AppendHeader(RuleTitle, ScriptActionDescription, strHeader, True)
 
                 objCurrentDB = CYVETOGeneral.SQLServerCurr.Databases.Current
 
@@ -125,16 +125,16 @@ Namespace Rules
 
                     ' The summary is appended before any type check, so every row leaves its
                     ' comment in the script, including rows skipped below.
-                    sqlScirpt.AppendComment(sSummary)
+                    sqlScript.AppendComment(sSummary)
 
                     ' Under Option Compare Text these cases match regardless of case; any other
                     ' ObjectType falls to Case Else and is printed as given.
                     Select Case sObjectType
                         Case "Column"
-                            sqlScirpt.AppendPrintStatement( _
+                            sqlScript.AppendPrintStatement( _
                                  String.Format("Rename column [{0}].[{1}] using Enterprise Manager", sParentName, sName))
                         Case "User-Defined"
-                            sqlScirpt.AppendPrintStatement( _
+                            sqlScript.AppendPrintStatement( _
                                  String.Format("Rename User-defined function [{0}].[{1}] using Enterprise Manager", sParentName, sName))
                         Case "Stored"
                             ' The summary comment for this row is already in the script, so a
@@ -142,25 +142,25 @@ Namespace Rules
                             If IsSystemStoreProcedure(sName) Then Continue For          'cannot rename/delete a SQLServer sp
 
                             'ok it is not a system sp
-                            sqlScirpt.AppendPrintStatement( _
+                            sqlScript.AppendPrintStatement( _
                                  String.Format("Rename Stored Procedure [{0}].[{1}] using Enterprise Manager", sParentName, sName))
                             ' Written commented out, so running the script never executes it;
                             ' uncommenting lists the objects that depend on this one before it is
                             ' renamed.
-                            sqlScirpt.Append("--EXEC sp_depends '" & sName & "'" & vbCrLf)
+                            sqlScript.Append("--EXEC sp_depends '" & sName & "'" & vbCrLf)
                         Case "View"
-                            sqlScirpt.AppendPrintStatement( _
+                            sqlScript.AppendPrintStatement( _
                                  String.Format("Rename View [{0}].[{1}] using Enterprise Manager", sParentName, sName))
-                            sqlScirpt.Append("--EXEC sp_depends '" & sName & "'" & vbCrLf)
+                            sqlScript.Append("--EXEC sp_depends '" & sName & "'" & vbCrLf)
                         Case Else
-                            sqlScirpt.AppendPrintStatement( _
+                            sqlScript.AppendPrintStatement( _
                                  String.Format("Rename {1} [{2}].[{0}] using Enterprise Manager", sName, sObjectType, sParentName))
                     End Select
 
                 Next
 
                 'Append the footer to the script
-                sqlScirpt.AppendFooter()
+                sqlScript.AppendFooter()
 
             End If
 
@@ -168,7 +168,7 @@ Namespace Rules
             System.Windows.Forms.Cursor.Current = Cursors.Default
 
             'Return script
-            Return sqlScirpt.ToString()
+            Return sqlScript.ToString()
 
         End Function
 

@@ -139,9 +139,9 @@ Namespace Rules
 
             ' The header is appended unconditionally, so a database with no mismatches still
             ' returns a script with header and footer.
-            Dim sqlScirpt As SQLScript = GetSQLScirptBuilder()
+            Dim sqlScript As SQLScript = GetSQLScriptBuilder()
             'Append the header to the script
-            sqlScirpt.AppendHeader(RuleTitle, ScriptActionDescription, Nothing, True)
+            sqlScript.AppendHeader(RuleTitle, ScriptActionDescription, Nothing, True)
 
             Dim objectsOutOfSynch As SQLSchemaDatabase
             objectsOutOfSynch = CYVETOGeneral.SQLServerCurr.Databases.Current
@@ -160,13 +160,13 @@ Namespace Rules
                 If objProceduresOutOfSync.Name <> objProceduresOutOfSync.NameInSQLScript And _
                     objProceduresOutOfSync.NameInSQLScript <> String.Format("{0}.{1}", objProceduresOutOfSync.Owner, objProceduresOutOfSync.Name) Then
 
-                    sqlScirpt.AppendComment("Stored Procedure [" & objProceduresOutOfSync.Name & "]")
-                    sqlScirpt.AppendPrintStatement("Replacing name [" & objProceduresOutOfSync.NameInSQLScript & "] in script with [" & objProceduresOutOfSync.Name & "]")
+                    sqlScript.AppendComment("Stored Procedure [" & objProceduresOutOfSync.Name & "]")
+                    sqlScript.AppendPrintStatement("Replacing name [" & objProceduresOutOfSync.NameInSQLScript & "] in script with [" & objProceduresOutOfSync.Name & "]")
 
                     ' The drop must come before the create, because SQL Server's CREATE fails
                     ' while an object of the same name still exists.
-                    sqlScirpt.Append(objProceduresOutOfSync.Script(SQLScriptType.Drop))
-                    sqlScirpt.Append(objProceduresOutOfSync.Script(SQLScriptType.Create))
+                    sqlScript.Append(objProceduresOutOfSync.Script(SQLScriptType.Drop))
+                    sqlScript.Append(objProceduresOutOfSync.Script(SQLScriptType.Create))
                 End If
             Next
 
@@ -178,11 +178,11 @@ Namespace Rules
                 If objViewOutOfSync.Name <> objViewOutOfSync.NameInSQLScript AndAlso _
                     objViewOutOfSync.NameInSQLScript <> String.Format("{0}.{1}", objViewOutOfSync.Owner, objViewOutOfSync.Name) Then
 
-                    sqlScirpt.AppendComment("View [" & objViewOutOfSync.Name & "]")
-                    sqlScirpt.AppendPrintStatement("Replacing name [" & objViewOutOfSync.NameInSQLScript & "] in script with [" & objViewOutOfSync.Name & "]")
+                    sqlScript.AppendComment("View [" & objViewOutOfSync.Name & "]")
+                    sqlScript.AppendPrintStatement("Replacing name [" & objViewOutOfSync.NameInSQLScript & "] in script with [" & objViewOutOfSync.Name & "]")
 
-                    sqlScirpt.Append(objViewOutOfSync.Script(SQLScriptType.Drop))
-                    sqlScirpt.Append(objViewOutOfSync.Script(SQLScriptType.Create))
+                    sqlScript.Append(objViewOutOfSync.Script(SQLScriptType.Drop))
+                    sqlScript.Append(objViewOutOfSync.Script(SQLScriptType.Create))
                 End If
             Next
 
@@ -193,23 +193,23 @@ Namespace Rules
                 If objTriggerOutOfSync.Name <> objTriggerOutOfSync.NameInSQLScript AndAlso _
                     objTriggerOutOfSync.NameInSQLScript <> String.Format("{0}.{1}", objTriggerOutOfSync.Owner, objTriggerOutOfSync.Name) Then
 
-                    sqlScirpt.AppendComment("Trigger [" & objTriggerOutOfSync.Name & "]")
-                    sqlScirpt.AppendPrintStatement("Replacing name [" & objTriggerOutOfSync.NameInSQLScript & "] in script with [" & objTriggerOutOfSync.Name & "]")
+                    sqlScript.AppendComment("Trigger [" & objTriggerOutOfSync.Name & "]")
+                    sqlScript.AppendPrintStatement("Replacing name [" & objTriggerOutOfSync.NameInSQLScript & "] in script with [" & objTriggerOutOfSync.Name & "]")
 
-                    sqlScirpt.Append(objTriggerOutOfSync.Script(SQLScriptType.Drop))
-                    sqlScirpt.Append(objTriggerOutOfSync.Script(SQLScriptType.Create))
+                    sqlScript.Append(objTriggerOutOfSync.Script(SQLScriptType.Drop))
+                    sqlScript.Append(objTriggerOutOfSync.Script(SQLScriptType.Create))
                 End If
 
             Next
 
             'Append the footer to the script
-            sqlScirpt.AppendFooter()
+            sqlScript.AppendFooter()
 
             'Reset the cursor
             System.Windows.Forms.Cursor.Current = Cursors.Default
 
             'Return script
-            Return sqlScirpt.ToString()
+            Return sqlScript.ToString()
 
         End Function
 

@@ -438,7 +438,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
         'Set Cursor to wait
         Cursor.Current = Cursors.WaitCursor
 
-        Dim script As SQLScript = GetSQLScirptBuilder()
+        Dim script As SQLScript = GetSQLScriptBuilder()
 
         script.AppendHeader(RuleTitle, _
                             ScriptActionDescription, _

@@ -238,7 +238,7 @@ Namespace Rules
 			Dim columnRow As schemaColumnsDataSet.schemaColumnsRow
 			Dim strTable As String
 			Dim filter As String
-			Dim script As SQLScript = GetSQLScirptBuilder()
+			Dim script As SQLScript = GetSQLScriptBuilder()
 
 			script.AppendHeader(RuleTitle, ScriptActionDescription, Nothing, True)
 			script.AppendPrintStatement("Row_Size = Fixed_Data_Size + Variable_Data_Size + Null_Bitmap + 4", 0)

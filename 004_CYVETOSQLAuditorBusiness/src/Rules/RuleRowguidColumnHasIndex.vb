@@ -65,7 +65,7 @@ Namespace Rules
 			' Use data from access data
 			strSQLData = "SELECT * FROM [" & Queryname & "]"
 			cnnData = New OleDbConnection(CYVETOGeneral.gstrCnnStrAccessAuditorData)
-			script = GetSQLScirptBuilder
+			script = GetSQLScriptBuilder
 			daData = New OleDbDataAdapter(strSQLData, cnnData)
 			dataset = New DataTable
 

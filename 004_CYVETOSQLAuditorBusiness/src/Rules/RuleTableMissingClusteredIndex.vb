@@ -48,7 +48,7 @@ Public Class RuleTableMissingClusteredIndex
     ''' overload taking a table, a column and the index settings.
     ''' </summary>
     Public Overloads Overrides Function ScriptGenerate() As String
-        Dim sb As SQLScript = GetSQLScirptBuilder()
+        Dim sb As SQLScript = GetSQLScriptBuilder()
         sb.AppendComment("Use Clustered Index Wizard to generate script")
         Return sb.ToString()
     End Function
@@ -63,7 +63,7 @@ Public Class RuleTableMissingClusteredIndex
     ''' </summary>
     Public Overloads Function ScriptGenerate(ByVal strTableName As String, ByVal strColumnName As String, ByVal hshIndexSettings As Hashtable) As String
 
-        Dim sb As SQLScript = GetSQLScirptBuilder()
+        Dim sb As SQLScript = GetSQLScriptBuilder()
 
         Dim indexClusteredOld As SQLSchemaIndex
         Dim indexCurr As SQLSchemaIndex

@@ -37,7 +37,7 @@ Public Class RuleTableMissingLastModified
         Dim columnCurr As SQLSchemaColumn
         Dim db As SQLSchemaDatabase = CYVETOGeneral.SQLServerCurr.Databases.Current
         Dim intCount As Integer = 0
-        Dim sb As SQLScript = GetSQLScirptBuilder()
+        Dim sb As SQLScript = GetSQLScriptBuilder()
         Dim strLastModifiedCol As String = LastModifiedColumnName
 
         'Set cursor to the wait cursor.
@@ -196,7 +196,7 @@ Public Class RuleTableMissingLastModified
     ''' Only a pointer comment is written here. GenerateScriptLastModified builds the real script.
     ''' </summary>
     Public Overrides Function ScriptGenerate() As String
-        Dim sb As SQLScript = GetSQLScirptBuilder()
+        Dim sb As SQLScript = GetSQLScriptBuilder()
         sb.AppendComment("Use LastModified Wizard to generate script")
         Return sb.ToString()
     End Function

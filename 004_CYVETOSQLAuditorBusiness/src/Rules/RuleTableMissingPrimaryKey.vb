@@ -52,7 +52,7 @@ Public Class RuleTableMissingPrimaryKey
     ''' </summary>
     Public Overrides Function ScriptGenerate() As String
         ''''This method should never be called for this rule.
-        Dim script As SQLScript = GetSQLScirptBuilder()
+        Dim script As SQLScript = GetSQLScriptBuilder()
         script.AppendComment("Use Clustered Index Wizard to generate script")
         Return script.ToString
     End Function
@@ -61,7 +61,7 @@ Public Class RuleTableMissingPrimaryKey
     ''' hshIndexSettings is read for the keys "FileGroup", "FillFactor" and "IsClustered".
     ''' </summary>
     Public Overloads Function ScriptGenerate(ByVal strTableName As String, ByVal strColumnName As String, ByVal hshIndexSettings As Hashtable) As String
-        Dim script As SQLScript = GetSQLScirptBuilder()
+        Dim script As SQLScript = GetSQLScriptBuilder()
         Dim strColumnDatatype As String
 
         Dim oNewIndex As New SQLSchemaIndex(CYVETOGeneral.gstrCnnStrAccessAuditorData)

@@ -68,7 +68,7 @@ Public Class RuleTableMissingStandardColumns
     End Function
 
     Public Overrides Function ScriptGenerate() As String
-        Dim script As SQLScript = GetSQLScirptBuilder()
+        Dim script As SQLScript = GetSQLScriptBuilder()
         Dim db As SQLSchemaDatabase = SQLServerCurr.Databases.Current
         Dim columnList As SQLSchemaColumnList = New SQLSchemaColumnList(gstrCnnStrAccessAuditorData, _
             "SELECT distinct * FROM [qryScriptRuleTableMissingStandardColumns]")

@@ -42,7 +42,7 @@ Public Class RuleTableMissingTimestamp
         Dim intTableCount As Integer = 0
 
 
-        Dim sqlScriptBuilder As SQLScript = GetSQLScirptBuilder()
+        Dim sqlScriptBuilder As SQLScript = GetSQLScriptBuilder()
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
@@ -144,7 +144,7 @@ Public Class RuleTableMissingTimestamp
         Next
     End Function
     Public Overrides Function ScriptGenerate() As String
-        Dim sqlScriptBuilder As SQLScript = GetSQLScirptBuilder()
+        Dim sqlScriptBuilder As SQLScript = GetSQLScriptBuilder()
         ' Produces only a pointer to the wizard, with no ALTER statements.
         sqlScriptBuilder.AppendComment("Use Timestamp Wizard to generate script")
         Return sqlScriptBuilder.ToString()

@@ -513,7 +513,7 @@ Public MustInherit Class SQLAuditorRuleBase
     ''' <summary>
     ''' The builder gets False only for ScriptWithoutBackup. Every other result type passes True.
     ''' </summary>
-    Protected Function GetSQLScirptBuilder() As SQLScript
+    Protected Function GetSQLScriptBuilder() As SQLScript
         Return New SQLScript(GeneratedResultType <> EGeneratedRuleResult.ScriptWithoutBackup)
     End Function
 
@@ -551,7 +551,7 @@ Public MustInherit Class SQLAuditorRuleBase
 
     'Output script base on tblReport
     Public Overloads Function ScriptGenerate(ByVal nameTitle As String, ByVal descriptTitle As String) As String
-        Dim sqlScript As SQLScript = GetSQLScirptBuilder()
+        Dim sqlScript As SQLScript = GetSQLScriptBuilder()
 
         sqlScript.AppendHeader(Me.RuleTitle, ScriptActionDescription, Nothing, True)
         Dim rptTable As CYVETO.SQLAuditor.RAD.Data.tblReportDataSet.tblReportDataTable = Me.GetReportTable()

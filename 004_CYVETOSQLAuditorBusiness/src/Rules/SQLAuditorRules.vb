@@ -76,7 +76,7 @@ Public Class RuleProcMissingStandardDescription
 
     Public Overrides Function ScriptGenerate() As String
 
-        Dim sqlScriptBuilder As SQLScript = GetSQLScirptBuilder()
+        Dim sqlScriptBuilder As SQLScript = GetSQLScriptBuilder()
         sqlScriptBuilder.AppendHeader(Me.RuleTitle, Me.ScriptActionDescription, Nothing, True)
         Dim dbCurr As SQLSchemaDatabase = CYVETOGeneral.SQLServerCurr.Databases.Current
 
@@ -305,7 +305,7 @@ Public Class RuleProcStartsWithSystemPrefix
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
-        Dim objECS As SQLScript = GetSQLScirptBuilder()
+        Dim objECS As SQLScript = GetSQLScriptBuilder()
         Dim arrWarning As String() = New String() {WARNING1}
         objECS.AppendHeader(RuleTitle, ScriptActionDescription, arrWarning, True)
 
