@@ -104,7 +104,6 @@ Namespace Rules
                 objCurrentDB = CYVETOGeneral.SQLServerCurr.Databases.Current
 
                 ' Load the objects so we can find the SQL scripts
-                Dim sspSchema As SQLSchemaStoredProcedure = Nothing
                 Dim viewSchema As SQLSchemaView = Nothing
 
                 Dim sName As String

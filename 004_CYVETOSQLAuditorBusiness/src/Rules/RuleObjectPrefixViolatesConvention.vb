@@ -349,7 +349,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
 
 
         ' Does sProc Body contains the view name
-        Dim capstring As String = CType(m, System.Text.RegularExpressions.Capture).ToString()
+        Dim capstring As String = m.ToString()
 
         'For each objectName capture point
         For Each capCurrentObjectName As Match In currentObjectNameMatches
@@ -448,9 +448,6 @@ Partial Public Class RuleObjectPrefixViolatesConvention
 
         Dim db As Schema.SQLSchemaDatabase = CYVETOGeneral.SQLServerCurr.Databases.Current
         Dim hasChanges As Boolean = False
-        Dim splitChars As String = ","
-        Dim splitChar() As Char = splitChars.ToCharArray
-        Dim sdSplit As String() = Nothing
         ' Tables renamed by sp_rename are collected here. Tables are processed first so the
         ' trigger pass below can rewrite references to them.
         Dim tnList As New ArrayList()

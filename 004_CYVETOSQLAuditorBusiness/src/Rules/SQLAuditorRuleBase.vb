@@ -478,7 +478,6 @@ Public MustInherit Class SQLAuditorRuleBase
             Dim stringBegin As String = "http://"
             strDefinationIndex = Me.HTMLMessageWhyScriptCantAlwaysRun.ToLower().IndexOf(stringBegin)
             If strDefinationIndex >= 0 Then
-                Dim mystart As Integer = Me.HTMLMessageWhyScriptCantAlwaysRun.IndexOf(" ", strDefinationIndex)
                 Dim strRealDefination As String = Me.HTMLMessageWhyScriptCantAlwaysRun.Substring(strDefinationIndex)
                 Dim ss() As String = strRealDefination.Split(New String() {" ", Environment.NewLine}, StringSplitOptions.None)
                 Return ss(0)
@@ -594,7 +593,6 @@ Public MustInherit Class SQLAuditorRuleBase
         sqlScript.AppendPrintStatement("-".PadLeft(lineLength, "-"))
 
         '- Content
-        Dim index As Integer = 0
         Dim tblReportRowView As CYVETO.SQLAuditor.RAD.Data.tblReportDataSet.tblReportRow
         For Each tblReportRowView In rptTable
             sqlScript.AppendPrintStatement(String.Format(lineFormat, tblReportRowView.Name, tblReportRowView.Summary))
@@ -605,9 +603,9 @@ Public MustInherit Class SQLAuditorRuleBase
         ' The word "table" in the title is matched case-insensitively. The plural "s" is added
         ' only when there is more than one row, so 0 rows prints "Total 0 Table".
         If (nameTitle.ToLower.IndexOf("table") >= 0) Then
-            sqlScript.AppendPrintStatement(String.Format("Total {0} Table{1}", CType(rptTable, DataTable).Rows.Count, IIf(CType(rptTable, DataTable).Rows.Count > 1, "s", String.Empty)))
+            sqlScript.AppendPrintStatement(String.Format("Total {0} Table{1}", rptTable.Rows.Count, IIf(rptTable.Rows.Count > 1, "s", String.Empty)))
         Else
-            sqlScript.AppendPrintStatement(String.Format("Total {0}", CType(rptTable, DataTable).Rows.Count))
+            sqlScript.AppendPrintStatement(String.Format("Total {0}", rptTable.Rows.Count))
         End If
 
 

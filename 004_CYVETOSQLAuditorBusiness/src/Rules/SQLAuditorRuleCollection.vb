@@ -82,7 +82,7 @@ Namespace Rules
 		Public Function GetRule(ByVal enumRuleId As ERuleID) As SQLAuditorRuleBase
 			' The enum member name is used as the key, so stored RuleIDs must match ERuleID names,
 			' ignoring case.
-			Return GetRule(CType(enumRuleId, [Enum]).ToString)
+			Return GetRule(enumRuleId.ToString)
 		End Function
 
 		Public Function GetRule(ByVal RuleId As String) As SQLAuditorRuleBase
@@ -106,7 +106,7 @@ Namespace Rules
 		Private Sub LoadRules()
 			Dim ds1 As New CYVETO.SQLAuditor.RAD.Data.tblRuleCategoryDataSet
 			Dim ds11 As New CYVETO.SQLAuditor.RAD.BusinessService.tblRuleCategoryService
-			Dim s As Integer = ds11.GetAll(ds1)
+			ds11.GetAll(ds1)
 			Dim enumRuleId As ERuleID
 			Dim drRule As CYVETO.SQLAuditor.RAD.Data.tblRuleDataSet.tblRuleRow
 			Dim ru As SQLAuditorRuleBase
@@ -175,10 +175,10 @@ Namespace Rules
 					' throws.
 					ru.CategoryName = ds1.tblRuleCategory.FindByCategoryID(drRule.CategoryID).CategoryName
 					ru.CategoryID = drRule.CategoryID
-					ru.ReasonURL = CType(If(drRule.IsReasonURLNull, String.Empty, drRule.ReasonURL), String)
+					ru.ReasonURL = If(drRule.IsReasonURLNull, String.Empty, drRule.ReasonURL)
 					ru.RuleTitle = drRule.Title
-					ru.RuleDescription = CType(If(drRule.IsDescriptionNull, String.Empty, drRule.Description), String)
-					ru.ScriptActionDescription = CType(If(drRule.IsScriptActionDescriptionNull, String.Empty, drRule.ScriptActionDescription), String)
+					ru.RuleDescription = If(drRule.IsDescriptionNull, String.Empty, drRule.Description)
+					ru.ScriptActionDescription = If(drRule.IsScriptActionDescriptionNull, String.Empty, drRule.ScriptActionDescription)
 					ru.Enabled = drRule.IsEnabled
 					ru.OrderIndex = drRule.SortOrder
 					ru.IsProcessed = False
@@ -459,7 +459,7 @@ Namespace Rules
 					row.SortOrder = CType(rbase.OrderIndex, Short)
 					row.RuleID = rbase.RuleID
 					row.RuleIntID = rbase.RuleIntID
-					row.WizardDescription = CType(rbase.GeneratedResultType, [Enum]).ToString
+					row.WizardDescription = rbase.GeneratedResultType.ToString
 					row.ProcessedTimes = rbase.SelectedTimes ' might not be correc here
 					row.ImplementTimes = rbase.ImplementTimes
 					row.AgreeTimes = rbase.AgreeTimes
@@ -483,22 +483,22 @@ Namespace Rules
 					If rbase.Selected Then
 						If rbase.IsProcessed Then
 							If rbase.RuleReportGeneratedResult.RecordsAffected > 0 Then
-								row.Status = 0
+								row.Status = StatusListType.ShowProblem
 								'"Bad" Red problem
 								Me.m_ruleResults.ProblemsNumber += 1
 								row.Problems = rbase.RuleReportGeneratedResult.RecordsAffected
 							Else
-								row.Status = 1
+								row.Status = StatusListType.ShowGood
 								'"good" Green problem
 								Me.m_ruleResults.GoodNumber += 1
 							End If
 						Else
-							row.Status = 2
+							row.Status = StatusListType.ShowSkipped
 							'"grey" problem
 							Me.m_ruleResults.SkippedNumber += 1
 						End If
 					Else
-						row.Status = 3
+						row.Status = StatusListType.ShowNotSelected
 						'"not processed" problem
 						Me.m_ruleResults.NotSelectedNumber += 1
 					End If

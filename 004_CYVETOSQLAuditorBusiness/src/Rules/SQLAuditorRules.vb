@@ -35,7 +35,7 @@ Public Class RuleProcMissingStandardDescription
 
         ' Single quotes are doubled so the summary can sit inside a single-quoted SQL literal. The
         ' whole script is kept, with " ..." appended.
-        Dim strSummary As String = strProcScript.ToString.Replace("'", "''") & " ..."
+        Dim strSummary As String = strProcScript.Replace("'", "''") & " ..."
         InsertReportRow(procID.ToString(), strProcName, strSummary)
 
     End Sub
