@@ -268,9 +268,9 @@ Public Module CYVETOGeneral
     End Sub
 
     Public Function NorreTorVersion() As String
-        Dim videta As Version = New Version(Application.ProductVersion)
+        Dim productVersion As Version = New Version(Application.ProductVersion)
         Dim strNorreTorVersion As String
-        strNorreTorVersion = videta.Major & "." & videta.Minor
+        strNorreTorVersion = productVersion.Major & "." & productVersion.Minor
 
         NorreTorVersion = strNorreTorVersion
     End Function

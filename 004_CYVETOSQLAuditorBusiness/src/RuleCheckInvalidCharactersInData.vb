@@ -101,20 +101,20 @@ Public Class RuleCheckInvalidCharactersInData
     ''' its own term. An empty character string gives an empty array, so no query is built.
     ''' </summary>
     Private Function GetInvalidChars() As String()
-        Dim s() As String
+        Dim invalidChars() As String
         If MyRuleOption.IsTreatAsFullWord Then
-            s = MyRuleOption.SpecialWords.Split(","c)
-            For i As Integer = 0 To s.Length - 1
-                s(i) = s(i).Trim()
+            invalidChars = MyRuleOption.SpecialWords.Split(","c)
+            For i As Integer = 0 To invalidChars.Length - 1
+                invalidChars(i) = invalidChars(i).Trim()
             Next
         Else
             Dim sInvalidCharacter As String = MyRuleOption.InvalidCharacterString
-            ReDim s(sInvalidCharacter.Length - 1)
+            ReDim invalidChars(sInvalidCharacter.Length - 1)
             For i As Integer = 0 To sInvalidCharacter.Length - 1
-                s(i) = sInvalidCharacter.Chars(i)
+                invalidChars(i) = sInvalidCharacter.Chars(i)
             Next
         End If
-        Return s
+        Return invalidChars
     End Function
     ''' <summary>
     ''' The '%char' and '%text' patterns take in char, varchar, nchar, nvarchar, text and ntext.
@@ -125,13 +125,13 @@ Public Class RuleCheckInvalidCharactersInData
         Dim filter As String = String.Format("{0}='{1}' and ({2} like '%char' or {2} like '%text')", RAD.DatabaseSchema.schemaColumnsTable.ObjectName.ToString, Replace(tableName, "'", "''"), RAD.DatabaseSchema.schemaColumnsTable.DataType.ToString)
         Dim columns() As DataRow = columnTable.Select(filter)
         If columns.Length > 0 Then
-            Dim s(columns.Length - 1) As String
+            Dim columnNames(columns.Length - 1) As String
             Dim i As Integer = 0
             For Each col As RAD.Data.schemaColumnsDataSet.schemaColumnsRow In columns
-                s(i) = col.Name
+                columnNames(i) = col.Name
                 i = i + 1
             Next
-            Return s
+            Return columnNames
         End If
         Return Nothing
     End Function
@@ -146,18 +146,18 @@ Public Class RuleCheckInvalidCharactersInData
         Dim db As Schema.SQLSchemaDatabase = CYVETOGeneral.SQLServerCurr.Databases.Current
         Dim allColumnTable As RAD.Data.schemaColumnsDataSet.schemaColumnsDataTable = GetColumnTable()
 
-        Dim cnnTM As New SqlClient.SqlConnection(WorkingDatabaseSettings.CnnString)
-        Dim cmdTM As New SqlClient.SqlCommand
+        Dim cnnSQL As New SqlClient.SqlConnection(WorkingDatabaseSettings.CnnString)
+        Dim cmdSQL As New SqlClient.SqlCommand
         Dim tableCount, recordCount As Integer
         tableCount = 0
         recordCount = 0
         Try
             ' The connection is closed in Finally, so a failing or timed-out count still
             ' releases it.
-            If cnnTM.State = ConnectionState.Closed Then cnnTM.Open()
-            cmdTM.Connection = cnnTM
-            cmdTM.CommandTimeout = WorkingDatabaseSettings.CommandTimeout
-            cmdTM.CommandType = CommandType.Text
+            If cnnSQL.State = ConnectionState.Closed Then cnnSQL.Open()
+            cmdSQL.Connection = cnnSQL
+            cmdSQL.CommandTimeout = WorkingDatabaseSettings.CommandTimeout
+            cmdSQL.CommandType = CommandType.Text
 
             For Each tbl As Schema.SQLSchemaTable In db.Tables
                 Dim columns() As String = GetCharColumns(allColumnTable, tbl.Name)
@@ -171,8 +171,8 @@ Public Class RuleCheckInvalidCharactersInData
                     If cmdText = String.Empty Then
                         Continue For
                     End If
-                    cmdTM.CommandText = cmdText
-                    Dim objNum As Object = cmdTM.ExecuteScalar()
+                    cmdSQL.CommandText = cmdText
+                    Dim objNum As Object = cmdSQL.ExecuteScalar()
                     Dim num As Integer = SQLAuditor.Common.IntegerHelper.Parse(objNum.ToString, 0)
                     If num > 0 Then
                         tableCount += 1
@@ -184,8 +184,8 @@ Public Class RuleCheckInvalidCharactersInData
                 Next
             Next
         Finally
-            If cnnTM.State = ConnectionState.Open Then
-                cnnTM.Close()
+            If cnnSQL.State = ConnectionState.Open Then
+                cnnSQL.Close()
             End If
         End Try
         RuleReportGeneratedResult.RecordsAffected = tableCount
@@ -198,18 +198,18 @@ Public Class RuleCheckInvalidCharactersInData
     ''' ReportGenerate run.
     ''' </summary>
     Public Overrides Function ScriptGenerate() As String
-        Dim s As SQLScript = GetSQLScriptBuilder()
+        Dim script As SQLScript = GetSQLScriptBuilder()
         'Prepare
-        s.AppendHeader(RuleTitle, ScriptActionDescription, Nothing, True)
+        script.AppendHeader(RuleTitle, ScriptActionDescription, Nothing, True)
 
         Dim reportTable As RAD.Data.tblReportDataSet.tblReportDataTable = GetReportTable()
         For Each row As RAD.Data.tblReportDataSet.tblReportRow In reportTable.Rows
-            s.AppendPrintStatement(String.Format("{0}: {1}", row.Name, row.Summary))
-            s.Append(MakeScriptForScriptGenerate(row.ParentName, New String() {row.ObjectName}))
+            script.AppendPrintStatement(String.Format("{0}: {1}", row.Name, row.Summary))
+            script.Append(MakeScriptForScriptGenerate(row.ParentName, New String() {row.ObjectName}))
         Next
         'Append footer
-        s.AppendFooter()
-        Return s.ToString()
+        script.AppendFooter()
+        Return script.ToString()
     End Function
 
     Public Overrides Function LoadRuleOptions() As Boolean
@@ -234,7 +234,7 @@ Public Class RuleCheckInvalidCharactersInData
     Public Overrides Function SaveRuleOptions() As Boolean
         If Not m_ruleOption Is Nothing Then
             'record the session values
-            Dim s As String = MyRuleOption.InvalidCharacterString
+            Dim sessionInvalidCharacters As String = MyRuleOption.InvalidCharacterString
             ' Control characters are turned into tokens only for storage; the in-memory value
             ' is restored right after the writes.
             MyRuleOption.InvalidCharacterString = MyRuleOption.InvalidCharacterString.Replace(vbTab, Chr9)
@@ -245,7 +245,7 @@ Public Class RuleCheckInvalidCharactersInData
             RuleOptionsManager.SetRuleOptionValue(MyRuleOption.EnumRuleID, EOptionField.SpecialWords, MyRuleOption.SpecialWords)
             RuleOptionsManager.SetRuleOptionValue(MyRuleOption.EnumRuleID, EOptionField.IsTreatAsFullWord, MyRuleOption.IsTreatAsFullWord)
             'restore the session values
-            MyRuleOption.InvalidCharacterString = s
+            MyRuleOption.InvalidCharacterString = sessionInvalidCharacters
             ScriptActionDescription = String.Format("Run this script to report {1} ({0}) in the character data", MyRuleOption.InvalidCharacterString, IIf(MyRuleOption.IsTreatAsFullWord, "Special Words", "Invalid Characters"))
             Return True
         End If

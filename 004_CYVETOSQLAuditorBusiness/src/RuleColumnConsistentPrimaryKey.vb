@@ -95,7 +95,7 @@ Public Class RuleColumnConsistentPrimaryKey
     Public Overrides Function LoadRuleOptions() As Boolean
         ' Always a new object, so unsaved in-memory edits are dropped.
         m_ruleOption = New Common.RuleColumnConsistentPrimaryKeyOption()
-        MyRuleOption.OtherSuffix = RuleOptionsManager.GetRuleOptionString(MyRuleOption.EnumRuleID, EOptionField.OtherSuffix, _defaultVale_primaryKeySuffix)
+        MyRuleOption.OtherSuffix = RuleOptionsManager.GetRuleOptionString(MyRuleOption.EnumRuleID, EOptionField.OtherSuffix, _defaultValue_primaryKeySuffix)
         ' Any stored text other than False counts as True, so a missing or odd value turns the
         ' key check on; under Option Compare Text "false" also counts as False.
         MyRuleOption.IsTreatAsPrimaryKey = (RuleOptionsManager.GetRuleOptionString(MyRuleOption.EnumRuleID, EOptionField.IsTreatAsPrimaryKey, CStr(True)) <> CStr(False))
@@ -116,13 +116,13 @@ Public Class RuleColumnConsistentPrimaryKey
         ' Does nothing when options were never loaded; otherwise the defaults are set in
         ' memory and persisted through SaveRuleOptions.
         If Not m_ruleOption Is Nothing Then
-            MyRuleOption.OtherSuffix = _defaultVale_primaryKeySuffix
+            MyRuleOption.OtherSuffix = _defaultValue_primaryKeySuffix
             MyRuleOption.IsTreatAsPrimaryKey = True
             MyRuleOption.IsDefaultSuffix = True
             SaveRuleOptions()
         End If
     End Sub
     Private Sub SetRuleTitle()
-        Me.RuleTitle = String.Format("{0}. Column - All tables should have a consistent{1} column named [TableName] + ""{2}"", eg. Employee{2}. {3}", OrderIndex, IIf(MyRuleOption.IsTreatAsPrimaryKey, " Primary Key", String.Empty), IIf(MyRuleOption.IsDefaultSuffix, _defaultVale_primaryKeySuffix, MyRuleOption.OtherSuffix), RuleTitleConfigureInToolsSuffix)
+        Me.RuleTitle = String.Format("{0}. Column - All tables should have a consistent{1} column named [TableName] + ""{2}"", eg. Employee{2}. {3}", OrderIndex, IIf(MyRuleOption.IsTreatAsPrimaryKey, " Primary Key", String.Empty), IIf(MyRuleOption.IsDefaultSuffix, _defaultValue_primaryKeySuffix, MyRuleOption.OtherSuffix), RuleTitleConfigureInToolsSuffix)
     End Sub
 End Class

@@ -271,8 +271,8 @@ Partial Public Class RuleObjectNameInvalidCharacters
         ' The object kinds are stored as one comma-separated string, lower-cased here for
         ' matching. An empty value enables every kind, and that includes a save where no kind
         ' was selected.
-        Dim ois As String = RuleOptionsManager.GetRuleOptionString(MyRuleOption.EnumRuleID, EOptionField.ObjectSelected, String.Empty).ToLower
-        If ois = String.Empty Then
+        Dim objectsSelected As String = RuleOptionsManager.GetRuleOptionString(MyRuleOption.EnumRuleID, EOptionField.ObjectSelected, String.Empty).ToLower
+        If objectsSelected = String.Empty Then
             MyRuleOption.IsTableSelected = True
             MyRuleOption.IsViewSelected = True
             MyRuleOption.IsTriggerSelected = True
@@ -281,11 +281,11 @@ Partial Public Class RuleObjectNameInvalidCharacters
         Else
             ' Each flag is a substring test on the enum name; for example "table,view" enables
             ' tables and views only.
-            MyRuleOption.IsTableSelected = ois.IndexOf(EOptionField_ObjectSelected.Table.ToString.ToLower) >= 0
-            MyRuleOption.IsViewSelected = ois.IndexOf(EOptionField_ObjectSelected.View.ToString.ToLower) >= 0
-            MyRuleOption.IsTriggerSelected = ois.IndexOf(EOptionField_ObjectSelected.Trigger.ToString.ToLower) >= 0
-            MyRuleOption.IsSPSelected = ois.IndexOf(EOptionField_ObjectSelected.StoreProcedure.ToString.ToLower) >= 0
-            MyRuleOption.IsColumnSelected = ois.IndexOf(EOptionField_ObjectSelected.Column.ToString.ToLower) >= 0
+            MyRuleOption.IsTableSelected = objectsSelected.IndexOf(EOptionField_ObjectSelected.Table.ToString.ToLower) >= 0
+            MyRuleOption.IsViewSelected = objectsSelected.IndexOf(EOptionField_ObjectSelected.View.ToString.ToLower) >= 0
+            MyRuleOption.IsTriggerSelected = objectsSelected.IndexOf(EOptionField_ObjectSelected.Trigger.ToString.ToLower) >= 0
+            MyRuleOption.IsSPSelected = objectsSelected.IndexOf(EOptionField_ObjectSelected.StoreProcedure.ToString.ToLower) >= 0
+            MyRuleOption.IsColumnSelected = objectsSelected.IndexOf(EOptionField_ObjectSelected.Column.ToString.ToLower) >= 0
         End If
 
         ' Script generation is not persisted and is always on after loading.
@@ -299,25 +299,25 @@ Partial Public Class RuleObjectNameInvalidCharacters
         If Not m_ruleOption Is Nothing Then
             RuleOptionsManager.SetRuleOptionValue(MyRuleOption.EnumRuleID, EOptionField.InvalidCharacterString, MyRuleOption.InvalidCharacterString.ToString)
             RuleOptionsManager.SetRuleOptionValue(MyRuleOption.EnumRuleID, EOptionField.IsOnlyAphlanumericOnly, MyRuleOption.IsOnlyAlphanumericValid)
-            Dim ois As String = String.Empty
+            Dim objectsSelected As String = String.Empty
             If MyRuleOption.IsTableSelected Then
                 ' Every kind except Column is followed by linkString, so selecting all gives
                 ' "Table,View,Trigger,StoreProcedure,Column".
-                ois &= EOptionField_ObjectSelected.Table.ToString() & Me.linkString
+                objectsSelected &= EOptionField_ObjectSelected.Table.ToString() & Me.linkString
             End If
             If MyRuleOption.IsViewSelected Then
-                ois &= EOptionField_ObjectSelected.View.ToString() & Me.linkString
+                objectsSelected &= EOptionField_ObjectSelected.View.ToString() & Me.linkString
             End If
             If MyRuleOption.IsTriggerSelected Then
-                ois &= EOptionField_ObjectSelected.Trigger.ToString() & Me.linkString
+                objectsSelected &= EOptionField_ObjectSelected.Trigger.ToString() & Me.linkString
             End If
             If MyRuleOption.IsSPSelected Then
-                ois &= EOptionField_ObjectSelected.StoreProcedure.ToString() & Me.linkString
+                objectsSelected &= EOptionField_ObjectSelected.StoreProcedure.ToString() & Me.linkString
             End If
             If MyRuleOption.IsColumnSelected Then
-                ois &= EOptionField_ObjectSelected.Column.ToString()
+                objectsSelected &= EOptionField_ObjectSelected.Column.ToString()
             End If
-            RuleOptionsManager.SetRuleOptionValue(MyRuleOption.EnumRuleID, EOptionField.ObjectSelected, ois)
+            RuleOptionsManager.SetRuleOptionValue(MyRuleOption.EnumRuleID, EOptionField.ObjectSelected, objectsSelected)
             ' The action description is rebuilt on each save so the script header reflects the
             ' current character mode.
             Me.ScriptActionDescription = String.Format("Run this script to remove invalid characters ({0}) from object identifiers", IIf(MyRuleOption.IsOnlyAlphanumericValid, "Alphanumeric only", MyRuleOption.InvalidCharacterString))

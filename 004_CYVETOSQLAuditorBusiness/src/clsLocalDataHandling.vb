@@ -58,8 +58,8 @@ Public Module clsLocalDataHandling
         Dim cmd As New OleDbCommand("SELECT COUNT(*) FROM tblReport", cnn)
         Try
             cnn.Open()
-            Dim liFabric As Integer = CType(cmd.ExecuteScalar, Integer)
-            If liFabric = 0 Then
+            Dim reportRowCount As Integer = CType(cmd.ExecuteScalar, Integer)
+            If reportRowCount = 0 Then
                 Return False
             Else
                 Return True
@@ -619,8 +619,8 @@ Public Module clsLocalDataHandling
         cbr.QuotePrefix = "["
         cbr.QuoteSuffix = "]"
 
-        Dim ptsRowTimeTaken As Double
-        Dim pdbTimesProcessed As Double
+        Dim dblSecondsAverage As Double
+        Dim dblTimesProcessed As Double
         Dim pobjPrimaryKey(1) As Object
 
         dtbToUpdate = New DataTable("schemaDatabases")
@@ -646,23 +646,23 @@ Public Module clsLocalDataHandling
             drwToUpdate = dtbToUpdate.Rows.Find(pobjPrimaryKey)
             If drwToUpdate Is Nothing Then
                 drwToUpdate = dtbToUpdate.NewRow()
-                pdbTimesProcessed = 1
-                ptsRowTimeTaken = ptsSchemaScan.TotalSeconds
+                dblTimesProcessed = 1
+                dblSecondsAverage = ptsSchemaScan.TotalSeconds
             Else
                 ' A row without a count starts over as if this were its first scan.
                 If drwToUpdate.Item("TimesProcessed") Is DBNull.Value Then
-                    pdbTimesProcessed = 1
-                    ptsRowTimeTaken = ptsSchemaScan.TotalSeconds
+                    dblTimesProcessed = 1
+                    dblSecondsAverage = ptsSchemaScan.TotalSeconds
                 Else
-                    pdbTimesProcessed = Convert.ToInt32(drwToUpdate.Item("TimesProcessed"))
+                    dblTimesProcessed = Convert.ToInt32(drwToUpdate.Item("TimesProcessed"))
                     ' Convert.ToInt32 rounds the stored average to whole seconds, halves to
                     ' even, before it is reused. So 44.5 comes back as 44.
-                    ptsRowTimeTaken = Convert.ToInt32(drwToUpdate.Item("SecondsAverage"))
+                    dblSecondsAverage = Convert.ToInt32(drwToUpdate.Item("SecondsAverage"))
                     ' Running mean over all scans. Example: an average of 40 s over 3 scans
                     ' plus a new 60 s scan gives (40*3 + 60) / 4 = 45 s, and TimesProcessed
                     ' becomes 4.
-                    ptsRowTimeTaken = ((ptsRowTimeTaken * pdbTimesProcessed) + (ptsSchemaScan.TotalSeconds)) / (pdbTimesProcessed + 1)
-                    pdbTimesProcessed += 1
+                    dblSecondsAverage = ((dblSecondsAverage * dblTimesProcessed) + (ptsSchemaScan.TotalSeconds)) / (dblTimesProcessed + 1)
+                    dblTimesProcessed += 1
                 End If
             End If
 
@@ -671,8 +671,8 @@ Public Module clsLocalDataHandling
                 .Item("DatabaseServer") = WorkingDatabaseSettings.ServerName
                 .Item("DatabaseName") = drwFromOriginal.Item("DatabaseName")
                 .Item("DatabaseCurrent") = True
-                .Item("TimesProcessed") = pdbTimesProcessed
-                .Item("SecondsAverage") = ptsRowTimeTaken
+                .Item("TimesProcessed") = dblTimesProcessed
+                .Item("SecondsAverage") = dblSecondsAverage
                 .Item("LastProcessedDate") = Date.Now
                 .EndEdit()
             End With

@@ -19,7 +19,7 @@ Public Module RuleConstants
 	Public Const LastModifiedSCRIPT_NOTABLE As String = "Every table already has a last modified column."
 
 	Public Const RuleTitleConfigureInToolsSuffix As String = "(configure in Tools>Options)"
-	Public Const _defaultVale_primaryKeySuffix As String = "ID"
+	Public Const _defaultValue_primaryKeySuffix As String = "ID"
 	Public Const RuleDataTypeCheck_NCharToChar As String = "nchar,char"
 	Public Const RuleDataTypeCheck_NVarcharToVarchar As String = "nvarchar,varchar"
 	Public Const RuleDataTypeCheck_NTextToText As String = "ntext,text"

@@ -76,12 +76,12 @@ Namespace Rules
             Dim strMgs As String = String.Empty
 
             ' Take the oppotunity to give the user detailed message
-            Dim srtTotalRecords As Object = objResultTable.Compute(String.Format("sum({0})", viewschemaColumnsTable.EmptyNotNullStringCount.ToString), String.Empty)
+            Dim objTotalRecords As Object = objResultTable.Compute(String.Format("sum({0})", viewschemaColumnsTable.EmptyNotNullStringCount.ToString), String.Empty)
             Dim intTotalRecords As Integer = 0
-            If srtTotalRecords Is Nothing OrElse srtTotalRecords Is DBNull.Value Then
+            If objTotalRecords Is Nothing OrElse objTotalRecords Is DBNull.Value Then
                 intTotalRecords = 0
             Else
-                intTotalRecords = Integer.Parse(srtTotalRecords.ToString)
+                intTotalRecords = Integer.Parse(objTotalRecords.ToString)
             End If
 
             ' Rows.Count counts columns, so a table with two matching columns is counted twice

@@ -41,7 +41,7 @@ Namespace Rules
 
             ' Report rows go to the auditor data store through OLE DB. This connection is opened
             ' and closed around each insert.
-            Dim cnnAIR1 As New OleDbConnection(gstrCnnStrAccessAuditorData)
+            Dim cnnAuditorData As New OleDbConnection(gstrCnnStrAccessAuditorData)
 
             'get list of tables with datetime datatype
             Dim strSQLListOfDateTime As String = "SELECT sysobjects.id As ObjectID, sysobjects.name AS TableName, syscolumns.name As ColumnName FROM syscolumns INNER JOIN sysobjects ON syscolumns.id=sysobjects.id "
@@ -60,12 +60,12 @@ Namespace Rules
                     Dim strTblName As String = CStr(rdr("TableName"))
 
                     ' ************ SQL ************'
-                    Dim cmdSqlCheckDatetimeRange As String = "SELECT COUNT(*) As RecordCount " & _
+                    Dim strSQLCheckDatetimeRange As String = "SELECT COUNT(*) As RecordCount " & _
                          "FROM [" & strTblName.Replace("]", "]]") & "] " & _
                          "WHERE(DatePart(millisecond,[" & columnName.Replace("]", "]]") & "]) <> 0 AND DatePart(Second,[" & columnName.Replace("]", "]]") & "]) <> 0) OR ([" & columnName.Replace("]", "]]") & "] < '1900/1/1') OR [" & columnName.Replace("]", "]]") & "] > '2079/6/6'"
                     ' Names are bracketed with "]" doubled, so a column named a]b is written as
                     ' [a]]b]. NULL values fail every comparison and are never counted.
-                    Dim cmdCheckDatetimeRange As New SqlCommand(cmdSqlCheckDatetimeRange, cnn2)
+                    Dim cmdCheckDatetimeRange As New SqlCommand(strSQLCheckDatetimeRange, cnn2)
                     cmdCheckDatetimeRange.CommandTimeout = WorkingDatabaseSettings.CommandTimeout
                     ' ************ Insert ************'
                     Try
@@ -77,7 +77,7 @@ Namespace Rules
                             ' added in the order of the column list. Their names are ignored.
                             Dim strSQLInsert As String = "INSERT INTO tblReport (ObjectID, Name, CategoryID, Summary, RuleID) " & _
                                                             "VALUES (?, ?, ?, ?, ?)"
-                            Dim cmdInsert As New OleDbCommand(strSQLInsert, cnnAIR1)
+                            Dim cmdInsert As New OleDbCommand(strSQLInsert, cnnAuditorData)
                             cmdInsert.Parameters.AddWithValue("@ObjectID", objectId)
                             cmdInsert.Parameters.AddWithValue("@Name", strTblName)
                             cmdInsert.Parameters.AddWithValue("@CategoryID", CategoryID)
@@ -85,10 +85,10 @@ Namespace Rules
                             cmdInsert.Parameters.AddWithValue("@Summary", columnName)
                             cmdInsert.Parameters.AddWithValue("@RuleID", strRuleID)
                             Try
-                                cnnAIR1.Open()
+                                cnnAuditorData.Open()
                                 cmdInsert.ExecuteNonQuery()
                             Finally
-                                cnnAIR1.Close()
+                                cnnAuditorData.Close()
                             End Try
                         End If
                     Finally
@@ -124,28 +124,28 @@ Namespace Rules
             Dim drCurrRow As DataRow
             Dim intCounter As Integer
             Dim strCurrName As String
-            ' reDefE holds names already dropped and reDefC names already recreated. An object
-            ' spanning several datetime columns, such as a two-column index, is therefore scripted
-            ' only once each way.
-            Dim reDefE, reDefC As Collections.Hashtable
+            ' droppedNames holds names already dropped and recreatedNames names already
+            ' recreated. An object spanning several datetime columns, such as a two-column index,
+            ' is therefore scripted only once each way.
+            Dim droppedNames, recreatedNames As Collections.Hashtable
 
-            Dim sa, saReversal As SQLScript
+            Dim changeScript, restoreScript As SQLScript
 
-            sa = GetSQLScriptBuilder()
+            changeScript = GetSQLScriptBuilder()
 
             'Reserve for Off-line Script
-            saReversal = GetSQLScriptBuilder()
+            restoreScript = GetSQLScriptBuilder()
 
             'Hash tables
-            reDefE = New Collections.Hashtable()
-            reDefC = New Collections.Hashtable()
+            droppedNames = New Collections.Hashtable()
+            recreatedNames = New Collections.Hashtable()
 
-            Dim cnnAIR As New OleDbConnection(gstrCnnStrAccessAuditorData)
-            Dim daCols As New OleDbDataAdapter("SELECT * FROM qryScriptRuleDatatypeDatetimeToSmalldatetime", cnnAIR)
+            Dim cnnAuditorData As New OleDbConnection(gstrCnnStrAccessAuditorData)
+            Dim daCols As New OleDbDataAdapter("SELECT * FROM qryScriptRuleDatatypeDatetimeToSmalldatetime", cnnAuditorData)
             Dim dtCols As New DataTable()
 
             Try
-                cnnAIR.Open()
+                cnnAuditorData.Open()
 
                 daCols.Fill(dtCols)
 
@@ -154,7 +154,7 @@ Namespace Rules
                     Return String.Empty
                 End If
 
-                sa.AppendHeader(RuleTitle, ScriptActionDescription)
+                changeScript.AppendHeader(RuleTitle, ScriptActionDescription)
 
                 drCurrRow = dtCols.Rows(0)
 
@@ -180,114 +180,114 @@ Namespace Rules
                             ' Constraints of the previous table are recreated when the next table
                             ' starts, before that table's drops.
                             If lastTable.Constraints.Count > 0 Then
-                                sa.AppendComment("Recreate constraints for Table " & lastTable.Name)
+                                changeScript.AppendComment("Recreate constraints for Table " & lastTable.Name)
                             End If
 
                             For Each curConstraint In lastTable.Constraints
-                                sa.Append(curConstraint.Script(SQLScriptType.Create))
+                                changeScript.Append(curConstraint.Script(SQLScriptType.Create))
                             Next
                         End If
 
                         'Drop Relations, Indexes in curTable
-                        sa.AppendComment("Table " & curTable.Name)
+                        changeScript.AppendComment("Table " & curTable.Name)
 
                         If curTable.Constraints.Count > 0 Then
-                            sa.AppendComment("Drop constraints for Table " & curTable.Name)
+                            changeScript.AppendComment("Drop constraints for Table " & curTable.Name)
                         End If
 
                         For Each curConstraint In curTable.Constraints
                             ' Recording the name here keeps a relation or index of the same name
                             ' from being dropped again for a later column.
-                            If Not reDefE.ContainsKey(curConstraint.ConstraintName) Then
-                                reDefE.Add(curConstraint.ConstraintName, curConstraint.ConstraintName)
-                                sa.Append(curConstraint.Script(SQLScriptType.Drop))
+                            If Not droppedNames.ContainsKey(curConstraint.ConstraintName) Then
+                                droppedNames.Add(curConstraint.ConstraintName, curConstraint.ConstraintName)
+                                changeScript.Append(curConstraint.Script(SQLScriptType.Drop))
                             End If
                         Next
 
                     End If 'Changed table name
 
                     ' The progress count is 1-based, e.g. "3 of 10".
-                    sa.AppendPrintStatement(intCounter + 1 & " of " & dtCols.Rows.Count & " - Changing datatype of [" & strCurrTableName & "].[" & strCurrName & "]'")
+                    changeScript.AppendPrintStatement(intCounter + 1 & " of " & dtCols.Rows.Count & " - Changing datatype of [" & strCurrTableName & "].[" & strCurrName & "]'")
 
                     ' Drop Constraints attached to this column                    
                     For Each curRelation In curColumn.ParentRelations
-                        If Not reDefE.ContainsKey(curRelation.Name) Then
-                            reDefE.Add(curRelation.Name, curRelation.Name)
-                            sa.Append(curRelation.Script(SQLScriptType.Drop))
+                        If Not droppedNames.ContainsKey(curRelation.Name) Then
+                            droppedNames.Add(curRelation.Name, curRelation.Name)
+                            changeScript.Append(curRelation.Script(SQLScriptType.Drop))
                         End If
                     Next
 
                     For Each curRelation In curColumn.ChildRelations
-                        If Not reDefE.ContainsKey(curRelation.Name) Then
-                            reDefE.Add(curRelation.Name, curRelation.Name)
-                            sa.Append(curRelation.Script(SQLScriptType.Drop))
+                        If Not droppedNames.ContainsKey(curRelation.Name) Then
+                            droppedNames.Add(curRelation.Name, curRelation.Name)
+                            changeScript.Append(curRelation.Script(SQLScriptType.Drop))
                         End If
                     Next
 
                     For Each curIndex In curColumn.Indexes
-                        If Not reDefE.ContainsKey(curIndex.Name) Then
-                            reDefE.Add(curIndex.Name, curIndex.Name)
-                            sa.Append(curIndex.Script(SQLScriptType.Drop))
+                        If Not droppedNames.ContainsKey(curIndex.Name) Then
+                            droppedNames.Add(curIndex.Name, curIndex.Name)
+                            changeScript.Append(curIndex.Script(SQLScriptType.Drop))
                         End If
                     Next
 
                     For Each curDefault In curColumn.Defaults
-                        If Not reDefE.ContainsKey(curDefault.Name) Then
-                            reDefE.Add(curDefault.Name, curDefault.Name)
-                            sa.Append(curDefault.Script(SQLScriptType.Drop))
+                        If Not droppedNames.ContainsKey(curDefault.Name) Then
+                            droppedNames.Add(curDefault.Name, curDefault.Name)
+                            changeScript.Append(curDefault.Script(SQLScriptType.Drop))
                         End If
                     Next
 
                     ' Change the datatype in table
-                    sa.Append("ALTER TABLE [" & strCurrTableName & "]" & Environment.NewLine & _
+                    changeScript.Append("ALTER TABLE [" & strCurrTableName & "]" & Environment.NewLine & _
                                               vbTab & "ALTER COLUMN [" & strCurrName & "] smalldatetime ")
                     ' Nullability is restated so the column keeps it. An ALTER COLUMN without NULL
                     ' or NOT NULL falls back to the session default.
                     If curColumn.IsAllow_Nulls Then
-                        sa.Append("NULL")
+                        changeScript.Append("NULL")
                     Else
-                        sa.Append("NOT NULL")
+                        changeScript.Append("NOT NULL")
                     End If
-                    sa.AppendNewLine()
+                    changeScript.AppendNewLine()
 
                     'Add event script to reserve for Off-line Script
-                    saReversal.AppendComment("Table " & curTable.Name)
+                    restoreScript.AppendComment("Table " & curTable.Name)
 
                     'recreate all defaults for this column
                     For Each curColumnDefault In curColumn.Defaults
-                        ' Re-creation goes to saReversal and is appended only after every ALTER.
+                        ' Re-creation goes to restoreScript and is appended only after every ALTER.
                         ' An index spanning two reported columns is therefore not restored before
                         ' the second column changes.
-                        If Not reDefC.ContainsKey(curColumnDefault.Name) Then
-                            reDefC.Add(curColumnDefault.Name, curColumnDefault.Name)
-                            saReversal.AppendComment("Restore default columns ... ")
-                            saReversal.Append(curColumnDefault.Script(SQLScriptType.Create))
+                        If Not recreatedNames.ContainsKey(curColumnDefault.Name) Then
+                            recreatedNames.Add(curColumnDefault.Name, curColumnDefault.Name)
+                            restoreScript.AppendComment("Restore default columns ... ")
+                            restoreScript.Append(curColumnDefault.Script(SQLScriptType.Create))
                         End If
                     Next
 
                     For Each curIndex In curColumn.Indexes
-                        If Not reDefC.ContainsKey(curIndex.Name) Then
-                            reDefC.Add(curIndex.Name, curIndex.Name)
-                            saReversal.AppendComment("Restore indexes ... ")
-                            saReversal.Append(curIndex.Script(SQLScriptType.Create))
+                        If Not recreatedNames.ContainsKey(curIndex.Name) Then
+                            recreatedNames.Add(curIndex.Name, curIndex.Name)
+                            restoreScript.AppendComment("Restore indexes ... ")
+                            restoreScript.Append(curIndex.Script(SQLScriptType.Create))
                         End If
                     Next
 
                     For Each curRelation In curColumn.ChildRelations
-                        If Not reDefC.ContainsKey(curRelation.Name) Then
-                            reDefC.Add(curRelation.Name, curRelation.Name)
-                            saReversal.AppendComment("Restore foreign keys - child ... ")
+                        If Not recreatedNames.ContainsKey(curRelation.Name) Then
+                            recreatedNames.Add(curRelation.Name, curRelation.Name)
+                            restoreScript.AppendComment("Restore foreign keys - child ... ")
                             ' Child relations are recreated with IgnoreDataIntegrityOnCreate,
                             ' while parent relations use the default check type.
-                            saReversal.Append(curRelation.Script(SQLScriptType.Create, SQLSchemaRelationCheckType.IgnoreDataIntegrityOnCreate))
+                            restoreScript.Append(curRelation.Script(SQLScriptType.Create, SQLSchemaRelationCheckType.IgnoreDataIntegrityOnCreate))
                         End If
                     Next
 
                     For Each curRelation In curColumn.ParentRelations
-                        If Not reDefC.ContainsKey(curRelation.Name) Then
-                            reDefC.Add(curRelation.Name, curRelation.Name)
-                            saReversal.AppendComment("Restore foreign keys - child ... ")
-                            saReversal.Append(curRelation.Script(SQLScriptType.Create))
+                        If Not recreatedNames.ContainsKey(curRelation.Name) Then
+                            recreatedNames.Add(curRelation.Name, curRelation.Name)
+                            restoreScript.AppendComment("Restore foreign keys - child ... ")
+                            restoreScript.Append(curRelation.Script(SQLScriptType.Create))
                         End If
                     Next
 
@@ -298,27 +298,27 @@ Namespace Rules
                 Next
 
                 ' Don't loose recent Off-line Script 
-                sa.Append(saReversal.ToString())
+                changeScript.Append(restoreScript.ToString())
 
                 'Script constraints for last table
-                sa.AppendNewLine()
+                changeScript.AppendNewLine()
                 ' curTable is the last row's table, whose constraints no table change has
                 ' recreated yet.
                 For Each curConstraint In curTable.Constraints
-                    If Not reDefC.ContainsKey(curConstraint.ConstraintName) Then
-                        reDefC.Add(curConstraint.ConstraintName, curConstraint.ConstraintName)
-                        sa.Append(curConstraint.Script(SQLScriptType.Create))
+                    If Not recreatedNames.ContainsKey(curConstraint.ConstraintName) Then
+                        recreatedNames.Add(curConstraint.ConstraintName, curConstraint.ConstraintName)
+                        changeScript.Append(curConstraint.Script(SQLScriptType.Create))
                     End If
                 Next
 
-                sa.AppendFooter()
+                changeScript.AppendFooter()
             Finally
                 ' This also runs on the early empty return, since Finally follows a Return inside
                 ' Try.
-                cnnAIR.Close()
+                cnnAuditorData.Close()
             End Try
 
-            Return sa.ToString()
+            Return changeScript.ToString()
 
         End Function
 

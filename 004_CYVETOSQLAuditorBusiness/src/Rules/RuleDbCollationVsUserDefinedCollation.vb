@@ -41,10 +41,10 @@ Partial Public Class RuleDbCollationVsUserDefinedCollation
 			Dim dt As New DataTable
 			GetTableFromAccessDB(dt, String.Format("select * from gp_schemaDatabases_SelectAll where databaseServer='{0}'", Replace(strServerName, "'", "''")), CommandType.Text)
 			Dim dsSchemaDatabase As New schemaDatabasesDataSet
-			Dim daImp As New schemaDatabasesService
+			Dim databasesService As New schemaDatabasesService
 			' GetAll loads rows for every server, so the DatabaseServer test in the loop is what
 			' limits findings to the current server.
-			daImp.GetAll(dsSchemaDatabase)
+			databasesService.GetAll(dsSchemaDatabase)
 
 			For Each objSchemaDatabase As schemaDatabasesDataSet.schemaDatabasesRow In dsSchemaDatabase.schemaDatabases.Rows()
 				' Option Compare Text already makes this <> case-insensitive, so ToLower does not
@@ -102,8 +102,8 @@ Partial Public Class RuleDbCollationVsUserDefinedCollation
 			Dim dt As New DataTable
 			GetTableFromAccessDB(dt, String.Format("select * from gp_schemaDatabases_SelectAll where databaseServer='{0}'", Replace(strServerName, "'", "''")), CommandType.Text)
 			Dim dsSchemaDatabase As New schemaDatabasesDataSet
-			Dim daImp As New schemaDatabasesService
-			daImp.GetAll(dsSchemaDatabase)
+			Dim databasesService As New schemaDatabasesService
+			databasesService.GetAll(dsSchemaDatabase)
 
 			For Each objSchemaDatabase As schemaDatabasesDataSet.schemaDatabasesRow In dsSchemaDatabase.schemaDatabases.Rows()
 				If objSchemaDatabase.Collation.ToLower <> strUserDefinedCollation.ToLower And (objSchemaDatabase.DatabaseServer = strServerName) Then

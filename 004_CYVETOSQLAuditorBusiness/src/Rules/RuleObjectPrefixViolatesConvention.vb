@@ -408,30 +408,30 @@ Partial Public Class RuleObjectPrefixViolatesConvention
         param.Value = objectName
         cmd.Parameters.Add(param)
         Dim da As New System.Data.SqlClient.SqlDataAdapter(cmd)
-        Dim odo As New ObjectDependenceOption
+        Dim dependence As New ObjectDependenceOption
         Try
             cn.Open()
 
             Dim ds As New DataSet
             Dim count As Integer = da.Fill(ds)
             If count = 0 Then
-                odo.HasDependence = False
+                dependence.HasDependence = False
             ElseIf ds.Tables.Count = 0 Then
-                odo.HasDependence = False
+                dependence.HasDependence = False
             ElseIf ds.Tables.Count = 1 Then
-                odo.HasDependence = ds.Tables(0).Columns.Count = 2
+                dependence.HasDependence = ds.Tables(0).Columns.Count = 2
             Else
-                odo.HasDependence = True
+                dependence.HasDependence = True
             End If
             ds.Dispose()
         Catch ex As System.Data.SqlClient.SqlException
-            odo.FoundException = True
-            odo.ExceptionMessage = ex.Message
+            dependence.FoundException = True
+            dependence.ExceptionMessage = ex.Message
         Finally
             cn.Close()
         End Try
 
-        Return odo
+        Return dependence
     End Function
 
     Public Overrides Function ScriptGenerate() As String
@@ -482,12 +482,12 @@ Partial Public Class RuleObjectPrefixViolatesConvention
                     If db.FindObjectName(EDatabaseObject.Table, objectName) Then
                         script.AppendPrintStatement(String.Format("There is already a Table named '{1}', please rename '{0}' manually.", objectName, resObjectName))
                     Else
-                        Dim odo As ObjectDependenceOption = GetDependence(objectName)
-                        If odo.FoundException Then
+                        Dim dependence As ObjectDependenceOption = GetDependence(objectName)
+                        If dependence.FoundException Then
                             'Cannot renaming table [objectName] to [resObjectName] - objectName is used by {objectName}; 
-                            script.AppendComment(String.Format("Cannot renaming table [{0}] to [{1}] - {2};", objectName, resObjectName, odo.ExceptionMessage))
+                            script.AppendComment(String.Format("Cannot renaming table [{0}] to [{1}] - {2};", objectName, resObjectName, dependence.ExceptionMessage))
                             script.AppendLine(String.Format("--EXEC sp_depends '{0}'", objectName))
-                        ElseIf odo.HasDependence Then
+                        ElseIf dependence.HasDependence Then
                             'Cannot renaming table [objectName] to [resObjectName] - there are dependences on this table; 
                             script.AppendComment(String.Format("Cannot renaming table [{0}] to [{1}] - there are dependences on this table;", objectName, resObjectName))
                             'Check out the dependences of the object you are trying to change
@@ -605,12 +605,12 @@ Partial Public Class RuleObjectPrefixViolatesConvention
                         script.AppendPrintStatement(String.Format("There is already a Table named '{1}', please rename '{0}' manually.", objectName, resObjectName))
                     Else
                         'Check what depends on the view
-                        Dim odo As ObjectDependenceOption = GetDependence(objectName)
+                        Dim dependence As ObjectDependenceOption = GetDependence(objectName)
 
-                        If odo.HasDependence Then
-                            If odo.FoundException Then
+                        If dependence.HasDependence Then
+                            If dependence.FoundException Then
                                 'Cannot renaming view [objectName] to [resObjectName] - objectName is used by {objectName};
-                                script.AppendComment(String.Format("Cannot renaming view [{0}] to [{1}] - {2};", objectName, resObjectName, odo.ExceptionMessage))
+                                script.AppendComment(String.Format("Cannot renaming view [{0}] to [{1}] - {2};", objectName, resObjectName, dependence.ExceptionMessage))
                                 script.Append("--EXEC sp_depends '" + objectName + "'" + Environment.NewLine)
                             Else
                                 'Cannot renaming view [objectName] to [resObjectName] - there are dependence on this table; 
@@ -668,12 +668,12 @@ Partial Public Class RuleObjectPrefixViolatesConvention
                         script.AppendPrintStatement(String.Format("There is already a Table named '{1}', please rename '{0}' manually.", objectName, resObjectName))
                     Else
                         'Check the sProc depend on which
-                        Dim odo As ObjectDependenceOption = GetDependence(objectName)
+                        Dim dependence As ObjectDependenceOption = GetDependence(objectName)
 
-                        If odo.HasDependence Then
-                            If odo.FoundException Then
+                        If dependence.HasDependence Then
+                            If dependence.FoundException Then
                                 'Cannot renaming stored procedure [objectName] to [resObjectName] - objectName is used by {objectName};
-                                script.AppendComment(String.Format("Cannot renaming stored procedure [{0}] to [{1}] - {2};", objectName, resObjectName, odo.ExceptionMessage))
+                                script.AppendComment(String.Format("Cannot renaming stored procedure [{0}] to [{1}] - {2};", objectName, resObjectName, dependence.ExceptionMessage))
                                 script.Append("--EXEC sp_depends '" + objectName + "'" + Environment.NewLine)
                             Else
                                 'Cannot renaming stored procedure [objectName] to [resObjectName] - there are dependence on this table; 

@@ -54,7 +54,7 @@ Namespace Rules
 			commBuildReportRow.QuoteSuffix = "]"
 
 			Dim rowReport As DataRow
-			Dim dsReport As New DataTable("tblReport")
+			Dim dtReport As New DataTable("tblReport")
 
 
 			' Reset on each pass so it holds only this run's findings. A repeated table name would
@@ -69,7 +69,7 @@ Namespace Rules
 			Try
 				conSS.Open()
 				conMS.Open()
-				adapInsertReportRow.Fill(dsReport)
+				adapInsertReportRow.Fill(dtReport)
 
 				Dim tableReader As OleDb.OleDbDataReader
 				Dim tableId As String
@@ -185,7 +185,7 @@ Namespace Rules
 
 
 					If rowSize > SQLSERVER_MAXROWSIZE Then
-						rowReport = dsReport.NewRow
+						rowReport = dtReport.NewRow
 						summary = String.Format("Table has a row size of {0} bytes when the maximum is {1}", rowSize, SQLSERVER_MAXROWSIZE)
 						If willInsertReportRow Then
 							With rowReport
@@ -196,7 +196,7 @@ Namespace Rules
 								.Item("RuleID") = strRuleID
 								.BeginEdit()
 							End With
-							dsReport.Rows.Add(rowReport)
+							dtReport.Rows.Add(rowReport)
 						End If
 						' Recorded even when no report row is saved, so the script can still list
 						' the table.
@@ -214,7 +214,7 @@ Namespace Rules
 					' Update inserts only the rows added in this pass; the rows loaded by Fill are
 					' left unchanged.
 					adapInsertReportRow.InsertCommand = commBuildReportRow.GetInsertCommand
-					adapInsertReportRow.Update(dsReport)
+					adapInsertReportRow.Update(dtReport)
 				End If
 
 			Finally

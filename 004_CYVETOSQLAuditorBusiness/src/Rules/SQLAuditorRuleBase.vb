@@ -474,13 +474,13 @@ Public MustInherit Class SQLAuditorRuleBase
     ''' </summary>
     Public ReadOnly Property ScriptLimitationKBUrl() As String
         Get
-            Dim strDefinationIndex As Integer
+            Dim urlStartIndex As Integer
             Dim stringBegin As String = "http://"
-            strDefinationIndex = Me.HTMLMessageWhyScriptCantAlwaysRun.ToLower().IndexOf(stringBegin)
-            If strDefinationIndex >= 0 Then
-                Dim strRealDefination As String = Me.HTMLMessageWhyScriptCantAlwaysRun.Substring(strDefinationIndex)
-                Dim ss() As String = strRealDefination.Split(New String() {" ", Environment.NewLine}, StringSplitOptions.None)
-                Return ss(0)
+            urlStartIndex = Me.HTMLMessageWhyScriptCantAlwaysRun.ToLower().IndexOf(stringBegin)
+            If urlStartIndex >= 0 Then
+                Dim urlText As String = Me.HTMLMessageWhyScriptCantAlwaysRun.Substring(urlStartIndex)
+                Dim urlParts() As String = urlText.Split(New String() {" ", Environment.NewLine}, StringSplitOptions.None)
+                Return urlParts(0)
             Else
                 Return String.Empty
             End If

@@ -104,132 +104,132 @@ Namespace Rules
 		End Function
 
 		Private Sub LoadRules()
-			Dim ds1 As New CYVETO.SQLAuditor.RAD.Data.tblRuleCategoryDataSet
-			Dim ds11 As New CYVETO.SQLAuditor.RAD.BusinessService.tblRuleCategoryService
-			ds11.GetAll(ds1)
+			Dim categoryDataSet As New CYVETO.SQLAuditor.RAD.Data.tblRuleCategoryDataSet
+			Dim categoryService As New CYVETO.SQLAuditor.RAD.BusinessService.tblRuleCategoryService
+			categoryService.GetAll(categoryDataSet)
 			Dim enumRuleId As ERuleID
 			Dim drRule As CYVETO.SQLAuditor.RAD.Data.tblRuleDataSet.tblRuleRow
-			Dim ru As SQLAuditorRuleBase
+			Dim rule As SQLAuditorRuleBase
 			For Each drRule In ds.tblRule
-				ru = Nothing
+				rule = Nothing
 				' Enum.Parse throws on a RuleID that names no ERuleID member. The Case Else branch
 				' only sees IDs that parse but have no checker below.
 				enumRuleId = CType(System.Enum.Parse(GetType(ERuleID), drRule.RuleID, True), ERuleID)
 				Select Case enumRuleId
 						'Please refer to data.tblRule Control
 						'Convention
-					Case ERuleID.RuleObjectPrefixViolatesConvention : ru = New RuleObjectPrefixViolatesConvention
+					Case ERuleID.RuleObjectPrefixViolatesConvention : rule = New RuleObjectPrefixViolatesConvention
 						'Naming and Design
-					Case ERuleID.RuleObjectNameHasSpace : ru = New RuleObjectNameHasSpace
-					Case ERuleID.RuleObjectNameIsReservedWord : ru = New RuleObjectNameIsReservedWord
+					Case ERuleID.RuleObjectNameHasSpace : rule = New RuleObjectNameHasSpace
+					Case ERuleID.RuleObjectNameIsReservedWord : rule = New RuleObjectNameIsReservedWord
 						'Datatypes and Nullability
-					Case ERuleID.RuleDatatypeNvarcharToVarchar, ERuleID.RuleDatatypeNtextToText, ERuleID.RuleDatatypeNcharToChar, ERuleID.RuleDatatypeBitToSmallInt : ru = New RuleDatatypeCheck
-					Case ERuleID.RuleBitColumnAllowsNull, ERuleID.RuleCharNoNullAllowEmptyString, ERuleID.RuleCharAllowNullNoEmptyString, ERuleID.RuleCharNoEmptyStringCheckConstraint : ru = New RuleConstraintCheck
-					Case ERuleID.RuleDatatypeDatetimeToSmalldatetime : ru = New RuleDatatypeDatetimeToSmalldatetime
-					Case ERuleID.RuleRowguidColumnHasIndex : ru = New RuleRowguidColumnHasIndex
+					Case ERuleID.RuleDatatypeNvarcharToVarchar, ERuleID.RuleDatatypeNtextToText, ERuleID.RuleDatatypeNcharToChar, ERuleID.RuleDatatypeBitToSmallInt : rule = New RuleDatatypeCheck
+					Case ERuleID.RuleBitColumnAllowsNull, ERuleID.RuleCharNoNullAllowEmptyString, ERuleID.RuleCharAllowNullNoEmptyString, ERuleID.RuleCharNoEmptyStringCheckConstraint : rule = New RuleConstraintCheck
+					Case ERuleID.RuleDatatypeDatetimeToSmalldatetime : rule = New RuleDatatypeDatetimeToSmalldatetime
+					Case ERuleID.RuleRowguidColumnHasIndex : rule = New RuleRowguidColumnHasIndex
 						'Indexes, Keys and Constraints
-					Case ERuleID.RuleTableMissingClusteredIndex : ru = New RuleTableMissingClusteredIndex
-					Case ERuleID.RuleTableMissingPrimaryKey : ru = New RuleTableMissingPrimaryKey
-					Case ERuleID.RuleTableMissingTimestamp : ru = New RuleTableMissingTimestamp
-					Case ERuleID.RuleTableMissingLastModified : ru = New RuleTableMissingLastModified
-					Case ERuleID.RuleTableMissingStandardColumns : ru = New RuleTableMissingStandardColumns
-					Case ERuleID.RuleRowWontFitOnPage : ru = New RuleRowWontFitOnPage
-					Case ERuleID.RuleTableLongName : ru = New RuleTableLongName
+					Case ERuleID.RuleTableMissingClusteredIndex : rule = New RuleTableMissingClusteredIndex
+					Case ERuleID.RuleTableMissingPrimaryKey : rule = New RuleTableMissingPrimaryKey
+					Case ERuleID.RuleTableMissingTimestamp : rule = New RuleTableMissingTimestamp
+					Case ERuleID.RuleTableMissingLastModified : rule = New RuleTableMissingLastModified
+					Case ERuleID.RuleTableMissingStandardColumns : rule = New RuleTableMissingStandardColumns
+					Case ERuleID.RuleRowWontFitOnPage : rule = New RuleRowWontFitOnPage
+					Case ERuleID.RuleTableLongName : rule = New RuleTableLongName
 						'Storage
-					Case ERuleID.RuleFillFactorNotStandard : ru = New RuleFillFactorNotStandard
-					Case ERuleID.RuleDataTypeIntegerPrimaryKeyToIdentity : ru = New RuleDataTypeIntegerPrimaryKeyToIdentity
+					Case ERuleID.RuleFillFactorNotStandard : rule = New RuleFillFactorNotStandard
+					Case ERuleID.RuleDataTypeIntegerPrimaryKeyToIdentity : rule = New RuleDataTypeIntegerPrimaryKeyToIdentity
 
 						'Data Integrity
-					Case ERuleID.RuleRelationMissingNotForReplication, ERuleID.RuleRelationUsingNotForReplication, ERuleID.RuleRelationUsingOnUpdateCascade, ERuleID.RuleRelationUsingOnDeleteCascade, ERuleID.RuleRelationMissingOnDeleteCascade, ERuleID.RuleRelationMissingOnUpdateCascade : ru = New RuleRelationshipCheck(drRule.RuleID)
-					Case ERuleID.RuleDataReferentialIntegrityCheck : ru = New RuleDataReferentialIntegrityCheck
-					Case ERuleID.RuleDataStartsWithEmptyLine : ru = New RuleDataStartsWithEmptyLine
-					Case ERuleID.RuleDataStartsWithSpace : ru = New RuleDataStartsWithSpace
+					Case ERuleID.RuleRelationMissingNotForReplication, ERuleID.RuleRelationUsingNotForReplication, ERuleID.RuleRelationUsingOnUpdateCascade, ERuleID.RuleRelationUsingOnDeleteCascade, ERuleID.RuleRelationMissingOnDeleteCascade, ERuleID.RuleRelationMissingOnUpdateCascade : rule = New RuleRelationshipCheck(drRule.RuleID)
+					Case ERuleID.RuleDataReferentialIntegrityCheck : rule = New RuleDataReferentialIntegrityCheck
+					Case ERuleID.RuleDataStartsWithEmptyLine : rule = New RuleDataStartsWithEmptyLine
+					Case ERuleID.RuleDataStartsWithSpace : rule = New RuleDataStartsWithSpace
 						'Check date data
-					Case ERuleID.RuleDateDataViolatesUserSettings : ru = New RuleDateDataViolatesUserSettings
+					Case ERuleID.RuleDateDataViolatesUserSettings : rule = New RuleDateDataViolatesUserSettings
 
 						'Stored Procedures
-					Case ERuleID.RuleObjectNameUnsynchronizedWithScript : ru = New RuleObjectNameUnsynchronizedWithScript
-					Case ERuleID.RuleObjectIsOwnedByDbo : ru = New RuleObjectIsOwnedByDbo
-					Case ERuleID.RuleProcMissingStandardDescription : ru = New RuleProcMissingStandardDescription
-					Case ERuleID.RuleProcStartsWithSystemPrefix : ru = New RuleProcStartsWithSystemPrefix
+					Case ERuleID.RuleObjectNameUnsynchronizedWithScript : rule = New RuleObjectNameUnsynchronizedWithScript
+					Case ERuleID.RuleObjectIsOwnedByDbo : rule = New RuleObjectIsOwnedByDbo
+					Case ERuleID.RuleProcMissingStandardDescription : rule = New RuleProcMissingStandardDescription
+					Case ERuleID.RuleProcStartsWithSystemPrefix : rule = New RuleProcStartsWithSystemPrefix
 						'Misc
-					Case ERuleID.RuleDbCollationVsServerCollation : ru = New RuleDbCollationVsServerCollation
-					Case ERuleID.RuleDbCollationVsUserDefinedCollation : ru = New RuleDbCollationVsUserDefinedCollation
-					Case ERuleID.RuleObjectNameInvalidCharacters : ru = New RuleObjectNameInvalidCharacters
-					Case ERuleID.RuleDataPickupEmptyStringInRequiredCharField : ru = New RuleDataPickupEmptyStringInRequiredCharField
+					Case ERuleID.RuleDbCollationVsServerCollation : rule = New RuleDbCollationVsServerCollation
+					Case ERuleID.RuleDbCollationVsUserDefinedCollation : rule = New RuleDbCollationVsUserDefinedCollation
+					Case ERuleID.RuleObjectNameInvalidCharacters : rule = New RuleObjectNameInvalidCharacters
+					Case ERuleID.RuleDataPickupEmptyStringInRequiredCharField : rule = New RuleDataPickupEmptyStringInRequiredCharField
 
 						'** new added rule
-					Case ERuleID.RuleColumnConsistentPrimaryKey : ru = New RuleColumnConsistentPrimaryKey
-					Case ERuleID.RuleColumnPrimaryKeyAsRowGuid : ru = New RuleColumnPrimaryKeyAsRowGuid
-					Case ERuleID.RuleCheckInvalidCharactersInData : ru = New RuleCheckInvalidCharactersInData
-					Case ERuleID.RuleDataImageReplaceWithURL : ru = New RuleDataImageReplaceWithURL
+					Case ERuleID.RuleColumnConsistentPrimaryKey : rule = New RuleColumnConsistentPrimaryKey
+					Case ERuleID.RuleColumnPrimaryKeyAsRowGuid : rule = New RuleColumnPrimaryKeyAsRowGuid
+					Case ERuleID.RuleCheckInvalidCharactersInData : rule = New RuleCheckInvalidCharactersInData
+					Case ERuleID.RuleDataImageReplaceWithURL : rule = New RuleDataImageReplaceWithURL
 					Case Else
 						Trace.WriteLine(String.Format("Rule '{0}' was not found!", drRule.RuleID))
 
 				End Select
-				If Not ru Is Nothing Then
-					ru.RuleID = drRule.RuleID
-					ru.Selected = drRule.HasToBeProcessed
+				If Not rule Is Nothing Then
+					rule.RuleID = drRule.RuleID
+					rule.Selected = drRule.HasToBeProcessed
 					' Every rule's CategoryID must exist in tblRuleCategory, because
 					' FindByCategoryID gives Nothing otherwise and the CategoryName read then
 					' throws.
-					ru.CategoryName = ds1.tblRuleCategory.FindByCategoryID(drRule.CategoryID).CategoryName
-					ru.CategoryID = drRule.CategoryID
-					ru.ReasonURL = If(drRule.IsReasonURLNull, String.Empty, drRule.ReasonURL)
-					ru.RuleTitle = drRule.Title
-					ru.RuleDescription = If(drRule.IsDescriptionNull, String.Empty, drRule.Description)
-					ru.ScriptActionDescription = If(drRule.IsScriptActionDescriptionNull, String.Empty, drRule.ScriptActionDescription)
-					ru.Enabled = drRule.IsEnabled
-					ru.OrderIndex = drRule.SortOrder
-					ru.IsProcessed = False
+					rule.CategoryName = categoryDataSet.tblRuleCategory.FindByCategoryID(drRule.CategoryID).CategoryName
+					rule.CategoryID = drRule.CategoryID
+					rule.ReasonURL = If(drRule.IsReasonURLNull, String.Empty, drRule.ReasonURL)
+					rule.RuleTitle = drRule.Title
+					rule.RuleDescription = If(drRule.IsDescriptionNull, String.Empty, drRule.Description)
+					rule.ScriptActionDescription = If(drRule.IsScriptActionDescriptionNull, String.Empty, drRule.ScriptActionDescription)
+					rule.Enabled = drRule.IsEnabled
+					rule.OrderIndex = drRule.SortOrder
+					rule.IsProcessed = False
 					' WizardDescription must hold an EGeneratedRuleResult member name, matched
 					' ignoring case, or loading stops with an exception.
-					ru.GeneratedResultType = CType(System.Enum.Parse(GetType(EGeneratedRuleResult), drRule.WizardDescription, True), EGeneratedRuleResult)
-					ru.EnumRuleId = CType(System.Enum.Parse(GetType(ERuleID), drRule.RuleID, True), ERuleID)
-					ru.RuleIntID = drRule.RuleIntID
+					rule.GeneratedResultType = CType(System.Enum.Parse(GetType(EGeneratedRuleResult), drRule.WizardDescription, True), EGeneratedRuleResult)
+					rule.EnumRuleId = CType(System.Enum.Parse(GetType(ERuleID), drRule.RuleID, True), ERuleID)
+					rule.RuleIntID = drRule.RuleIntID
 
-					ru.ImplementTimes = drRule.ImplementedTimes
+					rule.ImplementTimes = drRule.ImplementedTimes
 					' SelectedTimes is raised to at least ImplementedTimes and then to at least 1.
 					' For example, 0 selected and 0 implemented gives 1, and 2 selected and 5
 					' implemented gives 5.
 					If drRule.SelectedTimes > drRule.ImplementedTimes Then
-						ru.SelectedTimes = drRule.SelectedTimes
+						rule.SelectedTimes = drRule.SelectedTimes
 					Else
-						ru.SelectedTimes = drRule.ImplementedTimes
+						rule.SelectedTimes = drRule.ImplementedTimes
 					End If
-					If ru.SelectedTimes < 1 Then
-						ru.SelectedTimes = 1
+					If rule.SelectedTimes < 1 Then
+						rule.SelectedTimes = 1
 					End If
-					ru.AgreeTimes = drRule.AgreeTimes
-					ru.DisagreeTimes = drRule.DisagreeTimes
-					ru.TooHardToImplementTimes = drRule.TooHardToImplementTimes
-					ru.IgnoreTimes = drRule.IgnoreTimes
-					ru.DontUnderstandTimes = drRule.DontUnderstandTimes
+					rule.AgreeTimes = drRule.AgreeTimes
+					rule.DisagreeTimes = drRule.DisagreeTimes
+					rule.TooHardToImplementTimes = drRule.TooHardToImplementTimes
+					rule.IgnoreTimes = drRule.IgnoreTimes
+					rule.DontUnderstandTimes = drRule.DontUnderstandTimes
 					' The typed row getter throws on a null column. In that case the state falls
 					' back to -1.
 					Try
-						ru.RuleAgreementState = CType(drRule.RuleUnselectedReasonID, ERuleAgreement)
+						rule.RuleAgreementState = CType(drRule.RuleUnselectedReasonID, ERuleAgreement)
 					Catch
-						ru.RuleAgreementState = CType(-1, ERuleAgreement)
+						rule.RuleAgreementState = CType(-1, ERuleAgreement)
 					End Try
 					If drRule.IsRecordAffectedNull Then
-						ru.RuleReportGeneratedResult.RecordsAffected = 0
+						rule.RuleReportGeneratedResult.RecordsAffected = 0
 					Else
-						ru.RuleReportGeneratedResult.RecordsAffected = CType(drRule.RecordAffected, Integer)
+						rule.RuleReportGeneratedResult.RecordsAffected = CType(drRule.RecordAffected, Integer)
 					End If
 					If drRule.IsProcessSummaryNull Then
-						ru.RuleReportGeneratedResult.Summary = String.Empty
+						rule.RuleReportGeneratedResult.Summary = String.Empty
 					Else
-						ru.RuleReportGeneratedResult.Summary = drRule.ProcessSummary
+						rule.RuleReportGeneratedResult.Summary = drRule.ProcessSummary
 					End If
 
-					ru.LoadRuleOptions()
-					ru.HTMLMessageWhyScriptCantAlwaysRun = drRule.HTMLMessageWhyScriptCantAlwaysRun
+					rule.LoadRuleOptions()
+					rule.HTMLMessageWhyScriptCantAlwaysRun = drRule.HTMLMessageWhyScriptCantAlwaysRun
 					If Not drRule.IsShouldRefreshSchemaBeforeGenerateScriptNull Then
-						ru.NeedToRefreshSchemaBeforeGenerateScript = drRule.ShouldRefreshSchemaBeforeGenerateScript
+						rule.NeedToRefreshSchemaBeforeGenerateScript = drRule.ShouldRefreshSchemaBeforeGenerateScript
 					End If
 
-					ru.ProcessTimeTaken = drRule.TimeTaken
+					rule.ProcessTimeTaken = drRule.TimeTaken
 
 					'Add to collection following OrderIndex
 					Dim isAdded As Boolean = False
@@ -239,14 +239,14 @@ Namespace Rules
 					For i = 0 To Count - 1
 						' Items are assumed to be SQLAuditorRuleBase. InnerList.Insert bypasses
 						' the CollectionBase insert hooks that Add goes through.
-						If ru.OrderIndex < CType(Me.Item(i), SQLAuditorRuleBase).OrderIndex Then
-							Me.InnerList.Insert(i, ru)
+						If rule.OrderIndex < CType(Me.Item(i), SQLAuditorRuleBase).OrderIndex Then
+							Me.InnerList.Insert(i, rule)
 							isAdded = True
 							Exit For
 						End If
 					Next
 					If Not isAdded Then
-						Me.Add(ru)
+						Me.Add(rule)
 					End If
 				Else
 					Debug.WriteLine(DateTime.Now.ToString & " unknown rule: " & drRule.RuleID)
@@ -335,19 +335,19 @@ Namespace Rules
 
 		Public Sub CalculateProblemsForEachRule()
 			Dim rb As SQLAuditorRuleBase
-			Dim agreeTimes As Integer
+			Dim problemCount As Integer
 
-			Dim ds As RAD.Data.tblReportDataSet
-			Dim ds1 As New RAD.BusinessService.tblReportService
-			ds = New RAD.Data.tblReportDataSet
-			ds1.GetAll(ds)
+			Dim reportDataSet As RAD.Data.tblReportDataSet
+			Dim reportService As New RAD.BusinessService.tblReportService
+			reportDataSet = New RAD.Data.tblReportDataSet
+			reportService.GetAll(reportDataSet)
 
 			' This changes counters and is not idempotent. Calling it twice in one run counts each
 			' selected rule twice.
 			For Each rb In Me
 				' Calculate the problems number
-				agreeTimes = ds.tblReport.Select(String.Format("{0}='{1}'", RAD.DatabaseSchema.tblReportTable.RuleID.ToString, rb.RuleID)).Length
-				rb.RuleReportGeneratedResult.RecordsAffected = agreeTimes
+				problemCount = reportDataSet.tblReport.Select(String.Format("{0}='{1}'", RAD.DatabaseSchema.tblReportTable.RuleID.ToString, rb.RuleID)).Length
+				rb.RuleReportGeneratedResult.RecordsAffected = problemCount
 				' As there best idea to handle implibit and explicit agree
 				If rb.Selected Then
 					rb.SelectedTimes += 1
@@ -355,7 +355,7 @@ Namespace Rules
 					' implement rule if the report with the ruleID does not exist and
 					' the rule was processed ( processing may not continue due to user 
 					' break on the timeout rule )
-					If agreeTimes = 0 AndAlso rb.IsProcessed Then
+					If problemCount = 0 AndAlso rb.IsProcessed Then
 						rb.ImplementTimes += 1
 						rb.IsImplemented = True
 						rb.Status = ERuleStatus.Agree

@@ -305,9 +305,9 @@ Public Class RuleProcStartsWithSystemPrefix
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
-        Dim objECS As SQLScript = GetSQLScriptBuilder()
+        Dim objScript As SQLScript = GetSQLScriptBuilder()
         Dim arrWarning As String() = New String() {WARNING1}
-        objECS.AppendHeader(RuleTitle, ScriptActionDescription, arrWarning, True)
+        objScript.AppendHeader(RuleTitle, ScriptActionDescription, arrWarning, True)
 
         Dim dbCurr As SQLSchemaDatabase = CYVETOGeneral.SQLServerCurr.Databases.Current
 
@@ -316,7 +316,7 @@ Public Class RuleProcStartsWithSystemPrefix
             If Not Me.IsSystemStoreProcedure(spCurr.Name) AndAlso _
                     IsUserSPWithSystemSPPrefix(spCurr.Name) Then
 
-                objECS.AppendComment("Stored Procedure [" & spCurr.Name & "]")
+                objScript.AppendComment("Stored Procedure [" & spCurr.Name & "]")
 
                 ' New Stored Procedure Name
                 Dim strPrefixValue As String = NamingConventions.StoredProcedureRow.PrefixValue.Trim()
@@ -333,13 +333,13 @@ Public Class RuleProcStartsWithSystemPrefix
                 ' naming prefix "usp" gives "usp" & "G" & "etUser" = "uspGetUser". With no naming
                 ' prefix it gives "GetUser".
                 Dim strNewSPName As String = strPrefix(0).Trim() & Mid(spCurr.Name, 4, 1).ToUpper() & Mid(spCurr.Name, 5)
-                objECS.AppendPrintStatement("Renaming stored procedure [" & spCurr.Name & "] to [" & strNewSPName & "]")
+                objScript.AppendPrintStatement("Renaming stored procedure [" & spCurr.Name & "] to [" & strNewSPName & "]")
 
                 If dbCurr.FindObjectName(EDatabaseObject.StoredProcedure, strNewSPName) Then
-                    objECS.AppendPrintStatement(String.Format("There is already a Stored Procedure named '{1}', please rename '{0}' manually.", spCurr.Name, strNewSPName))
+                    objScript.AppendPrintStatement(String.Format("There is already a Stored Procedure named '{1}', please rename '{0}' manually.", spCurr.Name, strNewSPName))
                 Else
-                    objECS.Append("--EXEC sp_depends '" & spCurr.Name & "'" & Environment.NewLine)
-                    objECS.Append(spCurr.Script(SQLScriptType.Drop))
+                    objScript.Append("--EXEC sp_depends '" & spCurr.Name & "'" & Environment.NewLine)
+                    objScript.Append(spCurr.Script(SQLScriptType.Drop))
 
                     ' The drop has already been scripted under the old name. Name is swapped only
                     ' long enough to script the Create under the new name, then restored so spCurr
@@ -347,7 +347,7 @@ Public Class RuleProcStartsWithSystemPrefix
                     Dim strOrgSPName As String = spCurr.Name
                     spCurr.Name = strNewSPName
 
-                    objECS.Append(spCurr.Script(SQLScriptType.Create))
+                    objScript.Append(spCurr.Script(SQLScriptType.Create))
                     spCurr.Name = strOrgSPName
 
                     dbCurr.RenameObjectName(EDatabaseObject.StoredProcedure, strOrgSPName, strNewSPName)
@@ -356,10 +356,10 @@ Public Class RuleProcStartsWithSystemPrefix
             End If
         Next
 
-        objECS.AppendFooter()
+        objScript.AppendFooter()
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-        Return objECS.ToString
+        Return objScript.ToString
 
     End Function
 

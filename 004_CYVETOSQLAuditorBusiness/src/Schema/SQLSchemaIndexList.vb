@@ -126,7 +126,7 @@ Namespace Schema
         Public Shared Function GetIndexFileGroupList(ByRef strFileGroupCountMax As String) As ArrayList
             Dim ListFileGroup As ArrayList
             Dim cnnOleDB As New OleDb.OleDbConnection(CYVETOGeneral.gstrCnnStrAccessAuditorData)
-            Dim ComandCount As New Data.OleDb.OleDbCommand("SELECT * FROM [qryIndexFileGroup]", cnnOleDB)
+            Dim cmdIndexFileGroup As New Data.OleDb.OleDbCommand("SELECT * FROM [qryIndexFileGroup]", cnnOleDB)
 
             Dim reader As Data.OleDb.OleDbDataReader
 
@@ -135,7 +135,7 @@ Namespace Schema
             With cnnOleDB
                 Try
                     .Open()
-                    reader = ComandCount.ExecuteReader()
+                    reader = cmdIndexFileGroup.ExecuteReader()
 
                     While reader.Read()
                         With ListFileGroup
