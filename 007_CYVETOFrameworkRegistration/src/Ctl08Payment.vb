@@ -71,7 +71,7 @@ Partial Friend Class ctl08Payment
         ParentWizardForm.PushPage(New ctl09Working)
     End Sub
 
-    Private Sub ctl07Payment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ctl08Payment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         txtAusChequeDetails.Visible = False
         txtAusdirectDetails.Visible = False

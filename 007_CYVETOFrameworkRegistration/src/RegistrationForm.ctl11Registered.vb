@@ -72,7 +72,7 @@ Partial Class ctl11Registered
         Return False
     End Function
 
-    Public Sub ctl10Registered_Load( _
+    Public Sub ctl11Registered_Load( _
         ByVal sender As System.Object, _
         ByVal e As System.EventArgs _
         ) Handles MyBase.Load

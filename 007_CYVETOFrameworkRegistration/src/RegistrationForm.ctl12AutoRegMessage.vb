@@ -30,7 +30,7 @@ Partial Class ctl12AutoRegMessage
         m_formMode = formMode
     End Sub
 
-    Public Sub ctl10Registered_Load( _
+    Public Sub ctl12AutoRegMessage_Load( _
         ByVal sender As System.Object, _
         ByVal e As System.EventArgs _
         ) Handles MyBase.Load

@@ -239,7 +239,7 @@ Friend Class WizardForm
         End Try
     End Sub
 
-    Private Sub frmWizard_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub WizardForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Accept sets this flag before Close, so leaving through Accept never asks for
         ' confirmation.
         If RegistrationInfo.HasAcceptedUserAgreement Then Return

@@ -29,7 +29,7 @@ Friend Class ctl00Intro
     ''' Runs on every load, so visibility and texts are reset to the full three-choice state first;
     ''' the status switch below only hides panels or changes text.
     ''' </summary>
-    Private Sub ctl01Intro_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ctl00Intro_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         pnlEval.Visible = True
         pnlRegister.Visible = True
         pnlQuit.Visible = True

@@ -86,7 +86,7 @@ Friend Class ctl01About
     Return True
   End Function
 
-  Private Sub ctl01Intro_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub ctl01About_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
   End Sub
 

@@ -130,7 +130,7 @@ Friend Class ctl03Connection
 
   End Function
 
-  Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkInternetRequiredMessage2.LinkClicked
+  Private Sub lnkInternetRequiredMessage2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkInternetRequiredMessage2.LinkClicked
     lnkInternetRequiredMessage2.LinkVisited = True
     Select Case ([Global].gRegisterProcess)
       Case Is = [Global].RegisterProcessEnum.AlreadyRegistered
