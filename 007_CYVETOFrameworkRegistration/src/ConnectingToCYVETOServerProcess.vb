@@ -62,7 +62,7 @@ Public Class ConnectingToCYVETOServerProcess : Implements IProgressWorker
         ' If process IS cancelled return False,
         ' else return True indicating the process completed successfully
 
-        Dim txtConnectCYVETO As String = "Testing you can connect to CYVETO Servers..."
+        Dim connectingMessage As String = "Testing you can connect to CYVETO Servers..."
 
         'position of display
         Dim IncreaseValue As Integer = Convert.ToInt32(Math.Round(((100 - m_startPosition) / m_testConnectionTimes), 0))
@@ -71,7 +71,7 @@ Public Class ConnectingToCYVETOServerProcess : Implements IProgressWorker
         For i As Integer = 1 To m_testConnectionTimes
 
             Try
-                ChangeProgress(txtConnectCYVETO, m_startPosition + (i * IncreaseValue))
+                ChangeProgress(connectingMessage, m_startPosition + (i * IncreaseValue))
                 If WebServiceHelper.GetRegistrationService.IsWebserviceAlive Then
                     m_wsAlive = True
                     Exit For

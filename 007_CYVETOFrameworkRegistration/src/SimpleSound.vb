@@ -16,10 +16,10 @@ Public Class SimpleSound
     End Function
 
     Public Shared Sub PlayWavResource(ByVal wav As String)
-        Dim str As String = System.Reflection.Assembly.GetExecutingAssembly.GetName().Name.ToString
+        Dim assemblyName As String = System.Reflection.Assembly.GetExecutingAssembly.GetName().Name.ToString
         ' The resource name is "<assembly name>.<wav>". A missing resource returns without
         ' sound.
-        Dim s As Stream = Assembly.GetExecutingAssembly.GetManifestResourceStream(str + "." + wav)
+        Dim s As Stream = Assembly.GetExecutingAssembly.GetManifestResourceStream(assemblyName + "." + wav)
         If s Is Nothing Then Exit Sub
         Dim b As Byte() = New Byte(s.Length) {}
 

@@ -13,7 +13,7 @@ Partial Friend Class ctl07ChooseProduct
 
 #Region " Properties "
 
-    Private ReadOnly Property m_products() As [Product]()
+    Private ReadOnly Property Products() As [Product]()
         Get
             Return RegistrationInfo.ProductsByCurrency
         End Get
@@ -31,12 +31,12 @@ Partial Friend Class ctl07ChooseProduct
         Try
             ' An empty product list is handled by the Catch below, which offers the purchase
             ' website.
-            If (m_products.Length = 0) Then Throw New Exception("There are no products found on our server for " & _
+            If (Products.Length = 0) Then Throw New Exception("There are no products found on our server for " & _
              RegistrationInfo.ProductName)
             Dim isValid As Boolean
 
             lvProducts.Items.Clear()
-            For Each product As [Product] In m_products
+            For Each product As [Product] In Products
                 'clean up the licences so that only upgrade paths from the clients previous version will be shown
                 isValid = True
                 ' Upgrading customers see only products whose name contains "maintenance" (any
@@ -57,11 +57,11 @@ Partial Friend Class ctl07ChooseProduct
                         product.ProductSellAmtUSER = product.ProductSellAmtUSER * 1.1
                     End If
 
-                    Dim prodIndex As ListViewItem = lvProducts.Items.Add(product.ProdName)
+                    Dim productItem As ListViewItem = lvProducts.Items.Add(product.ProdName)
 
                     ' The "c" format takes its currency symbol from the current culture, so the
                     ' currency ID is appended to make the price's currency explicit.
-                    prodIndex.SubItems.Add(product.ProductSellAmtUSER.ToString("c") & " " & RegistrationInfo.ContactDetail.CurrencyID)
+                    productItem.SubItems.Add(product.ProductSellAmtUSER.ToString("c") & " " & RegistrationInfo.ContactDetail.CurrencyID)
 
                 End If
                 ' Set on every pass, shown or not, so the link ends up using the last product's
@@ -103,7 +103,7 @@ Partial Friend Class ctl07ChooseProduct
 
     Public Overrides Sub OnNext()
 
-        For Each product As [Product] In m_products
+        For Each product As [Product] In Products
             ' Matching is by name, so if two products share a name the last one wins. Valid keeps
             ' SelectedItems(0) from being reached with no selection.
             If product.ProdName = lvProducts.SelectedItems(0).Text Then
