@@ -16,7 +16,7 @@ Friend Class WebServiceHelper
     Private Const DefaultExternalUrl As String = "http://webservices.internal.example/RegistrationWebService/Registration_v2.asmx"
     Private Shared ReadOnly Property WebServiceUrl() As String
         Get
-            Dim serviceUrl As String = CType(ConfigurationSettings.AppSettings("CYVETO.Registration.WebService"), String)
+            Dim serviceUrl As String = ConfigurationSettings.AppSettings("CYVETO.Registration.WebService")
             If serviceUrl Is Nothing Then
                 If IsInternal() = True Then
                     Return DefaultInternalUrl
@@ -32,7 +32,7 @@ Friend Class WebServiceHelper
     Private Const DefaultExternalUrlPaymentSystem As String = "http://webservices.internal.example/paymentsystem.webservice/PaymentSystem.asmx"
     Private Shared ReadOnly Property WebServiceUrlPaymentSystem() As String
         Get
-            Dim serviceUrl As String = CType(ConfigurationSettings.AppSettings("CYVETO.Registration.WebService.PaymentSystem"), String)
+            Dim serviceUrl As String = ConfigurationSettings.AppSettings("CYVETO.Registration.WebService.PaymentSystem")
             If serviceUrl Is Nothing Then
                 If IsInternal() = True Then
                     Return DefaultInternalUrlPaymentSystem
