@@ -132,10 +132,7 @@ Friend Class WizardForm
         ' LoadData runs each time a page is shown, including on return through PopPage.
         newPage.LoadData()
 
-        Dim t As New System.TimeSpan
-        t = DateTime.Now.Subtract(start)
-
-        Me.TimeTakenStatusBar.Text = String.Format("Load Time: {0}", FormatLoadTimeValue(t))
+        Me.TimeTakenStatusBar.Text = String.Format("Load Time: {0}", FormatLoadTimeValue(DateTime.Now.Subtract(start)))
     End Sub
 
     Private Function FormatLoadTimeValue(ByVal timeTaken As TimeSpan) As String
