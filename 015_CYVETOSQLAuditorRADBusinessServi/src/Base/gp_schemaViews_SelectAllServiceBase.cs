@@ -112,9 +112,9 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		{
 			m_gp_schemaViews_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
 			
-			// The keyed fill lives on the adapter base type, so the field is cast to reach it;
+			// The keyed fill lives on the adapter base type, which the field's type inherits;
 			// Owner and Name are passed through unchanged.
-			return ((gp_schemaViews_SelectAllDataAdapterBase)m_gp_schemaViews_SelectAllAdapter).FillByOwnerAndName(dataSetFill, Owner, Name);
+			return m_gp_schemaViews_SelectAllAdapter.FillByOwnerAndName(dataSetFill, Owner, Name);
 		}
 		/// <summary>
 		/// Gets the gp_schemaViews_SelectAll records based on the specified Query Definition.

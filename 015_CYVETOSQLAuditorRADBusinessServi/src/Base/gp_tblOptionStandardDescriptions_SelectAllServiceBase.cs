@@ -48,13 +48,13 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		}
 		
 		/// <summary>
-		/// The cast reaches FillByID on the base adapter class; the return value is whatever
+		/// FillByID is inherited from the base adapter class; the return value is whatever
 		/// FillByID returns.
 		/// </summary>
 		public virtual int GetByID(gp_tblOptionStandardDescriptions_SelectAllDataSet dataSetFill, int ID)
 		{
 			m_gp_tblOptionStandardDescriptions_SelectAllAdapter.UseConnectionAndTransaction(this.DbConnection);
-			return ((gp_tblOptionStandardDescriptions_SelectAllDataAdapterBase)m_gp_tblOptionStandardDescriptions_SelectAllAdapter).FillByID(dataSetFill, ID);
+			return m_gp_tblOptionStandardDescriptions_SelectAllAdapter.FillByID(dataSetFill, ID);
 		}
 		
 		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)

@@ -69,8 +69,8 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		{
 			// The key here is a string, unlike the integer keys in the other services.
 			this.m_gp_tblReservedWords_SelectAllAdapter.UseConnectionAndTransaction(this.DbConnection);
-			// The cast reaches FillByKeywordID, which is declared on the base adapter type.
-			return ((DataAccess.Adapters.Base.gp_tblReservedWords_SelectAllDataAdapterBase)this.m_gp_tblReservedWords_SelectAllAdapter).FillByKeywordID(dataSetFill, KeywordID);
+			// FillByKeywordID is declared on the base adapter type, which the field's type inherits.
+			return this.m_gp_tblReservedWords_SelectAllAdapter.FillByKeywordID(dataSetFill, KeywordID);
 		}
 
 

@@ -108,9 +108,9 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		{
 			m_gp_tblRuleSQL_SelectAllAdapter.UseConnectionAndTransaction(DbConnection);
 			
-			// The keyed fill lives on the adapter base type, so the field is cast to reach it;
+			// The keyed fill lives on the adapter base type, which the field's type inherits;
 			// rule SQL is keyed by RuleSQLID and ServerVersion together, both strings.
-			return ((gp_tblRuleSQL_SelectAllDataAdapterBase)m_gp_tblRuleSQL_SelectAllAdapter).FillByRuleSQLIDAndServerVersion(dataSetFill, RuleSQLID, ServerVersion);
+			return m_gp_tblRuleSQL_SelectAllAdapter.FillByRuleSQLIDAndServerVersion(dataSetFill, RuleSQLID, ServerVersion);
 		}
 		/// <summary>
 		/// Gets the gp_tblRuleSQL_SelectAll records based on the specified Query Definition.

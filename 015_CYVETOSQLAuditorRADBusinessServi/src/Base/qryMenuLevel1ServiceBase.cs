@@ -66,10 +66,10 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		///</summary>
 		public virtual int GetByMenuID(qryMenuLevel1DataSet dataSetFill, int MenuID)
 		{
-			// The cast exposes FillByMenuID, which is declared on the base adapter, not on the
-			// derived adapter type.
+			// FillByMenuID is declared on the base adapter, not on the
+			// derived adapter type, which inherits it.
 			this.m_qryMenuLevel1Adapter.UseConnectionAndTransaction(this.DbConnection);
-			return ((DataAccess.Adapters.Base.qryMenuLevel1DataAdapterBase)this.m_qryMenuLevel1Adapter).FillByMenuID(dataSetFill, MenuID);
+			return this.m_qryMenuLevel1Adapter.FillByMenuID(dataSetFill, MenuID);
 		}
 
 

@@ -69,9 +69,9 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		public virtual int GetByReportItemID(qryScriptRuleDataHasEmptyStringInsteadOfNullDataSet dataSetFill, int ReportItemID)
 		{
 			this.m_qryScriptRuleDataHasEmptyStringInsteadOfNullAdapter.UseConnectionAndTransaction(this.DbConnection);
-			// FillByReportItemID is declared on the base adapter type, so the field is cast to
-			// reach it; the returned count is whatever the adapter reports.
-			return ((DataAccess.Adapters.Base.qryScriptRuleDataHasEmptyStringInsteadOfNullDataAdapterBase)this.m_qryScriptRuleDataHasEmptyStringInsteadOfNullAdapter).FillByReportItemID(dataSetFill, ReportItemID);
+			// FillByReportItemID is declared on the base adapter type, which the field's type
+			// inherits; the returned count is whatever the adapter reports.
+			return this.m_qryScriptRuleDataHasEmptyStringInsteadOfNullAdapter.FillByReportItemID(dataSetFill, ReportItemID);
 		}
 
 

@@ -54,7 +54,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		public virtual int GetByObjectOwnerAndObjectNameAndNameAndKeyColumnAndReferencedTableOwnerAndReferencedTableNameAndReferencedColumnAndOrder(schemaKeysDataSet dataSetFill, string ObjectOwner, string ObjectName, string Name, string KeyColumn, string ReferencedTableOwner, string ReferencedTableName, string ReferencedColumn, int Order)
 		{
 			m_schemaKeysAdapter.UseConnectionAndTransaction(this.DbConnection);
-			return ((schemaKeysDataAdapterBase)m_schemaKeysAdapter).FillByObjectOwnerAndObjectNameAndNameAndKeyColumnAndReferencedTableOwnerAndReferencedTableNameAndReferencedColumnAndOrder(dataSetFill, ObjectOwner, ObjectName, Name, KeyColumn, ReferencedTableOwner, ReferencedTableName, ReferencedColumn, Order);
+			return m_schemaKeysAdapter.FillByObjectOwnerAndObjectNameAndNameAndKeyColumnAndReferencedTableOwnerAndReferencedTableNameAndReferencedColumnAndOrder(dataSetFill, ObjectOwner, ObjectName, Name, KeyColumn, ReferencedTableOwner, ReferencedTableName, ReferencedColumn, Order);
 		}
 		
 		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)

@@ -108,9 +108,9 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		{
 			m_schemaUserDataTypesAdapter.UseConnectionAndTransaction(DbConnection);
 			
-			// The keyed fill lives on the adapter base type, so the field is cast to reach it; the
+			// The keyed fill lives on the adapter base type, which the field's type inherits; the
 			// record is keyed by Owner and Name together.
-			return ((schemaUserDataTypesDataAdapterBase)m_schemaUserDataTypesAdapter).FillByOwnerAndName(dataSetFill, Owner, Name);
+			return m_schemaUserDataTypesAdapter.FillByOwnerAndName(dataSetFill, Owner, Name);
 		}
 		/// <summary>
 		/// Gets the schemaUserDataTypes records based on the specified Query Definition.

@@ -105,9 +105,9 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		{
 			m_tblOptionNamingConventionsAdapter.UseConnectionAndTransaction(DbConnection);
 			
-			// The keyed fill lives on the adapter base type, so the field is cast to reach it;
+			// The keyed fill lives on the adapter base type, which the field's type inherits;
 			// PrefixID is a string key.
-			return ((tblOptionNamingConventionsDataAdapterBase)m_tblOptionNamingConventionsAdapter).FillByPrefixID(dataSetFill, PrefixID);
+			return m_tblOptionNamingConventionsAdapter.FillByPrefixID(dataSetFill, PrefixID);
 		}
 		/// <summary>
 		/// Gets the tblOptionNamingConventions records based on the specified Query Definition.

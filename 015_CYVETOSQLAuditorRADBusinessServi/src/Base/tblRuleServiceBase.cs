@@ -104,9 +104,9 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		{
 			m_tblRuleAdapter.UseConnectionAndTransaction(DbConnection);
 			
-			// The keyed fill lives on the adapter base type, so the field is cast to reach it;
+			// The keyed fill lives on the adapter base type, which the field's type inherits;
 			// RuleID is a string key here, not an int.
-			return ((tblRuleDataAdapterBase)m_tblRuleAdapter).FillByRuleID(dataSetFill, RuleID);
+			return m_tblRuleAdapter.FillByRuleID(dataSetFill, RuleID);
 		}
 		/// <summary>
 		/// Gets the tblRule records based on the specified Query Definition.

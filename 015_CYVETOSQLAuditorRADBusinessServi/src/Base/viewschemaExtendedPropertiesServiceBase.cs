@@ -55,7 +55,7 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		public virtual int GetByLevel0TypeAndLevel0NameAndLevel1TypeAndLevel1NameAndLevel2TypeAndLevel2NameAndName(viewschemaExtendedPropertiesDataSet dataSetFill, string Level0Type, string Level0Name, string Level1Type, string Level1Name, string Level2Type, string Level2Name, string Name)
 		{
 			m_viewschemaExtendedPropertiesAdapter.UseConnectionAndTransaction(this.DbConnection);
-			return ((viewschemaExtendedPropertiesDataAdapterBase)m_viewschemaExtendedPropertiesAdapter).FillByLevel0TypeAndLevel0NameAndLevel1TypeAndLevel1NameAndLevel2TypeAndLevel2NameAndName(dataSetFill, Level0Type, Level0Name, Level1Type, Level1Name, Level2Type, Level2Name, Name);
+			return m_viewschemaExtendedPropertiesAdapter.FillByLevel0TypeAndLevel0NameAndLevel1TypeAndLevel1NameAndLevel2TypeAndLevel2NameAndName(dataSetFill, Level0Type, Level0Name, Level1Type, Level1Name, Level2Type, Level2Name, Name);
 		}
 		
 		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)

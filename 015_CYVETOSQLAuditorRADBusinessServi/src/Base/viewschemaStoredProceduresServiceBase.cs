@@ -49,12 +49,12 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		}
 		
 		/// <summary>
-		/// The cast reaches FillByID, which the base adapter class declares.
+		/// Calls FillByID, which the base adapter class declares.
 		/// </summary>
 		public virtual int GetByID(viewschemaStoredProceduresDataSet dataSetFill, int ID)
 		{
 			m_viewschemaStoredProceduresAdapter.UseConnectionAndTransaction(this.DbConnection);
-			return ((viewschemaStoredProceduresDataAdapterBase)m_viewschemaStoredProceduresAdapter).FillByID(dataSetFill, ID);
+			return m_viewschemaStoredProceduresAdapter.FillByID(dataSetFill, ID);
 		}
 		
 		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)

@@ -48,12 +48,12 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		}
 		
 		/// <summary>
-		/// The cast reaches FillByID, which the base adapter class declares.
+		/// Calls FillByID, which the base adapter class declares.
 		/// </summary>
 		public virtual int GetByID(viewschemaUserDefinedFunctionsDataSet dataSetFill, int ID)
 		{
 			m_viewschemaUserDefinedFunctionsAdapter.UseConnectionAndTransaction(this.DbConnection);
-			return ((viewschemaUserDefinedFunctionsDataAdapterBase)m_viewschemaUserDefinedFunctionsAdapter).FillByID(dataSetFill, ID);
+			return m_viewschemaUserDefinedFunctionsAdapter.FillByID(dataSetFill, ID);
 		}
 		
 		public virtual int GetByQuery(System.Data.DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)

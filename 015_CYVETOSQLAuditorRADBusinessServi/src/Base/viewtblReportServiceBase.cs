@@ -104,9 +104,9 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		{
 			m_viewtblReportAdapter.UseConnectionAndTransaction(DbConnection);
 			
-			// The keyed fill lives on the adapter base type, so the field is cast to reach it;
+			// The keyed fill lives on the adapter base type, which the field's type inherits;
 			// ReportItemID is an int key.
-			return ((viewtblReportDataAdapterBase)m_viewtblReportAdapter).FillByReportItemID(dataSetFill, ReportItemID);
+			return m_viewtblReportAdapter.FillByReportItemID(dataSetFill, ReportItemID);
 		}
 		/// <summary>
 		/// Gets the viewtblReport records based on the specified Query Definition.

@@ -107,9 +107,9 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		{
 			m_viewtblReservedWordSourceAdapter.UseConnectionAndTransaction(DbConnection);
 			
-			// The keyed fill lives on the adapter base type, so the field is cast to reach it;
+			// The keyed fill lives on the adapter base type, which the field's type inherits;
 			// KeywordSourceID is an int key.
-			return ((viewtblReservedWordSourceDataAdapterBase)m_viewtblReservedWordSourceAdapter).FillByKeywordSourceID(dataSetFill, KeywordSourceID);
+			return m_viewtblReservedWordSourceAdapter.FillByKeywordSourceID(dataSetFill, KeywordSourceID);
 		}
 		/// <summary>
 		/// Gets the viewtblReservedWordSource records based on the specified Query Definition.

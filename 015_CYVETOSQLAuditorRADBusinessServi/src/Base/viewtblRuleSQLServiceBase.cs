@@ -108,9 +108,9 @@ namespace CYVETO.SQLAuditor.RAD.BusinessService.Base
 		{
 			m_viewtblRuleSQLAdapter.UseConnectionAndTransaction(DbConnection);
 			
-			// The keyed fill lives on the adapter base type, so the field is cast to reach it; the
+			// The keyed fill lives on the adapter base type, which the field's type inherits; the
 			// key is RuleSQLID plus ServerVersion.
-			return ((viewtblRuleSQLDataAdapterBase)m_viewtblRuleSQLAdapter).FillByRuleSQLIDAndServerVersion(dataSetFill, RuleSQLID, ServerVersion);
+			return m_viewtblRuleSQLAdapter.FillByRuleSQLIDAndServerVersion(dataSetFill, RuleSQLID, ServerVersion);
 		}
 		/// <summary>
 		/// Gets the viewtblRuleSQL records based on the specified Query Definition.
