@@ -125,9 +125,7 @@ namespace CYVETO.SQLAuditor.RAD.Data
 
 			// The caller owns this reader and must close it. In ExecuteDataSet that happens right
 			// after Load.
-			SqlDataReader dReader;
-			dReader = ExecuteCommand(sqlCmd);
-			return dReader;
+			return ExecuteCommand(sqlCmd);
 		}
 
 		#endregion
@@ -143,12 +141,10 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			// Each call builds a new connection object, so ExecuteReader calls share no connection
 			// state.
-			SqlConnection con;
 			// The connection string is looked up under the "testdb" entry of
 			// Connection.Connections. If that entry is absent, the lookup fails before any
 			// database work starts.
-			con = new SqlConnection(Connection.Connections["testdb"].ConnectionString);
-			return con;
+			return new SqlConnection(Connection.Connections["testdb"].ConnectionString);
 		}
 
 		#region Command Objects
@@ -335,12 +331,10 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			// When a connection has a pending local transaction, ADO.NET requires the command to
 			// carry that same transaction. It also requires the transaction to belong to sqlCon,
 			// or execution throws.
-			SqlDataReader dReader;
-			dReader = ExecuteCommand(sqlCmd);
 			// The caller's connection is still busy with this open reader. The reader must be
 			// closed before other commands run on that connection unless multiple active result
 			// sets are enabled.
-			return dReader;
+			return ExecuteCommand(sqlCmd);
 		}
 		#endregion
 
@@ -424,8 +418,7 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			// This passes straight through to ExecuteDataSetInTransaction. The caller's connection
 			// and transaction are used as given and are never stored in the fields.
-			gp_schemaColumns_SelectAllDataSet ds = this.ExecuteDataSetInTransaction(mCompConIn, trnIn);
-			return ds;
+			return this.ExecuteDataSetInTransaction(mCompConIn, trnIn);
 		}
 
 		/// <summary>
@@ -441,8 +434,7 @@ namespace CYVETO.SQLAuditor.RAD.Data
 		{
 			// This passes straight through to ExecuteReaderInTransaction, so the same rules apply:
 			// the transaction must belong to the connection, and the caller closes the reader.
-			SqlDataReader reader = this.ExecuteReaderInTransaction(mCompConIn, trnIn);
-			return reader;
+			return this.ExecuteReaderInTransaction(mCompConIn, trnIn);
 		}
 
 		#endregion
@@ -465,8 +457,7 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			// This uses the connection and transaction stored by in_gp_schemaColumns_SelectAll, so
 			// that method must run first. Without it both fields are null and the call fails.
 			// Finish with commit_ or rollback_gp_schemaColumns_SelectAll.
-			gp_schemaColumns_SelectAllDataSet ds = this.ExecuteDataSetInTransaction(this.sqlConIn, this.trnIn);
-			return ds;
+			return this.ExecuteDataSetInTransaction(this.sqlConIn, this.trnIn);
 		}
 
 		/// <summary>
@@ -483,8 +474,7 @@ namespace CYVETO.SQLAuditor.RAD.Data
 			// This reader runs on the stored connection and transaction. Close it before calling
 			// commit_ or rollback_gp_schemaColumns_SelectAll, because the connection cannot
 			// complete the transaction while a reader is open on it.
-			SqlDataReader reader = this.ExecuteReaderInTransaction(this.sqlConIn, this.trnIn);
-			return reader;
+			return this.ExecuteReaderInTransaction(this.sqlConIn, this.trnIn);
 		}
 
 
