@@ -703,7 +703,7 @@ Public Class Configuration
                 Return RegexForReplaceTableNameStep1DefaultValue
             Else
                 Try
-                    Return CType(TempValue, String).ToString
+                    Return CType(TempValue, String)
                 Catch
                     Return RegexForReplaceTableNameStep1DefaultValue
                 End Try
@@ -721,7 +721,7 @@ Public Class Configuration
                 Return RegexForReplaceTableNameStep2DefaultValue
             Else
                 Try
-                    Return CType(TempValue, String).ToString
+                    Return CType(TempValue, String)
                 Catch
                     Return RegexForReplaceTableNameStep2DefaultValue
                 End Try
@@ -739,7 +739,7 @@ Public Class Configuration
                 Return RegexForReplaceTableNameStep3DefaultValue
             Else
                 Try
-                    Return CType(TempValue, String).ToString
+                    Return CType(TempValue, String)
                 Catch
                     Return RegexForReplaceTableNameStep3DefaultValue
                 End Try
@@ -1081,7 +1081,7 @@ Public Class Configuration
     Public Shared Function GetConfigurationValue(ByVal key As String, ByVal default_value As Object) As Object
         Dim obj As Object
 
-        obj = CType(ConfigurationManager.Items(key), Object)
+        obj = ConfigurationManager.Items(key)
         If IsNullObject(obj) Then
             Return default_value
         End If
