@@ -671,19 +671,19 @@ Public Class Configuration
     ''' </summary>
     Public Shared ReadOnly Property CurrentConnectionString() As String
         Get
-            Dim sourcePath As String
+            Dim sourceConnectionString As String
             If IsSampleDatabaseSelected Then
                 ' IIf evaluates both arms, so the sample string is decrypted twice per call. An
                 ' empty or undecryptable stored string falls back to
                 ' SampleConnectionStringDefaultValue.
-                sourcePath = IIf(SampleDatabaseConnectionString = String.Empty, SampleConnectionStringDefaultValue, SampleDatabaseConnectionString).ToString
+                sourceConnectionString = IIf(SampleDatabaseConnectionString = String.Empty, SampleConnectionStringDefaultValue, SampleDatabaseConnectionString).ToString
             ElseIf IsMyDatabaseSelected Then
-                sourcePath = ConnectionString
+                sourceConnectionString = ConnectionString
             Else
                 Return String.Empty
             End If
 
-            Dim sqlConnectionString As CYVETO.Framework.Data.ConnectionString = New CYVETO.Framework.Data.ConnectionString(sourcePath)
+            Dim sqlConnectionString As CYVETO.Framework.Data.ConnectionString = New CYVETO.Framework.Data.ConnectionString(sourceConnectionString)
             ' Removes any Provider key, which a SqlClient connection string does not accept. The
             ' remaining pairs come back through the ConnectionString class's ToString.
             sqlConnectionString.PropertyRemove("Provider")
@@ -832,11 +832,11 @@ Public Class Configuration
             If IsNullObject(TempValue) Then
                 Return ClusteredIndexFromPercentageDefaultValue
             Else
-                Dim temp As String = TempValue.ToString
-                If Not temp.EndsWith("%") Then
-                    temp = temp & "%"
+                Dim percentage As String = TempValue.ToString
+                If Not percentage.EndsWith("%") Then
+                    percentage = percentage & "%"
                 End If
-                Return temp
+                Return percentage
             End If
         End Get
         Set(ByVal Value As String)
@@ -853,11 +853,11 @@ Public Class Configuration
             If IsNullObject(TempValue) Then
                 Return ClusteredIndexToPercentageDefaultValue
             Else
-                Dim temp As String = TempValue.ToString
-                If Not temp.EndsWith("%") Then
-                    temp = temp & "%"
+                Dim percentage As String = TempValue.ToString
+                If Not percentage.EndsWith("%") Then
+                    percentage = percentage & "%"
                 End If
-                Return temp
+                Return percentage
             End If
         End Get
         Set(ByVal Value As String)
