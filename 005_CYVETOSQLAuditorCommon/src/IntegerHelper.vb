@@ -20,17 +20,17 @@ Public Class IntegerHelper
         Return Parse(str, 0)
     End Function
 
-    Public Shared Function Parse(ByVal str As Object) As Integer
+    Public Shared Function Parse(ByVal value As Object) As Integer
         ' DBNull and Nothing become 0 before ToString is called on them.
-        If str Is DBNull.Value OrElse str Is Nothing Then Return 0
-        Return Parse(str.ToString(), 0)
+        If value Is DBNull.Value OrElse value Is Nothing Then Return 0
+        Return Parse(value.ToString(), 0)
     End Function
 
-    Public Shared Function Parse(ByVal str As Object, ByVal default_value As Integer) As Integer
+    Public Shared Function Parse(ByVal value As Object, ByVal default_value As Integer) As Integer
         ' The Catch also covers a ToString override that throws, returning the default.
         Try
-            If str Is DBNull.Value OrElse str Is Nothing Then Return default_value
-            Return Parse(str.ToString(), default_value)
+            If value Is DBNull.Value OrElse value Is Nothing Then Return default_value
+            Return Parse(value.ToString(), default_value)
         Catch
             Return default_value
         End Try

@@ -56,7 +56,7 @@ Public Class StringHelper
             text = text.Replace(Environment.NewLine, " ")
         End If
         Dim stringBuilder As StringBuilder
-        Dim currentIndex As Integer = 0
+        Dim currentLineLength As Integer = 0
         Dim totalCharacterNumberWithoutNewline As Integer = 0
         ' The suffix is appended after the cap is passed and is not counted against it.
         Dim exceedMaxCharacterSuffix As String = "..."
@@ -69,7 +69,7 @@ Public Class StringHelper
         If isBreakWordForNewLine Then
             For i = 0 To text.Length - 1
                 stringBuilder.Append(text.Chars(i))
-                currentIndex += 1
+                currentLineLength += 1
                 totalCharacterNumberWithoutNewline += 1
                 ' The character that passes the cap is appended before the suffix. With a cap
                 ' of 5, "abcdefg" gives "abcdef...".
@@ -79,11 +79,11 @@ Public Class StringHelper
                         Exit For
                     End If
                 End If
-                If currentIndex > lengthPerLine Then
+                If currentLineLength > lengthPerLine Then
                     If Char.IsLetter(text.Chars(i)) Then
                         stringBuilder.Append("-")
                         stringBuilder.AppendLine()
-                        currentIndex = 0
+                        currentLineLength = 0
                     End If
                 End If
             Next i
@@ -103,12 +103,12 @@ Public Class StringHelper
                 ' The break comes only before a word, so a word longer than lengthPerLine
                 ' stays whole, and an overlong first word produces a leading empty line. With
                 ' lengthPerLine 10, "hello world" gives "hello " and "world ".
-                If (currentIndex + textWord.Length) > lengthPerLine Then
+                If (currentLineLength + textWord.Length) > lengthPerLine Then
                     stringBuilder.AppendLine()
-                    currentIndex = 0
+                    currentLineLength = 0
                 End If
                 stringBuilder.Append(textWord + " ")
-                currentIndex += (textWord.Length + 1)
+                currentLineLength += (textWord.Length + 1)
                 ' The trailing space counts toward the cap as well.
                 totalCharacterNumberWithoutNewline += (textWord.Length + 1)
             Next
