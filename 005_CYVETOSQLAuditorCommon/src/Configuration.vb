@@ -252,12 +252,12 @@ Public Class Configuration
         Get
             Dim TempValue As Object = ConfigurationManager.Items(EConfigurationFields.IsCheckAllDatabaseCollation.ToString)
             If IsNullObject(TempValue) Then
-                Return False
+                Return IsCheckAllDatabaseCollationDefaultValue
             Else
                 Try
                     Return CType(TempValue, Boolean)
                 Catch
-                    Return False
+                    Return IsCheckAllDatabaseCollationDefaultValue
                 End Try
             End If
         End Get
