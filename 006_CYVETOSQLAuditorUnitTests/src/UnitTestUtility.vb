@@ -15,7 +15,6 @@ Public Class UnitTestUtility
     ''' </summary>
     Public Shared Function ExecuteScript(ByVal scriptSQL As String) As String
 
-        Dim connstr As ConnectionString = New ConnectionString(Business.WorkingDatabaseSettings.CnnString)
         Dim Connection As SqlConnection = New SqlConnection(Business.WorkingDatabaseSettings.CnnString)
 
         Try
@@ -47,7 +46,6 @@ Public Class UnitTestUtility
     Public Shared Function RunScript(ByVal scriptSQL As String) As String
 
         Dim connectionString As ConnectionString
-        Dim results As New Text.StringBuilder()
 
         connectionString = New ConnectionString(Business.WorkingDatabaseSettings.CnnString)
 
