@@ -62,8 +62,7 @@ Public Class StandInDomain
         probe.Start()
         Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
         probe.Stop()
-        Dim storeFile As String = store
-        Dim server As New Threading.Thread(Sub() Global.WebServices.Program.Main(New String() {port.ToString(), storeFile}))
+        Dim server As New Threading.Thread(Sub() Global.WebServices.Program.Main(New String() {port.ToString(), store}))
         server.IsBackground = True
         server.Start()
 
