@@ -70,10 +70,8 @@ namespace CYVETO.Framework.Data.SqlServer
 				DirectoryInfo di = new DirectoryInfo(settings.FolderPath);
 				ArrayList arrScriptFiles = new ArrayList();
 
-				FileInfo fi;
-				foreach (FileInfo fi_loopVariable in di.GetFiles("*.sql"))
+				foreach (FileInfo fi in di.GetFiles("*.sql"))
 				{
-					fi = fi_loopVariable;
 					arrScriptFiles.Add(fi.Name);
 				}
 
@@ -95,7 +93,6 @@ namespace CYVETO.Framework.Data.SqlServer
 					// again.
 					if (serverVersion != "" && settings.Mode != UserModeEnum.ReconcileMode)
 					{
-						DatabaseUpgrader dbVersionCheck = new DatabaseUpgrader();
 						if (DatabaseUpgrader.zsDataVersionTableExists(settings))
 						{
 							mlastScriptRun = DatabaseUpgrader.zsDataVersionTableLastRunScript(settings);

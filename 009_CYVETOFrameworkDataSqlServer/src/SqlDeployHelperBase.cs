@@ -93,10 +93,8 @@ namespace CYVETO.Framework.Data.SqlServer
                 DirectoryInfo di = new DirectoryInfo(Configuration.CreateScriptsPath);
                 if (di.Exists)
                 {
-                    FileInfo fi;
-                    foreach (FileInfo fi_loopVariable in di.GetFiles("*.sql"))
+                    foreach (FileInfo fi in di.GetFiles("*.sql"))
                     {
-                        fi = fi_loopVariable;
                         arrScripts.Add(fi.Name);
                     }
                 }
@@ -107,10 +105,8 @@ namespace CYVETO.Framework.Data.SqlServer
                 DirectoryInfo di = new DirectoryInfo(Configuration.UpgradeScriptsPath);
                 if (di.Exists)
                 {
-                    FileInfo fi;
-                    foreach (FileInfo fi_loopVariable in di.GetFiles("*.sql"))
+                    foreach (FileInfo fi in di.GetFiles("*.sql"))
                     {
-                        fi = fi_loopVariable;
                         arrScripts.Add(fi.Name);
                     }
                 }
