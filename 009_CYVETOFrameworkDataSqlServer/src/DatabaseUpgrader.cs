@@ -361,8 +361,8 @@ namespace CYVETO.Framework.Data.SqlServer
 			// differs. The live database is scripted first, then the temporary copy.
 			ConnectionStringBuilder connectionBuilder = new ConnectionStringBuilder(settings.Connection);
 			connectionBuilder.InitialCatalog = databaseName;
-			string ConnectionNewDB = connectionBuilder.ToString();
-			string ExistingDBScript = Microsoft.ApplicationBlocks.Data.SqlScripter.ScriptDatabase(ConnectionNewDB);
+			string ConnectionExistingDB = connectionBuilder.ToString();
+			string ExistingDBScript = Microsoft.ApplicationBlocks.Data.SqlScripter.ScriptDatabase(ConnectionExistingDB);
 
 			OnSQLFileProcessStatus(new SQLFileStatusEventArgs("Scripting out the Temp Database." + Environment.NewLine + "Please wait...","",null,90));
 			connectionBuilder.InitialCatalog = settings.NewDatabaseName;

@@ -181,9 +181,9 @@ namespace CYVETO.Framework.Data.SqlServer
 				// Needs an embedded resource named after the assembly plus ".Transactions.xml". A
 				// missing resource gives a null stream, and ReadXml then throws an exception other
 				// than FileLoadException.
-				Stream imageStream1 = asm.GetManifestResourceStream(asm.GetName().Name + ".Transactions.xml");
+				Stream transactionsStream = asm.GetManifestResourceStream(asm.GetName().Name + ".Transactions.xml");
 
-				SQLSection.ReadXml(imageStream1, XmlReadMode.Auto);
+				SQLSection.ReadXml(transactionsStream, XmlReadMode.Auto);
 			}
 			catch (FileLoadException exc)
 			{

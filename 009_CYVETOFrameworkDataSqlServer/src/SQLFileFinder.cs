@@ -66,7 +66,7 @@ namespace CYVETO.Framework.Data.SqlServer
 			{
 				// need to get a list of all the sql files
 				// in the folder first
-				string serverVersion = "";
+				string serverConnection = "";
 				DirectoryInfo di = new DirectoryInfo(settings.FolderPath);
 				ArrayList arrScriptFiles = new ArrayList();
 
@@ -87,11 +87,11 @@ namespace CYVETO.Framework.Data.SqlServer
 					{
 						// The connection string itself is used as the "has a server" flag; an
 						// invalid connection leaves it empty and every file stays enabled.
-						serverVersion = settings.Connection;
+						serverConnection = settings.Connection;
 					}
 					// Reconcile mode never reads the version table, so every script is offered
 					// again.
-					if (serverVersion != "" && settings.Mode != UserModeEnum.ReconcileMode)
+					if (serverConnection != "" && settings.Mode != UserModeEnum.ReconcileMode)
 					{
 						if (DatabaseUpgrader.zsDataVersionTableExists(settings))
 						{
