@@ -209,7 +209,7 @@ namespace CYVETO.Framework.Data.SqlServer
 				string sqlCmd =
 					"select count(*) from INFORMATION_SCHEMA.TABLES where TABLE_NAME='_zsDataVersion' and DB_NAME() != 'master' ";
 			   
-				SqlCommand cmd = new SqlCommand(sqlCmd.ToString(), conn);
+				SqlCommand cmd = new SqlCommand(sqlCmd, conn);
 				
 				// A SqlException, for example from a failed login or a missing database, is
 				// reported as "no table" rather than raised to the caller.

@@ -135,8 +135,7 @@ namespace CYVETO.Framework.Data.SqlServer
 
 				if (myMatch.Success)
 				{
-					string sname = myMatch.Groups[1].Value.ToString();
-					return sname;
+					return myMatch.Groups[1].Value;
 				}
 
 			}

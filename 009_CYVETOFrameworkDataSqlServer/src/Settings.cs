@@ -420,16 +420,14 @@ namespace CYVETO.Framework.Data.SqlServer
 		/// </summary>
 		public bool IsConnectionValid(bool ThrowError, int timeout)
 		{
-			int intTimeOut = timeout;
 			bool boolReturn = true;
-			intTimeOut = timeout;
 
 			SqlConnection newConnection = null;
 			try
 			{
                 // Pooling is turned off so the test reaches the server itself, and the timeout is
                 // appended so it overrides any value already in the string.
-                newConnection = new SqlConnection(Connection + ";Pooling=false" + ";Connect Timeout=" + intTimeOut.ToString());
+                newConnection = new SqlConnection(Connection + ";Pooling=false" + ";Connect Timeout=" + timeout.ToString());
 				newConnection.Open();
 			}
 			catch (SqlException)
@@ -776,7 +774,6 @@ namespace CYVETO.Framework.Data.SqlServer
 			int intFoundCmd = strCommandLine.ToLower().IndexOf(" /" + strArg);
 			if (intFoundCmd > 0)
 			{
-				int intPos = strCommandLine.ToLower().IndexOf(@" /" + strArg);
 				string strTest = strCommandLine.Substring(strCommandLine.ToLower().IndexOf(@" /" + strArg));
 				int lenArg = strArg.Length;
 				string[] strRet = strTest.Split('/');
