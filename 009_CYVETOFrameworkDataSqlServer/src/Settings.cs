@@ -509,7 +509,7 @@ namespace CYVETO.Framework.Data.SqlServer
 				// differs.
 				if (strMyFileVersion == XMLSchemaVersion & !CompareSchemas(ds, schema))
 				{
-                    System.Console.WriteLine("false" + strMyFileVersion + " 1.2");
+                    System.Console.WriteLine("false" + strMyFileVersion + " " + XMLSchemaVersion);
                     System.Console.WriteLine(ds.GetXmlSchema());
                     System.Console.WriteLine(schema.GetXmlSchema());
 					return(false); //'! began with deprecated file
