@@ -141,7 +141,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
             try
             {
                 //Update Data Adapter With CommandObjects
-                rowsAffected += Adapter.Update((DataSet)dataSetUpdate);
+                rowsAffected += Adapter.Update(dataSetUpdate);
                 return rowsAffected;
             }
             finally

@@ -41,7 +41,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         /// </summary>
         public  gp_tblMenu_SelectAllDataReaderBase()
         {
-            DatabaseAccessObjectFactory factory = (DatabaseAccessObjectFactory)CommonFactory.CreateDataObjectFactory();
+            DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
             this.Connection = factory.CreateConnection();
         }
 
@@ -262,7 +262,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         /// </summary>
         public bool SelectAll() 
         {
-            DatabaseAccessObjectFactory factory = (DatabaseAccessObjectFactory)CommonFactory.CreateDataObjectFactory();
+            DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
             this.CommandSelect = factory.CreateCommand(this.Connection, System.Data.CommandType.StoredProcedure);
             this.CommandSelect.CommandText = "gp_gp_tblMenu_SelectAll_SelectAll";
 
@@ -275,7 +275,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         /// </summary>
         public bool SelectByQuery(Query queryDefinition)
         {
-            DatabaseAccessObjectFactory factory = (DatabaseAccessObjectFactory)CommonFactory.CreateDataObjectFactory();
+            DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
             this.CommandSelect = factory.CreateCommand(this.Connection, System.Data.CommandType.Text);
 
             // A null TableName throws NullReferenceException here.
@@ -294,7 +294,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         /// </summary>
         public bool SelectByMenuID(int MenuID)
         {
-            DatabaseAccessObjectFactory factory = (DatabaseAccessObjectFactory)CommonFactory.CreateDataObjectFactory();
+            DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
             this.CommandSelect = factory.CreateCommand(this.Connection, System.Data.CommandType.StoredProcedure);
             this.CommandSelect.CommandText = "gp_gp_tblMenu_SelectAll_SelectByMenuID";
 

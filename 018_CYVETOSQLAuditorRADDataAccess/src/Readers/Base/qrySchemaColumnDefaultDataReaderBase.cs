@@ -38,7 +38,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         /// </summary>
         public  qrySchemaColumnDefaultDataReaderBase()
         {
-            DatabaseAccessObjectFactory factory = (DatabaseAccessObjectFactory)CommonFactory.CreateDataObjectFactory();
+            DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
             this.Connection = factory.CreateConnection();
         }
 
@@ -222,7 +222,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         /// </summary>
         public bool SelectAll() 
         {
-            DatabaseAccessObjectFactory factory = (DatabaseAccessObjectFactory)CommonFactory.CreateDataObjectFactory();
+            DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
             this.CommandSelect = factory.CreateCommand(this.Connection, System.Data.CommandType.StoredProcedure);
             this.CommandSelect.CommandText = "gp_qrySchemaColumnDefault_SelectAll";
 
@@ -235,7 +235,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         /// </summary>
         public bool SelectByQuery(Query queryDefinition)
         {
-            DatabaseAccessObjectFactory factory = (DatabaseAccessObjectFactory)CommonFactory.CreateDataObjectFactory();
+            DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
             this.CommandSelect = factory.CreateCommand(this.Connection, System.Data.CommandType.Text);
 
             // TableName must not be null, because its Length is read directly.

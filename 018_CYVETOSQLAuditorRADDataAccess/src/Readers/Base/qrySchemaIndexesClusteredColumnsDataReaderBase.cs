@@ -33,7 +33,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         /// </summary>
         public  qrySchemaIndexesClusteredColumnsDataReaderBase()
         {
-            DatabaseAccessObjectFactory factory = (DatabaseAccessObjectFactory)CommonFactory.CreateDataObjectFactory();
+            DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
             this.Connection = factory.CreateConnection();
         }
 
@@ -120,7 +120,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
 
         public bool SelectAll() 
         {
-            DatabaseAccessObjectFactory factory = (DatabaseAccessObjectFactory)CommonFactory.CreateDataObjectFactory();
+            DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
             this.CommandSelect = factory.CreateCommand(this.Connection, System.Data.CommandType.StoredProcedure);
             this.CommandSelect.CommandText = "gp_qrySchemaIndexesClusteredColumns_SelectAll";
 
@@ -133,7 +133,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         /// </summary>
         public bool SelectByQuery(Query queryDefinition)
         {
-            DatabaseAccessObjectFactory factory = (DatabaseAccessObjectFactory)CommonFactory.CreateDataObjectFactory();
+            DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
             this.CommandSelect = factory.CreateCommand(this.Connection, System.Data.CommandType.Text);
 
             // A null TableName throws NullReferenceException here.

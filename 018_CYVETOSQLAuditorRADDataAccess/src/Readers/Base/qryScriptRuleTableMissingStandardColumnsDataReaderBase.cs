@@ -63,7 +63,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         {
             // The cast assumes the common factory returns a DatabaseAccessObjectFactory; any other
             // factory type makes construction fail with InvalidCastException.
-            DatabaseAccessObjectFactory factory = (DatabaseAccessObjectFactory)CommonFactory.CreateDataObjectFactory();
+            DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
             this.Connection = factory.CreateConnection();
         }
 
@@ -588,7 +588,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         /// </summary>
         public bool SelectAll() 
         {
-            DatabaseAccessObjectFactory factory = (DatabaseAccessObjectFactory)CommonFactory.CreateDataObjectFactory();
+            DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
             // Each call replaces CommandSelect, so a command built by an earlier Select on this
             // instance is discarded.
             this.CommandSelect = factory.CreateCommand(this.Connection, System.Data.CommandType.StoredProcedure);
@@ -603,7 +603,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         /// </summary>
         public bool SelectByQuery(Query queryDefinition)
         {
-            DatabaseAccessObjectFactory factory = (DatabaseAccessObjectFactory)CommonFactory.CreateDataObjectFactory();
+            DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
             this.CommandSelect = factory.CreateCommand(this.Connection, System.Data.CommandType.Text);
 
             // TableName must be non-null here, because a null TableName throws
