@@ -296,8 +296,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			commandByObjectTypeAndObjectOwnerAndObjectNameAndNameAndColumnName.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ObjectName", System.Data.OleDb.OleDbType.VarWChar,  255, ObjectName));
 			commandByObjectTypeAndObjectOwnerAndObjectNameAndNameAndColumnName.Parameters.Add(DataObjectFactory.CreateCommandParameter("@Name", System.Data.OleDb.OleDbType.VarWChar,  255, Name));
 			commandByObjectTypeAndObjectOwnerAndObjectNameAndNameAndColumnName.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ColumnName", System.Data.OleDb.OleDbType.VarWChar,  255, ColumnName));
-			int returnValue = LoadFromCommand(dataSetFill, commandByObjectTypeAndObjectOwnerAndObjectNameAndNameAndColumnName);
-			return returnValue;
+			return LoadFromCommand(dataSetFill, commandByObjectTypeAndObjectOwnerAndObjectNameAndNameAndColumnName);
 		}
 	}
 }

@@ -194,8 +194,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			// leaves the connection closed.
 			try
 			{
-                int iResult = Adapter.Update(dataSetUpdate);
-               iReturn += iResult;
+                iReturn += Adapter.Update(dataSetUpdate);
 			}
 			finally
 			{

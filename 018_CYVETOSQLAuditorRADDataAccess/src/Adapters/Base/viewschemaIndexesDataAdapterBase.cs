@@ -222,8 +222,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			// value is the sum of the base count and the adapter's count.
 			try
 			{
-				int updateResult = baseResult + Adapter.Update(dataSetUpdate);
-				return updateResult;
+				return baseResult + Adapter.Update(dataSetUpdate);
 			}
 			finally
 			{

@@ -175,8 +175,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			// The connection is closed in finally even if the update fails.
 			try
 			{
-				int updateResult = baseResult + Adapter.Update(dataSetUpdate);
-				return updateResult;
+				return baseResult + Adapter.Update(dataSetUpdate);
 			}
 			finally
 			{

@@ -188,8 +188,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			// the adapter's row count for the total returned.
 			try
 			{
-				int updateResult = baseResult + Adapter.Update(dataSetUpdate);
-				return updateResult;
+				return baseResult + Adapter.Update(dataSetUpdate);
 			}
 			finally
 			{
