@@ -121,10 +121,10 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				this.AdapterCommands.UpdateCommand = updateCommand;
 
 
-				IDbCommand deleteCommend = this.DataObjectFactory.CreateCommand(this.DbConnection, CommandType.StoredProcedure);
-				deleteCommend.CommandText = this.DeleteCommandName;
-				this.AddDeleteCommandParameters(deleteCommend);
-				this.AdapterCommands.DeleteCommand = deleteCommend;
+				IDbCommand deleteCommand = this.DataObjectFactory.CreateCommand(this.DbConnection, CommandType.StoredProcedure);
+				deleteCommand.CommandText = this.DeleteCommandName;
+				this.AddDeleteCommandParameters(deleteCommand);
+				this.AdapterCommands.DeleteCommand = deleteCommand;
 			}
 			else
 			{

@@ -153,22 +153,22 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			{
 				this.DbConnection.Open();
 				// Call method to create sql objects
-				IDbCommand comm = this.DataObjectFactory.CreateCommand(this.DbConnection, CommandType.StoredProcedure);
-				comm.CommandText = this.InsertCommandName;
+				IDbCommand insertCommand = this.DataObjectFactory.CreateCommand(this.DbConnection, CommandType.StoredProcedure);
+				insertCommand.CommandText = this.InsertCommandName;
 				// The first returned record is written back into the row; the RowUpdated handler
 				// then sets ReportItemID.
-				comm.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
-				this.AddInsertCommandParameters(comm);
-				this.AdapterCommands.InsertCommand = comm;
-				IDbCommand comm2 = this.DataObjectFactory.CreateCommand(this.DbConnection, CommandType.StoredProcedure);
-				comm2.CommandText = this.UpdateCommandName;
-				comm2.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
-				this.AddUpdateCommandParameters(comm2);
-				this.AdapterCommands.UpdateCommand = comm2;
-				IDbCommand comm3 = this.DataObjectFactory.CreateCommand(this.DbConnection, CommandType.StoredProcedure);
-				comm3.CommandText = this.DeleteCommandName;
-				this.AddDeleteCommandParameters(comm3);
-				this.AdapterCommands.DeleteCommand = comm3;
+				insertCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
+				this.AddInsertCommandParameters(insertCommand);
+				this.AdapterCommands.InsertCommand = insertCommand;
+				IDbCommand updateCommand = this.DataObjectFactory.CreateCommand(this.DbConnection, CommandType.StoredProcedure);
+				updateCommand.CommandText = this.UpdateCommandName;
+				updateCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
+				this.AddUpdateCommandParameters(updateCommand);
+				this.AdapterCommands.UpdateCommand = updateCommand;
+				IDbCommand deleteCommand = this.DataObjectFactory.CreateCommand(this.DbConnection, CommandType.StoredProcedure);
+				deleteCommand.CommandText = this.DeleteCommandName;
+				this.AddDeleteCommandParameters(deleteCommand);
+				this.AdapterCommands.DeleteCommand = deleteCommand;
 			}
 			else
 			{

@@ -79,7 +79,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		{
 			
 
-			int totalRowsEffected = base.Update(dataSetUpdate);
+			int totalRowsAffected = base.Update(dataSetUpdate);
 			if (AdapterCommands.InsertCommand == null)
 			{
 				DbConnection.Open();
@@ -113,7 +113,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 
 			try
 			{
-				return totalRowsEffected + this.Adapter.Update(dataSetUpdate);
+				return totalRowsAffected + this.Adapter.Update(dataSetUpdate);
 			}
 			finally
 			{
@@ -124,12 +124,12 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 
 		public override int Fill(DataSet dataSetFill)
 		{
-			int totalRowsEffected = base.Fill(dataSetFill);
+			int totalRowsAffected = base.Fill(dataSetFill);
 
 			System.Data.IDbCommand selectCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
 			selectCommand.CommandText = SelectAllCommandName;
 
-			return totalRowsEffected + LoadFromCommand(dataSetFill, selectCommand);
+			return totalRowsAffected + LoadFromCommand(dataSetFill, selectCommand);
 		}
 
 		public override int FillByQuery(DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)

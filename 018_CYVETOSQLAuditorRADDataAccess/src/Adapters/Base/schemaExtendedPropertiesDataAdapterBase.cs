@@ -123,24 +123,24 @@ public abstract class schemaExtendedPropertiesDataAdapterBase :DataAccessObject
 			DbConnection.Open();
 			
 			// Store Procedure strings with specific Name Strings and Return Table Where Clauses
-			IDbCommand cmd = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
-			cmd.CommandText = InsertCommandName;
+			IDbCommand insertCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+			insertCommand.CommandText = InsertCommandName;
 			// A row returned by the procedure overwrites the DataRow, bringing back values set on
 			// the server.
-			cmd.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
-			AddInsertCommandParameters(cmd);
-			AdapterCommands.InsertCommand = cmd;
+			insertCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
+			AddInsertCommandParameters(insertCommand);
+			AdapterCommands.InsertCommand = insertCommand;
 			
-			IDbCommand cmd2 = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
-			cmd2.CommandText = UpdateCommandName;
-			cmd2.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
-			AddUpdateCommandParameters(cmd2);
-			AdapterCommands.UpdateCommand = cmd2;
+			IDbCommand updateCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+			updateCommand.CommandText = UpdateCommandName;
+			updateCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
+			AddUpdateCommandParameters(updateCommand);
+			AdapterCommands.UpdateCommand = updateCommand;
 
-			IDbCommand cmd3 = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
-			cmd3.CommandText = DeleteCommandName;
-			AddDeleteCommandParameters(cmd3);
-			AdapterCommands.DeleteCommand = cmd3;
+			IDbCommand deleteCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+			deleteCommand.CommandText = DeleteCommandName;
+			AddDeleteCommandParameters(deleteCommand);
+			AdapterCommands.DeleteCommand = deleteCommand;
 		}
 		else
 		{

@@ -229,18 +229,18 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			int intRecordsAffected = base.Fill(dataSetFill);
 			
 			// Create command using DataObjectFactory
-			IDbCommand categoryCommand = 
+			IDbCommand selectAllCommand = 
 				DataObjectFactory.CreateCommand( DbConnection, CommandType.StoredProcedure);
 			
 			// Define and Set the stored procedure used to update the Database.
-			categoryCommand.CommandText = SelectAllCommandName;
+			selectAllCommand.CommandText = SelectAllCommandName;
 			
 			// Populate the dataset by executing the stored procedures associated 
 			// with the SqlDataAdapter.  LoadFromCommand will get the associated
 			// stored procedure name to load the data and will append the data 
 			// to any previous records loaded.
 			// Get Records affected and increment
-			intRecordsAffected += LoadFromCommand(dataSetFill, categoryCommand);
+			intRecordsAffected += LoadFromCommand(dataSetFill, selectAllCommand);
 
 			// Return total records affected
 			return intRecordsAffected;
@@ -296,20 +296,20 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		public int FillByExceptID(DataSet dataSetFill, string ExceptID) 
 		{
 			// Create command using DataObjectFactory
-			IDbCommand categoryCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+			IDbCommand selectByExceptIDCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
 			
 			// Define and Set the stored procedure used to update the Database.
-			categoryCommand.CommandText = SelectByExceptIDCommandName;
+			selectByExceptIDCommand.CommandText = SelectByExceptIDCommandName;
 			
 			// Add Command Parameters
 
-				categoryCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ExceptID",OleDbType.VarWChar, 50, ExceptID));
+				selectByExceptIDCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ExceptID",OleDbType.VarWChar, 50, ExceptID));
 			
 			// Populate the dataset by executing the stored procedures associated 
 			// with the SqlDataAdapter.  LoadFromCommand will get the associated
 			// stored procedure name to load the data and will append the data 
 			// to any previous records loaded.
-			return LoadFromCommand(dataSetFill, categoryCommand);
+			return LoadFromCommand(dataSetFill, selectByExceptIDCommand);
 		}
 		#endregion
 	}

@@ -245,10 +245,10 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		{
 			int baseResult = base.Fill(dataSetFill);
 			// The select-all command is created fresh on each call with the current connection.
-			IDbCommand wcmd = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
-			wcmd.CommandText = SelectAllCommandName; 
+			IDbCommand selectAllCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+			selectAllCommand.CommandText = SelectAllCommandName; 
 				
-			return (baseResult + LoadFromCommand(dataSetFill, wcmd));
+			return (baseResult + LoadFromCommand(dataSetFill, selectAllCommand));
 		}
 
 		/// <summary>

@@ -86,7 +86,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		{
 			
 
-			int totalRowsEffected = base.Update(dataSetUpdate);
+			int totalRowsAffected = base.Update(dataSetUpdate);
 			if (AdapterCommands.InsertCommand == null)
 			{
 				DbConnection.Open();
@@ -123,7 +123,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			// The finally block closes the connection even when a row update throws.
 			try
 			{
-				return totalRowsEffected + this.Adapter.Update(dataSetUpdate);
+				return totalRowsAffected + this.Adapter.Update(dataSetUpdate);
 			}
 			finally
 			{
@@ -134,12 +134,12 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 
 		public override int Fill(DataSet dataSetFill)
 		{
-			int totalRowsEffected = base.Fill(dataSetFill);
+			int totalRowsAffected = base.Fill(dataSetFill);
 
 			System.Data.IDbCommand selectCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
 			selectCommand.CommandText = SelectAllCommandName;
 
-			return totalRowsEffected + LoadFromCommand(dataSetFill, selectCommand);
+			return totalRowsAffected + LoadFromCommand(dataSetFill, selectCommand);
 		}
 
 		public override int FillByQuery(DataSet dataSetFill, global::RAD.AppFramework.QueryObjects.Query queryDefinition)

@@ -123,7 +123,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		{
 			
 
-			int totalRowsEffected = base.Update(dataSetUpdate);
+			int totalRowsAffected = base.Update(dataSetUpdate);
 			// A null insert command means the commands were never built. The update and delete
 			// commands are only ever set in the same branch.
 			if (AdapterCommands.InsertCommand == null)
@@ -165,7 +165,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			// open.
 			try
 			{
-				return totalRowsEffected + this.Adapter.Update(dataSetUpdate);
+				return totalRowsAffected + this.Adapter.Update(dataSetUpdate);
 			}
 			finally
 			{
@@ -180,12 +180,12 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		/// </summary>
 		public override int Fill(DataSet dataSetFill)
 		{
-			int totalRowsEffected = base.Fill(dataSetFill);
+			int totalRowsAffected = base.Fill(dataSetFill);
 
 			System.Data.IDbCommand selectCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
 			selectCommand.CommandText = SelectAllCommandName;
 
-			return totalRowsEffected + LoadFromCommand(dataSetFill, selectCommand);
+			return totalRowsAffected + LoadFromCommand(dataSetFill, selectCommand);
 		}
 
 		/// <summary>

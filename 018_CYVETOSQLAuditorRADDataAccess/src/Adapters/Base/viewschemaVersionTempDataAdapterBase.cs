@@ -197,10 +197,10 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		public override int Fill(DataSet dataSetFill)
 		{
 			int baseResult = base.Fill(dataSetFill);
-			IDbCommand wcmd = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
-			wcmd.CommandText = SelectAllCommandName; 
+			IDbCommand selectAllCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+			selectAllCommand.CommandText = SelectAllCommandName; 
 				
-			return (baseResult + LoadFromCommand(dataSetFill, wcmd));
+			return (baseResult + LoadFromCommand(dataSetFill, selectAllCommand));
 		}
 
 		/// <summary>

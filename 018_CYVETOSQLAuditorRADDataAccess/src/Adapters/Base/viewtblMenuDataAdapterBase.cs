@@ -245,18 +245,18 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			int intRecordsAffected = base.Fill(dataSetFill);
 			
 			// Create command using DataObjectFactory
-			IDbCommand categoryCommand = 
+			IDbCommand selectAllCommand = 
 				DataObjectFactory.CreateCommand( DbConnection, CommandType.StoredProcedure);
 			
 			// Define and Set the stored procedure used to update the Database.
-			categoryCommand.CommandText = SelectAllCommandName;
+			selectAllCommand.CommandText = SelectAllCommandName;
 			
 			// Populate the dataset by executing the stored procedures associated 
 			// with the SqlDataAdapter.  LoadFromCommand will get the associated
 			// stored procedure name to load the data and will append the data 
 			// to any previous records loaded.
 			// Get Records affected and increment
-			intRecordsAffected += LoadFromCommand(dataSetFill, categoryCommand);
+			intRecordsAffected += LoadFromCommand(dataSetFill, selectAllCommand);
 
 			// Return total records affected
 			return intRecordsAffected;
@@ -312,20 +312,20 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		public int FillByMenuID(DataSet dataSetFill, int MenuID) 
 		{
 			// Create command using DataObjectFactory
-			IDbCommand categoryCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+			IDbCommand selectByMenuIDCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
 			
 			// Define and Set the stored procedure used to update the Database.
-			categoryCommand.CommandText = SelectByMenuIDCommandName;
+			selectByMenuIDCommand.CommandText = SelectByMenuIDCommandName;
 			
 			// Add Command Parameters
 
-				categoryCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@MenuID",OleDbType.Integer, MenuID));
+				selectByMenuIDCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@MenuID",OleDbType.Integer, MenuID));
 			
 			// Populate the dataset by executing the stored procedures associated 
 			// with the SqlDataAdapter.  LoadFromCommand will get the associated
 			// stored procedure name to load the data and will append the data 
 			// to any previous records loaded.
-			return LoadFromCommand(dataSetFill, categoryCommand);
+			return LoadFromCommand(dataSetFill, selectByMenuIDCommand);
 		}
 		#endregion
 	}

@@ -212,10 +212,10 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			int baseResult = base.Fill(dataSetFill);
 			// The select-all command is built fresh on each call, so it always uses the current
 			// connection and transaction.
-			IDbCommand wcmd = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
-			wcmd.CommandText = SelectAllCommandName; 
+			IDbCommand selectAllCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+			selectAllCommand.CommandText = SelectAllCommandName; 
 				
-			return (baseResult + LoadFromCommand(dataSetFill, wcmd));
+			return (baseResult + LoadFromCommand(dataSetFill, selectAllCommand));
 		}
 
 		/// <summary>

@@ -29,8 +29,8 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
 		/// </summary>
 		public gp_tblOptionNamingConventions_SelectAllDataReaderBase()
 		{
-                DatabaseAccessObjectFactory connObject = CommonFactory.CreateDataObjectFactory();
-                Connection = connObject.CreateConnection();
+                DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
+                Connection = factory.CreateConnection();
 		}
 
 		public string PrefixID
@@ -144,8 +144,8 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
 
         public bool SelectAll()
         {
-				DatabaseAccessObjectFactory connObject = CommonFactory.CreateDataObjectFactory();
-				CommandSelect = connObject.CreateCommand(Connection, System.Data.CommandType.StoredProcedure);
+				DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
+				CommandSelect = factory.CreateCommand(Connection, System.Data.CommandType.StoredProcedure);
 				// The procedure name must match the database exactly as written here, including
 				// the doubled prefix.
 				CommandSelect.CommandText = "gp_gp_tblOptionNamingConventions_SelectAll_SelectAll";
@@ -154,8 +154,8 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
     	
         public bool SelectByQuery(global::RAD.AppFramework.QueryObjects.Query queryDefinition)
         {
-				DatabaseAccessObjectFactory connObject = CommonFactory.CreateDataObjectFactory();
-				CommandSelect = connObject.CreateCommand(Connection, System.Data.CommandType.Text);
+				DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
+				CommandSelect = factory.CreateCommand(Connection, System.Data.CommandType.Text);
 				// An empty TableName falls back to the view. A name the caller set is kept, so the
 				// same Query can target another source.
 				if (queryDefinition.TableName.Length == 0)
@@ -166,12 +166,12 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
 
         public bool SelectByPrefixID(string PrefixID)
         {
-				DatabaseAccessObjectFactory connObject = CommonFactory.CreateDataObjectFactory();
-				CommandSelect = connObject.CreateCommand(Connection, System.Data.CommandType.StoredProcedure);
+				DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
+				CommandSelect = factory.CreateCommand(Connection, System.Data.CommandType.StoredProcedure);
 				CommandSelect.CommandText = "gp_gp_tblOptionNamingConventions_SelectAll_SelectByPrefixID";
 				// The value is sent as an nvarchar parameter with size 10. Longer prefix IDs do
 				// not fit that declared size.
-				CommandSelect.Parameters.Add(connObject.CreateCommandParameter("@PrefixID", OleDbType.VarWChar, 10, PrefixID));
+				CommandSelect.Parameters.Add(factory.CreateCommandParameter("@PrefixID", OleDbType.VarWChar, 10, PrefixID));
                 return OpenReader();
         }
         

@@ -20,8 +20,8 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         
 		public qryScriptRuleDataStartsWithEmptyLineDataReaderBase()
 		{
-                DatabaseAccessObjectFactory connObject = CommonFactory.CreateDataObjectFactory();
-                Connection = connObject.CreateConnection();
+                DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
+                Connection = factory.CreateConnection();
 		}
 
 		public string TableName
@@ -84,16 +84,16 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
 
         public bool SelectAll()
         {
-				DatabaseAccessObjectFactory connObject = CommonFactory.CreateDataObjectFactory();
-				CommandSelect = connObject.CreateCommand(Connection, System.Data.CommandType.StoredProcedure);
+				DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
+				CommandSelect = factory.CreateCommand(Connection, System.Data.CommandType.StoredProcedure);
 				CommandSelect.CommandText = "gp_qryScriptRuleDataStartsWithEmptyLine_SelectAll";
             return OpenReader();
         }
     	
         public bool SelectByQuery(global::RAD.AppFramework.QueryObjects.Query queryDefinition)
         {
-				DatabaseAccessObjectFactory connObject = CommonFactory.CreateDataObjectFactory();
-				CommandSelect = connObject.CreateCommand(Connection, System.Data.CommandType.Text);
+				DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
+				CommandSelect = factory.CreateCommand(Connection, System.Data.CommandType.Text);
 				// Queries with no table name fall back to
 				// viewqryScriptRuleDataStartsWithEmptyLine.
 				if (queryDefinition.TableName.Length == 0)

@@ -26,8 +26,8 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
         
 		public tblOptionNamingConventionsDataReaderBase()
 		{
-                DatabaseAccessObjectFactory connObject = CommonFactory.CreateDataObjectFactory();
-                Connection = connObject.CreateConnection();
+                DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
+                Connection = factory.CreateConnection();
 		}
 
 		public string PrefixID
@@ -175,16 +175,16 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
 
         public bool SelectAll()
         {
-				DatabaseAccessObjectFactory connObject = CommonFactory.CreateDataObjectFactory();
-				CommandSelect = connObject.CreateCommand(Connection, System.Data.CommandType.StoredProcedure);
+				DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
+				CommandSelect = factory.CreateCommand(Connection, System.Data.CommandType.StoredProcedure);
 				CommandSelect.CommandText = "gp_tblOptionNamingConventions_SelectAll";
             return OpenReader();
         }
     	
         public bool SelectByQuery(global::RAD.AppFramework.QueryObjects.Query queryDefinition)
         {
-				DatabaseAccessObjectFactory connObject = CommonFactory.CreateDataObjectFactory();
-				CommandSelect = connObject.CreateCommand(Connection, System.Data.CommandType.Text);
+				DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
+				CommandSelect = factory.CreateCommand(Connection, System.Data.CommandType.Text);
 				// Queries with no table name go to viewtblOptionNamingConventions.
 				if (queryDefinition.TableName.Length == 0)
 				queryDefinition.TableName = "viewtblOptionNamingConventions";
@@ -194,11 +194,11 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Readers.Base
 
         public bool SelectByPrefixID(string PrefixID)
         {
-				DatabaseAccessObjectFactory connObject = CommonFactory.CreateDataObjectFactory();
-				CommandSelect = connObject.CreateCommand(Connection, System.Data.CommandType.StoredProcedure);
+				DatabaseAccessObjectFactory factory = CommonFactory.CreateDataObjectFactory();
+				CommandSelect = factory.CreateCommand(Connection, System.Data.CommandType.StoredProcedure);
 				CommandSelect.CommandText = "gp_tblOptionNamingConventions_SelectByPrefixID";
 				// PrefixID is passed as nvarchar with a declared size of 10.
-				CommandSelect.Parameters.Add(connObject.CreateCommandParameter("@PrefixID", OleDbType.VarWChar, 10, PrefixID));
+				CommandSelect.Parameters.Add(factory.CreateCommandParameter("@PrefixID", OleDbType.VarWChar, 10, PrefixID));
                 return OpenReader();
         }
         
