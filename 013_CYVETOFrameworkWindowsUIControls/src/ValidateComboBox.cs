@@ -13,11 +13,11 @@ namespace CYVETO.Framework.WindowsUI.Controls
 		private System.ComponentModel.Container components = null;
 
 		private bool m_mustEntry;
-		private const string m_defaultFailedMassage = "Please input a valid value.";
+		private const string m_defaultFailedMessage = "Please input a valid value.";
 		private System.Windows.Forms.ErrorProvider m_errorProvider;
 		private bool m_isPassValidating;
 		private bool m_trimWhiteSpace = true;
-        private string m_validateFailedMessage = m_defaultFailedMassage;
+        private string m_validateFailedMessage = m_defaultFailedMessage;
 		public ValidateComboBox()
 		{
 			// 该调用是 Windows.Forms 窗体设计器所必需的。
@@ -77,7 +77,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
 		}
 
 		[Browsable(true), Bindable(true), Category("Validating"), EditorBrowsable(EditorBrowsableState.Always),
-		DesignerSerializationVisibility(DesignerSerializationVisibility.Visible),DefaultValue(m_defaultFailedMassage)]
+		DesignerSerializationVisibility(DesignerSerializationVisibility.Visible),DefaultValue(m_defaultFailedMessage)]
 		public string ValidateFailedMessage
 		{
 			get
@@ -125,7 +125,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
 
 			// An empty message falls back to the default text; a null message is passed through
 			// unchanged.
-			m_errorProvider.SetError(this, ValidateFailedMessage==string.Empty? m_defaultFailedMassage:ValidateFailedMessage);
+			m_errorProvider.SetError(this, ValidateFailedMessage==string.Empty? m_defaultFailedMessage:ValidateFailedMessage);
 		}
 
 		public void ClearError()
@@ -136,7 +136,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
 
 		#endregion
 
-		private void ValidateTextBox_Validating(object sender, CancelEventArgs e)
+		private void ValidateComboBox_Validating(object sender, CancelEventArgs e)
 		{
 			ValidateMyself();
 		}

@@ -8,7 +8,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
 	public class ValidateTextBox : System.Windows.Forms.TextBox, IValidatable
 	{
 		#region Private fields
-		private const string m_defaultFailedMassage = "Please input a valid value.";
+		private const string m_defaultFailedMessage = "Please input a valid value.";
 		/// <summary>
 		/// Required designer variable.
 		/// </summary>
@@ -139,7 +139,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
 			}		
 			// An empty message falls back to the default text; a null message passes through as
 			// null.
-			m_errorProvider.SetError(this, ValidateFailedMessage == string.Empty ? m_defaultFailedMassage : ValidateFailedMessage);
+			m_errorProvider.SetError(this, ValidateFailedMessage == string.Empty ? m_defaultFailedMessage : ValidateFailedMessage);
 
 		}
 
