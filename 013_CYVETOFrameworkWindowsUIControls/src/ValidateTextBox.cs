@@ -17,7 +17,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
 		private ErrorProvider m_errorProvider;
 		private bool m_isPassValidating = false;
 		private bool m_trimWhiteSpace = true;
-		private string m_validateFailedMessage = "Please input a valid value.";
+		private string m_validateFailedMessage = m_defaultFailedMessage;
 		#endregion
 
 		public ValidateTextBox()
@@ -82,7 +82,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
 		}
 
 		[Browsable(true)]
-		[DefaultValue("Please input a valid value.")]
+		[DefaultValue(m_defaultFailedMessage)]
 		[Category("Validating")]
 		[EditorBrowsable(EditorBrowsableState.Always)]
 		[Bindable(true)]
