@@ -391,14 +391,14 @@ namespace CYVETO.Framework.WindowsUI.Controls
             structure.cbSize = Marshal.SizeOf(structure);
             structure.hWnd = this.window.Handle;
             structure.uID = this.id;
-            // Flag 0x10 marks only the balloon fields as valid, so this modify call (1) leaves the
+            // NIF_INFO marks only the balloon fields as valid, so this NIM_MODIFY call leaves the
             // icon and tooltip unchanged; it expects the icon to have already been added with the
             // same window handle and id.
-            structure.uFlags = 0x10;
+            structure.uFlags = NativeMethods.NIF_INFO;
             structure.szInfoTitle = title;
             structure.szInfo = text;
             structure.dwInfoFlags = icon;
-            NativeMethods.Shell_NotifyIcon(1, ref structure);
+            NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_MODIFY, ref structure);
         }
 
         private void UpdateIcon(bool showIconInTray)
@@ -410,9 +410,9 @@ namespace CYVETO.Framework.WindowsUI.Controls
                     NOTIFYICONDATA structure = new NOTIFYICONDATA();
                     structure.cbSize = Marshal.SizeOf(structure);
                     structure.uCallbackMessage = 0x800;
-                    // Flags 1 and 4 make the callback message and tooltip valid; flag 2 is added
+                    // NIF_MESSAGE and NIF_TIP make the callback message and tooltip valid; NIF_ICON is added
                     // below only when there is an icon handle to send.
-                    structure.uFlags = 5;
+                    structure.uFlags = NativeMethods.NIF_MESSAGE | NativeMethods.NIF_TIP;
                     // The hidden window is created lazily, only when the icon has to be shown,
                     // because the shell needs a valid hWnd to send callbacks to.
                     if (showIconInTray && (this.window.Handle == IntPtr.Zero))
@@ -424,28 +424,28 @@ namespace CYVETO.Framework.WindowsUI.Controls
                     structure.hIcon = IntPtr.Zero;
                     if (this.icon != null)
                     {
-                        structure.uFlags |= 2;
+                        structure.uFlags |= NativeMethods.NIF_ICON;
                         structure.hIcon = this.icon.Handle;
                     }
                     structure.szTip = this.text;
-                    // Add (0) runs on first show and modify (1) after that; hiding or a null icon
-                    // sends delete (2), but only if the icon was added, which keeps 'added' in
+                    // NIM_ADD runs on first show and NIM_MODIFY after that; hiding or a null icon
+                    // sends NIM_DELETE, but only if the icon was added, which keeps 'added' in
                     // step with the shell.
                     if (showIconInTray && (this.icon != null))
                     {
                         if (this.added)
                         {
-                            NativeMethods.Shell_NotifyIcon(1, ref structure);
+                            NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_MODIFY, ref structure);
                         }
                         else
                         {
-                            NativeMethods.Shell_NotifyIcon(0, ref structure);
+                            NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_ADD, ref structure);
                             this.added = true;
                         }
                     }
                     else if (this.added)
                     {
-                        NativeMethods.Shell_NotifyIcon(2, ref structure);
+                        NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_DELETE, ref structure);
                         this.added = false;
                     }
                 }
