@@ -19,11 +19,11 @@ namespace CYVETO.Framework.WindowsUI.Controls
         /// </summary>
         private class NotifyIconNativeWindow : NativeWindow
         {
-            private BalloonNotifyIcon reference;
+            private BalloonNotifyIcon owner;
 
-            internal NotifyIconNativeWindow(BalloonNotifyIcon control)
+            internal NotifyIconNativeWindow(BalloonNotifyIcon owner)
             {
-                this.reference = control;
+                this.owner = owner;
             }
 
             /// <summary>
@@ -44,7 +44,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
             {
                 // The component sees every message first; base processing still runs afterwards,
                 // so unhandled messages keep their default behaviour.
-                this.reference.WndProc(ref msg);
+                this.owner.WndProc(ref msg);
                 base.WndProc(ref msg);
             }
 
@@ -387,18 +387,18 @@ namespace CYVETO.Framework.WindowsUI.Controls
 
         public void ShowBalloon(string title, string text, BalloonIcon icon)
         {
-            NOTIFYICONDATA structure = new NOTIFYICONDATA();
-            structure.cbSize = Marshal.SizeOf(structure);
-            structure.hWnd = this.window.Handle;
-            structure.uID = this.id;
+            NOTIFYICONDATA iconData = new NOTIFYICONDATA();
+            iconData.cbSize = Marshal.SizeOf(iconData);
+            iconData.hWnd = this.window.Handle;
+            iconData.uID = this.id;
             // NIF_INFO marks only the balloon fields as valid, so this NIM_MODIFY call leaves the
             // icon and tooltip unchanged; it expects the icon to have already been added with the
             // same window handle and id.
-            structure.uFlags = NativeMethods.NIF_INFO;
-            structure.szInfoTitle = title;
-            structure.szInfo = text;
-            structure.dwInfoFlags = icon;
-            NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_MODIFY, ref structure);
+            iconData.uFlags = NativeMethods.NIF_INFO;
+            iconData.szInfoTitle = title;
+            iconData.szInfo = text;
+            iconData.dwInfoFlags = icon;
+            NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_MODIFY, ref iconData);
         }
 
         private void UpdateIcon(bool showIconInTray)
@@ -407,27 +407,27 @@ namespace CYVETO.Framework.WindowsUI.Controls
             {
                 if (!this.DesignMode)
                 {
-                    NOTIFYICONDATA structure = new NOTIFYICONDATA();
-                    structure.cbSize = Marshal.SizeOf(structure);
-                    structure.uCallbackMessage = 0x800;
+                    NOTIFYICONDATA iconData = new NOTIFYICONDATA();
+                    iconData.cbSize = Marshal.SizeOf(iconData);
+                    iconData.uCallbackMessage = 0x800;
                     // NIF_MESSAGE and NIF_TIP make the callback message and tooltip valid; NIF_ICON is added
                     // below only when there is an icon handle to send.
-                    structure.uFlags = NativeMethods.NIF_MESSAGE | NativeMethods.NIF_TIP;
+                    iconData.uFlags = NativeMethods.NIF_MESSAGE | NativeMethods.NIF_TIP;
                     // The hidden window is created lazily, only when the icon has to be shown,
                     // because the shell needs a valid hWnd to send callbacks to.
                     if (showIconInTray && (this.window.Handle == IntPtr.Zero))
                     {
                         this.window.CreateHandle(new CreateParams());
                     }
-                    structure.hWnd = this.window.Handle;
-                    structure.uID = this.id;
-                    structure.hIcon = IntPtr.Zero;
+                    iconData.hWnd = this.window.Handle;
+                    iconData.uID = this.id;
+                    iconData.hIcon = IntPtr.Zero;
                     if (this.icon != null)
                     {
-                        structure.uFlags |= NativeMethods.NIF_ICON;
-                        structure.hIcon = this.icon.Handle;
+                        iconData.uFlags |= NativeMethods.NIF_ICON;
+                        iconData.hIcon = this.icon.Handle;
                     }
-                    structure.szTip = this.text;
+                    iconData.szTip = this.text;
                     // NIM_ADD runs on first show and NIM_MODIFY after that; hiding or a null icon
                     // sends NIM_DELETE, but only if the icon was added, which keeps 'added' in
                     // step with the shell.
@@ -435,17 +435,17 @@ namespace CYVETO.Framework.WindowsUI.Controls
                     {
                         if (this.added)
                         {
-                            NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_MODIFY, ref structure);
+                            NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_MODIFY, ref iconData);
                         }
                         else
                         {
-                            NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_ADD, ref structure);
+                            NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_ADD, ref iconData);
                             this.added = true;
                         }
                     }
                     else if (this.added)
                     {
-                        NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_DELETE, ref structure);
+                        NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_DELETE, ref iconData);
                         this.added = false;
                     }
                 }

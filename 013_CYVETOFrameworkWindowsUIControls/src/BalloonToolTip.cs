@@ -25,17 +25,17 @@ namespace CYVETO.Framework.WindowsUI.Controls
 			/// <summary>
 			/// The associated parent Tooltip which background is drawn for.
 			/// </summary>
-			private BalloonToolTip control;
+			private BalloonToolTip owner;
 
 			/// <summary>
 			/// Creates for class for the specified Tooltip.
 			/// </summary>
-			/// <param name="control">The tool tip associated to this new instance.</param>
-			public ToolTipNativeWindow(BalloonToolTip control)
+			/// <param name="owner">The tool tip associated to this new instance.</param>
+			public ToolTipNativeWindow(BalloonToolTip owner)
 			{
 				// The parent tooltip is kept but never read here; all state stays on the
 				// BalloonToolTip.
-				this.control = control;
+				this.owner = owner;
 			}
 			/// <summary>
 			/// Gets a value indicating whether a handle has been created for this window.
