@@ -144,7 +144,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
             }
         }
 
-        [Description("The popup menu to show when the user right-clicks the icon."), Category("Behavior"), DefaultValue((string) null)]
+        [Description("The popup menu to show when the user right-clicks the icon."), Category("Behavior"), DefaultValue(null)]
         public ContextMenu ContextMenu
         {
             get
@@ -166,7 +166,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
             }
         }
 
-        [Description("The icon to display in the notification area."), Category("Appearance"), DefaultValue((string) null)]
+        [Description("The icon to display in the notification area."), Category("Appearance"), DefaultValue(null)]
         public Icon Icon
         {
             get
@@ -192,7 +192,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
             }
         }
 
-        [DefaultValue((string) null), Category("Appearance"), Description("The text that will be displayed when the mouse hovers over the icon.")]
+        [DefaultValue(null), Category("Appearance"), Description("The text that will be displayed when the mouse hovers over the icon.")]
         public string Text
         {
             get
