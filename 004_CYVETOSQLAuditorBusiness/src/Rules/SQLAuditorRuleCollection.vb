@@ -210,7 +210,7 @@ Namespace Rules
 					Try
 						rule.RuleAgreementState = CType(drRule.RuleUnselectedReasonID, ERuleAgreement)
 					Catch
-						rule.RuleAgreementState = CType(-1, ERuleAgreement)
+						rule.RuleAgreementState = ERuleAgreement.Unknown
 					End Try
 					If drRule.IsRecordAffectedNull Then
 						rule.RuleReportGeneratedResult.RecordsAffected = 0
