@@ -555,7 +555,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 
 		protected void PlaySound(string wav)
 		{
-			string app = Assembly.GetExecutingAssembly().GetName().Name.ToString();
+			string app = Assembly.GetExecutingAssembly().GetName().Name;
 			// The resource name is the assembly name plus ".Sounds." plus the file, e.g.
 			// "MyApp.Sounds.Applause_Short.WAV". A missing resource gives null and no sound is
 			// played.
