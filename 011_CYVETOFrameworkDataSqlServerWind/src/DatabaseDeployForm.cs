@@ -697,9 +697,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 		{
 			try
 			{
-				string currentCodeString = txtConnectionString.Text;
-
-				ConnectionStringBuilder connectionBuilder = new ConnectionStringBuilder(currentCodeString);
+				ConnectionStringBuilder connectionBuilder = new ConnectionStringBuilder(txtConnectionString.Text);
 				connectionBuilder.Provider = "SQLOLEDB";
 				string udlConnectionString = connectionBuilder.ToUDLString();
 				Enabled = false;
@@ -837,7 +835,6 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
         /// </summary>
         private string BuildConnectionString(bool IsMasterConnectionString)
         {
-		    string connectionString;
 		    ConnectionStringBuilder connectionBuilder = new ConnectionStringBuilder();
             if (IsMasterConnectionString)
             {
@@ -859,8 +856,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
                 connectionBuilder.Password = txtPassword.Text;
             }
 		    connectionBuilder.Pooling = false;
-		    connectionString = connectionBuilder.ToString();
-		    return connectionString;
+		    return connectionBuilder.ToString();
         }
 
 		/// <summary>

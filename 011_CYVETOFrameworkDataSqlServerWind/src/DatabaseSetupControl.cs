@@ -553,7 +553,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 
 		private void btnSelectDatabase_Click(object sender, System.EventArgs e)
 		{
-			bool result = SelectDatabaseDialog();
+			SelectDatabaseDialog();
 		}
 
 		private void btnRefreshStatus_Click(object sender, System.EventArgs e)

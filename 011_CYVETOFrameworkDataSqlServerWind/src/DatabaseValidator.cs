@@ -123,15 +123,12 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
         /// </returns>
         public bool ValidateDatabaseStateAndVersion(string sqlConnectionString, string upgradeScriptPath, string createScriptPath)
         {
-            bool ret;
             if (!ValidateSQL(sqlConnectionString))
                 return false;
 
             // This runs only when the connection string passes validation. A false result can
             // therefore mean the database is up to date or the connection check failed.
-            ret = IsDatabaseNeedUpgrade(sqlConnectionString, upgradeScriptPath, createScriptPath);
-
-            return ret;
+            return IsDatabaseNeedUpgrade(sqlConnectionString, upgradeScriptPath, createScriptPath);
         }
 
         /// <summary>

@@ -108,9 +108,8 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
                 // Scales the current file's percentage into its slice of the bar; with
                 // stepProgress 20, progress 40 and a file at 50 percent, the bar shows 40 + 10 =
                 // 50.
-                double temp = (e.PercentComplete / 100d) * stepProgress;
                 OnProgressChanged(new CYVETO.Framework.WindowsUI.Threading.ProgressChangedEventArgs(string.Format("{0} ... {1}{2}{3}",
-                    e.File.SQLFileInfo.Name, e.Message, Environment.NewLine, e.SQLText), progress + (int)temp));
+                    e.File.SQLFileInfo.Name, e.Message, Environment.NewLine, e.SQLText), progress + (int)((e.PercentComplete / 100d) * stepProgress)));
             }
         }
 
