@@ -734,9 +734,9 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 			try
 			{
 				Cursor = Cursors.AppStarting;
-                string ConnectionString = BuildConnectionString(true);
-                string ConnectionString2 = BuildConnectionString(false);
-				if (!SqlHelper.ValidateConnectionString (SqlHelper.DatabaseProvider.SqlClient, ConnectionString))
+                string masterConnectionString = BuildConnectionString(true);
+                string connectionString = BuildConnectionString(false);
+				if (!SqlHelper.ValidateConnectionString (SqlHelper.DatabaseProvider.SqlClient, masterConnectionString))
 				{
                     if (!isValidateFinished)
                     {
@@ -950,10 +950,10 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 			{
 				Cursor = Cursors.AppStarting;
 
-				string connectionStringSimplified = BuildConnectionString(true);
+				string masterConnectionString = BuildConnectionString(true);
                 string connectionString = BuildConnectionString(false);
 
-                if (!SqlHelper.ValidateConnectionString(SqlHelper.DatabaseProvider.SqlClient, connectionStringSimplified))
+                if (!SqlHelper.ValidateConnectionString(SqlHelper.DatabaseProvider.SqlClient, masterConnectionString))
                 {
                     if (isValidateFinished) return;
                     MessageBoxHelper.ShowError(this,
@@ -962,7 +962,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
                 else
                 {
                     //find the any connections to the specific database		
-                    using (SqlConnection con = new SqlConnection(connectionStringSimplified))
+                    using (SqlConnection con = new SqlConnection(masterConnectionString))
                     {
                         int cntConnections = 0;
                         try
