@@ -337,7 +337,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 					dgTableStatus.Items.Add(li);	
 				}
 			}
-			ResizeDatagrid();
+			ResizeListViewColumns();
 		}
 
 
@@ -450,7 +450,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 			dgTableStatus.Refresh();
 		}
 
-		private void ResizeDatagrid()
+		private void ResizeListViewColumns()
 		{
 			// The columns exist only after SetupListViewColumns runs in Load. Resize events that
 			// come earlier are ignored.
@@ -506,7 +506,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 
 		private void DatabaseSetupControl_Resize(object sender, System.EventArgs e)
 		{
-			ResizeDatagrid();
+			ResizeListViewColumns();
 		}
 
 		private void lblScriptVersion_LinkClicked(object sender, System.Windows.Forms.LinkLabelLinkClickedEventArgs e)

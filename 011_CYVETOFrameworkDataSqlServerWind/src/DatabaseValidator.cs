@@ -233,17 +233,17 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
         private void ValidateSQLAndCheckVersion()
         {
             bool dbAccessible = ValidateSQL(m_sqlConnectionStr);
-            bool dbNeedUpdateds = false;
+            bool dbNeedsUpgrade = false;
 
             if (dbAccessible)
             {
                 // This validates the connection string a second time, inside
                 // ValidateDatabaseStateAndVersion, before it compares the versions.
-                dbNeedUpdateds = ValidateDatabaseStateAndVersion(m_sqlConnectionStr, _upgradeScriptPath, _createScriptPath);
+                dbNeedsUpgrade = ValidateDatabaseStateAndVersion(m_sqlConnectionStr, _upgradeScriptPath, _createScriptPath);
             }
                 
             //Compare versions' string if database is accessible and does not need upgrade
-            if (dbAccessible == true && dbNeedUpdateds == false)
+            if (dbAccessible == true && dbNeedsUpgrade == false)
             {  //IF C is less than 0, x is less than y. If C is 0, x equals y. If C is greater than 0, x is greater than y.
                 // The comparison ignores case and is done as text, not by number. For example, "9"
                 // sorts after "10", so database version 9 against script version 10 counts as
@@ -255,11 +255,11 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
                     // reported as (not accessible, needs upgrade). Handlers have to treat this
                     // pair as a version mismatch and not as a connection failure.
                     dbAccessible = false;
-                    dbNeedUpdateds = true;
+                    dbNeedsUpgrade = true;
                 }
             }
                          
-            OnValidationFinished(dbAccessible,dbNeedUpdateds);
+            OnValidationFinished(dbAccessible,dbNeedsUpgrade);
         }
         #endregion
     }
