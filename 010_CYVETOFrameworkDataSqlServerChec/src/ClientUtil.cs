@@ -107,7 +107,7 @@ namespace CYVETO.Framework.Data.SqlServer.Check
 
 				string lstrSQL = "select count(*) from INFORMATION_SCHEMA.TABLES where TABLE_NAME='_zsDataVersion'";
 
-				SqlCommand lCom = new SqlCommand(lstrSQL.ToString(), lConn);
+				SqlCommand lCom = new SqlCommand(lstrSQL, lConn);
 				if (int.Parse(lCom.ExecuteScalar().ToString()) != 0)
 				{
 					lbResult = true;
