@@ -49,8 +49,8 @@ namespace CYVETO.Framework.UnitTests
 
         private void GetDataSourceFromDBDeployForm(DBConfig dbConfig, RSConfig rsConfig)
         {
-            DatabaseDeployForm tempForm = new DatabaseDeployForm(dbConfig);
-            tempForm.ShowDialog();
+            DatabaseDeployForm deployForm = new DatabaseDeployForm(dbConfig);
+            deployForm.ShowDialog();
 
             // The values are read after the dialog closes, whatever result it returned, so a
             // cancelled deploy still copies the current builder values.
@@ -60,10 +60,10 @@ namespace CYVETO.Framework.UnitTests
 
         private void ConfigAndDropAReport(RSConfig rsConfig)
         {
-            PublishReportsForm tempForm = new PublishReportsForm(new ReportSetupControl(), rsConfig);
-            tempForm.IsAUnitTest = true;
+            PublishReportsForm publishForm = new PublishReportsForm(new ReportSetupControl(), rsConfig);
+            publishForm.IsAUnitTest = true;
             // IsAUnitTest is set before ShowDialog so the form sees it for the whole dialog.
-            DialogResult result = tempForm.ShowDialog();
+            DialogResult result = publishForm.ShowDialog();
             // Removal below runs only when this assert passes; a failed publish leaves nothing to
             // remove through this path.
             Assert.AreEqual(result, DialogResult.OK, "Failed to create new publication");
@@ -80,13 +80,13 @@ namespace CYVETO.Framework.UnitTests
 
             // Exceptions are shown and paused on rather than thrown, so a failed removal does not
             // fail the test.
-            ProgressForm remover = new ProgressForm( "Report Publication" );
-            remover.CancelEnabled = true;
-            remover.ShowExceptionsAndPause = true;
-            remover.ThrowExceptions = false;
-            remover.AutoClose = true;
-            remover.TopLevel = true;
-            remover.ShowDialog( worker, Configuration.ReportPublication, "" );
+            ProgressForm progressForm = new ProgressForm( "Report Publication" );
+            progressForm.CancelEnabled = true;
+            progressForm.ShowExceptionsAndPause = true;
+            progressForm.ThrowExceptions = false;
+            progressForm.AutoClose = true;
+            progressForm.TopLevel = true;
+            progressForm.ShowDialog( worker, Configuration.ReportPublication, "" );
         }
 		#endregion
 
