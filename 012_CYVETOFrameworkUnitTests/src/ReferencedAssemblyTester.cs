@@ -129,7 +129,7 @@ namespace CYVETO.Framework.UnitTests
 						}
 						catch (System.IO.FileNotFoundException )
 						{
-							// asmName does not exists
+							// refAsmName does not exists
 							AddMissingAssembly(refAsmName.FullName,asm.FullName);
 						}
 						catch (FileLoadException )
