@@ -227,8 +227,7 @@ namespace CYVETO.Framework.UsageLogging
         /// </summary>
         public bool IsConnectedToInternet()
         {
-            int Desc = 0;
-            return InternetGetConnectedState(Desc, 0);
+            return InternetGetConnectedState(0, 0);
         }
 
     }
