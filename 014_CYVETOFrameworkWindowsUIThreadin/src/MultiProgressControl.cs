@@ -82,9 +82,9 @@ namespace CYVETO.Framework.WindowsUI.Threading
 		/// </summary>
 		protected TaskDetail[] TaskDetails = new TaskDetail[0];
 
-		private TasksCompletedEventHandler c;
-		private TaskCompletedEventHandler d;
-		private ProgressChangedEventHandler f;
+		private TasksCompletedEventHandler tasksCompletedHandler;
+		private TaskCompletedEventHandler taskCompletedHandler;
+		private ProgressChangedEventHandler progressChangedHandler;
 
 		/// <summary>
 		/// Constructor for the MultiProgressControl.
@@ -473,12 +473,12 @@ namespace CYVETO.Framework.WindowsUI.Threading
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			add
 			{
-				c += value;
+				tasksCompletedHandler += value;
 			}
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			remove
 			{
-				c -= value;
+				tasksCompletedHandler -= value;
 			}
 		}
 
@@ -493,12 +493,12 @@ namespace CYVETO.Framework.WindowsUI.Threading
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			add
 			{
-				d += value;
+				taskCompletedHandler += value;
 			}
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			remove
 			{
-				d -= value;
+				taskCompletedHandler -= value;
 			}
 		}
 
@@ -510,12 +510,12 @@ namespace CYVETO.Framework.WindowsUI.Threading
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			add
 			{
-				f += value;
+				progressChangedHandler += value;
 			}
 			[MethodImpl(MethodImplOptions.Synchronized)]
 			remove
 			{
-				f -= value;
+				progressChangedHandler -= value;
 			}
 		}
 
@@ -529,26 +529,26 @@ namespace CYVETO.Framework.WindowsUI.Threading
 			mainProgressBar.Visible = false;
 
 			// Launch all subscribed event handlers
-			if (c != null)
+			if (tasksCompletedHandler != null)
 			{
-				c(this, System.EventArgs.Empty);
+				tasksCompletedHandler(this, System.EventArgs.Empty);
 			}
 		}
 
 		protected void OnTaskCompleted(IProgressWorker task, TaskState state)
 		{
 			// Launch all subscribed event handlers
-			if (d != null)
+			if (taskCompletedHandler != null)
 			{
-				d(this, new TaskCompletedEventArgs(task, state));
+				taskCompletedHandler(this, new TaskCompletedEventArgs(task, state));
 			}
 		}
 
 		protected void OnProgressChanged(ProgressChangedEventArgs e)
 		{
-			if (f != null)
+			if (progressChangedHandler != null)
 			{
-				f(this, e);
+				progressChangedHandler(this, e);
 			}
 		}
 
@@ -610,13 +610,13 @@ namespace CYVETO.Framework.WindowsUI.Threading
 		/// </summary>
 		private void KickOffTask(int taskIndex)
 		{
-			IProgressWorker currUrlAcq = Tasks[taskIndex];
+			IProgressWorker worker = Tasks[taskIndex];
 			// A handler is added on every kick-off, including a retry, so a retried worker gets
 			// one more subscription each time and reports each progress change that many times.
-			currUrlAcq.ProgressChanged += new ProgressChangedEventHandler(task_ProgressChanged);
+			worker.ProgressChanged += new ProgressChangedEventHandler(task_ProgressChanged);
 			// Reset runs before Run so a retried worker starts from a clean state.
-			currUrlAcq.Reset();
-			ProgressWorkerRunDelegate runMethod = new ProgressWorkerRunDelegate(currUrlAcq.Run);
+			worker.Reset();
+			ProgressWorkerRunDelegate runMethod = new ProgressWorkerRunDelegate(worker.Run);
 			AsyncCallback cb = new AsyncCallback(task_CompleteCallback);
 			// The delegate itself is passed as the async state so the callback can recover both
 			// the worker (its Target) and the delegate needed for EndInvoke.
@@ -642,13 +642,13 @@ namespace CYVETO.Framework.WindowsUI.Threading
 			else
 			{
 				ProgressWorkerRunDelegate runMethod = (ProgressWorkerRunDelegate) iar.AsyncState;
-				IProgressWorker cpw = (IProgressWorker) runMethod.Target;
+				IProgressWorker worker = (IProgressWorker) runMethod.Target;
 				// The index is found by reference, so adding the same worker instance twice would
 				// always resolve to the first position.
-				int currUrlAcqIndex = Tasks.IndexOf(cpw);
+				int workerIndex = Tasks.IndexOf(worker);
 
 
-				CompleteTask(runMethod, iar, currUrlAcqIndex);
+				CompleteTask(runMethod, iar, workerIndex);
 			}
 		}
 
@@ -947,9 +947,9 @@ namespace CYVETO.Framework.WindowsUI.Threading
 		private void PublishWarning(int index, string message)
 		{
 			//format message
-			string errorMessage = String.Format("{0} - {1}", Tasks[index].Description, CleanMessage(message));
+			string warningMessage = String.Format("{0} - {1}", Tasks[index].Description, CleanMessage(message));
 
-			errorsListView.Items.Add(errorMessage, 1);
+			errorsListView.Items.Add(warningMessage, 1);
 			ShowErrorsTab();
 		}
 
@@ -971,7 +971,7 @@ namespace CYVETO.Framework.WindowsUI.Threading
 		/// </summary>
 		private void CancelTask(int index, bool byUser)
 		{
-			IProgressWorker urlAcquisition = Tasks[index];
+			IProgressWorker worker = Tasks[index];
 
 			// Only tasks that have not finished can be cancelled; calling this on a completed,
 			// failed or cancelled task does nothing.
@@ -981,7 +981,7 @@ namespace CYVETO.Framework.WindowsUI.Threading
 				// sees Cancelled and keeps it.
 				TaskDetails[index].State = TaskState.Cancelled;
 
-				urlAcquisition.Cancel();
+				worker.Cancel();
 				EndTaskUI(index);
 
 				if (byUser)
