@@ -841,7 +841,7 @@ namespace CYVETO.Framework.WindowsUI.Threading
 			}
 
 			//update progress bars
-			percentTotal = percentProgressTotal/Convert.ToDouble(TaskDetails.Length);
+			percentTotal = percentProgressTotal/TaskDetails.Length;
 
 			if (Double.IsNaN(percentTotal))
 				percentTotal = 0d;

@@ -519,9 +519,8 @@ namespace CYVETO.Framework.WindowsUI.Threading {
 				return InnerList[index] as IProgressWorker;
 			}
 			set {
-				// The parameter is already typed, so this cast cannot fail. A null value is stored
-				// as is.
-				InnerList[index] = (IProgressWorker)value;
+				// A null value is stored as is.
+				InnerList[index] = value;
 			}
 		}
 		/// <summary>
