@@ -298,10 +298,10 @@ namespace CYVETO.Framework.WindowsUI.Threading
 
 				// Fire off a thread to keep the UI active
 				ProgressWorkerRunDelegate dlgt = new ProgressWorkerRunDelegate(Task.Run);
-				AsyncCallback iar = new AsyncCallback(task_CompleteCallback);
+				AsyncCallback callback = new AsyncCallback(task_CompleteCallback);
 				// The delegate is passed as the async state so CompleteTask can call EndInvoke on
 				// it and get back any exception from Run.
-				dlgt.BeginInvoke(iar, dlgt);					
+				dlgt.BeginInvoke(callback, dlgt);					
 
 			}
 		}
@@ -336,8 +336,8 @@ namespace CYVETO.Framework.WindowsUI.Threading
 			// we have to doctor the call back to make sure its on the right thread!
 			if (this.InvokeRequired) 
 			{
-				AsyncCallback dat = new AsyncCallback(task_CompleteCallback);
-				this.BeginInvoke(dat, new object[] {iar});
+				AsyncCallback callback = new AsyncCallback(task_CompleteCallback);
+				this.BeginInvoke(callback, new object[] {iar});
 				return;
 			}
 			CompleteTask(iar);

@@ -432,19 +432,19 @@ namespace CYVETO.Framework.WindowsUI.Threading
 		/// <summary>
 		/// Finishes the task.
 		/// </summary>
-		private void FinishTask(TaskState e)
+		private void FinishTask(TaskState state)
 		{
 			// Set the dialog result
-			if (e == TaskState.Completed)
+			if (state == TaskState.Completed)
 			{
 				// Any state other than these three leaves DialogResult unchanged before Close.
 				DialogResult = DialogResult.OK;
 			}
-			else if (e == TaskState.Cancelled)
+			else if (state == TaskState.Cancelled)
 			{
 				DialogResult = DialogResult.Cancel;
 			}
-			else if (e == TaskState.Failed)
+			else if (state == TaskState.Failed)
 			{
 				DialogResult = DialogResult.Abort;
 			}
