@@ -58,12 +58,12 @@ namespace CYVETO.Framework.WindowsUI.Threading
             using (Graphics g = Graphics.FromImage(bitmap))
             {
                 // get g's hdc (non-managed resource)
-                IntPtr ptrToGraphics = g.GetHdc();
+                IntPtr hdcPointer = g.GetHdc();
 
                 try
                 {
                     // get handles for windows
-                    HandleRef hdc = new HandleRef(g, ptrToGraphics);
+                    HandleRef hdc = new HandleRef(g, hdcPointer);
 
                     // ToHfont creates a GDI font handle, which is deleted once the text is measured.
                     HandleRef hFont = new HandleRef(font, font.ToHfont());
@@ -71,11 +71,8 @@ namespace CYVETO.Framework.WindowsUI.Threading
                     // select object into device (g)
                     IntPtr oldFont = SelectObject(hdc, hFont);
 
-                    //  get length
-                    int length = text.Length;
-
                     // call extern function
-                    valid = GetTextExtentPoint32(hdc, text, length, ref size);
+                    valid = GetTextExtentPoint32(hdc, text, text.Length, ref size);
 
                     // restore the previous font and delete the one created above
                     SelectObject(hdc, new HandleRef(null, oldFont));
@@ -84,7 +81,7 @@ namespace CYVETO.Framework.WindowsUI.Threading
                 finally
                 {
                     // release g's hdc (non-managed resource)
-                    g.ReleaseHdc(ptrToGraphics);
+                    g.ReleaseHdc(hdcPointer);
                 }
             }
             // A failed measurement is reported by throwing rather than returning an empty size.
