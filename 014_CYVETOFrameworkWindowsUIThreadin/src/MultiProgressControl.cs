@@ -580,7 +580,7 @@ namespace CYVETO.Framework.WindowsUI.Threading
 				IProgressWorker progressWorker = Tasks[i];
 
 				ListViewItem item = new ListViewItem(new string[] {progressWorker.Description, "", ""});
-				item.StateImageIndex = 0;
+				item.StateImageIndex = (int) TaskState.NotStarted;
 				taskDetailsListView.Items.Add(item);
 			}
 
