@@ -565,7 +565,7 @@ Partial Public Class Page05a1DatabaseOptimization
                 ' page. No falls through to the results page.
                 If msgResult = Windows.Forms.DialogResult.Yes Then
                     'Return to the data source page to set the timeout value
-                    e.TargetPage = CType(Startup.Page02DataSource, WizardPage)
+                    e.TargetPage = Startup.Page02DataSource
                     Exit Sub
                 ElseIf msgResult = Windows.Forms.DialogResult.Cancel Then
                     Exit Sub
@@ -574,7 +574,7 @@ Partial Public Class Page05a1DatabaseOptimization
 
             ' AddTimeTaken and ResetTimeTaken run only when the results page accepts the move.
             If Startup.Page05a2RulesResult.SetNextPage(e) Then
-                e.TargetPage = CType(Startup.Page05a2RulesResult, WizardPage)
+                e.TargetPage = Startup.Page05a2RulesResult
 
                 Startup.Page05a2RulesResult.AddTimeTaken(DateTime.Now.Subtract(startProcessingTime))
                 Startup.Page05a2RulesResult.SetTimeTakenCaption()
@@ -588,7 +588,7 @@ Partial Public Class Page05a1DatabaseOptimization
     Protected Overrides Sub OnBackClicked(ByVal e As FuelAdvance.Components.Windows.Wizards.WizardButtonClickedEventArgs)
         MyBase.OnBackClicked(e)
         ' Back always goes to Page03ProcessSchema.
-        e.TargetPage = CType(Startup.Page03ProcessSchema, WizardPage)
+        e.TargetPage = Startup.Page03ProcessSchema
     End Sub
 
 

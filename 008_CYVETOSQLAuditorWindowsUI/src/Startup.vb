@@ -205,7 +205,7 @@ Module Startup
         For index = 0 To Configuration.ApplicationAccessFileNames.Length - 1
             'Check Access DB file
 
-            Dim dataFilePath As String = applicationDirectory.TrimEnd(CType("\", Char)) & "\" & Configuration.ApplicationAccessFileNames(index)
+            Dim dataFilePath As String = applicationDirectory.TrimEnd("\"c) & "\" & Configuration.ApplicationAccessFileNames(index)
 
             ' Stops at the first missing file. Files checked before it have already been made
             ' writable.
