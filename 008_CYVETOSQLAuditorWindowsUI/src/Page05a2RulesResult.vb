@@ -94,7 +94,7 @@ Public Class Page05a2RulesResult
             ' Writes the status shown in the grid back onto the shared rule object, so later
             ' GetRuleByName lookups see it.
             currentRule.Status = CType(dgvResult.Rows(indexOfDGV).Cells(Me.colStatus.DisplayIndex).Value, ERuleStatus)
-            If currentRule.IsRunScript AndAlso currentRule.NeedToRefreshSchemaBeforeGenerateScript = False AndAlso currentRule.Status = 0 Then
+            If currentRule.IsRunScript AndAlso currentRule.NeedToRefreshSchemaBeforeGenerateScript = False AndAlso currentRule.Status = ERuleStatus.RedCross Then
                 scriptsCount += 1
             End If
         Next
@@ -239,7 +239,7 @@ Public Class Page05a2RulesResult
 
         ' Only rules in problem state (0) lead anywhere; for other statuses the action does
         ' nothing.
-        If rule.Status = 0 Then
+        If rule.Status = ERuleStatus.RedCross Then
             'Resolved: 694. When user clicks on 'Script' button after he has clicked 'Next' button some where else in the program, it gives following error - 'Securable class 'LOGIN' not supported in this version of the SQL Server.'
             Business.CYVETOGeneral.SQLServerCurr.Databases.Current.ResetObjectNameCollection()
 
@@ -301,14 +301,14 @@ Public Class Page05a2RulesResult
             Dim strRuleID As String = dgvResult.Rows(indexOfDGV).Cells(Me.colRuleID.DisplayIndex).Value.ToString
             Dim currentRule As SQLAuditorRuleBase = Business.clsLocalDataHandling.GetRuleByName(strRuleID)
             currentRule.Status = CType(dgvResult.Rows(indexOfDGV).Cells(Me.colStatus.DisplayIndex).Value, ERuleStatus)
-            If currentRule.GeneratedResultType = EGeneratedRuleResult.Script AndAlso currentRule.Status = 0 Then
+            If currentRule.GeneratedResultType = EGeneratedRuleResult.Script AndAlso currentRule.Status = ERuleStatus.RedCross Then
                 ' The condition parses as (message.Trim = String.Empty) = False, so a rule goes to
                 ' the cannot-run list when it needs a schema refresh or its limitation message has
                 ' non-blank text; a message of only spaces counts as blank and the rule stays
                 ' runnable.
                 If currentRule.NeedToRefreshSchemaBeforeGenerateScript OrElse currentRule.HTMLMessageWhyScriptCantAlwaysRun.Trim = String.Empty = False Then
                     rulesCantRunScript.Add(currentRule)
-                ElseIf currentRule.Status = 0 Then
+                ElseIf currentRule.Status = ERuleStatus.RedCross Then
                     rulesForProcess.Add(currentRule)
                 End If
             End If
