@@ -512,12 +512,12 @@ Public Class Page05a2RulesResult
         If e.ColumnIndex = Me.colDescription.DisplayIndex Then
             e.ToolTipText = CYVETO.SQLAuditor.Common.StringHelper.FormattingStringForToolTipText(Me.dgvResult.Rows(e.RowIndex).Cells(DataGridViewColumnNameForDescription).Value.ToString, 60, False, True)
         ElseIf e.ColumnIndex = Me.colScriptLimitation.Index Then
-            Dim he As CYVETO.SQLAuditor.Business.Rules.SQLAuditorRuleBase
-            he = Business.clsLocalDataHandling.GetRuleByName(Me.dgvResult.Rows(e.RowIndex).Cells(Me.colRuleID.DisplayIndex).Value.ToString)
+            Dim rule As CYVETO.SQLAuditor.Business.Rules.SQLAuditorRuleBase
+            rule = Business.clsLocalDataHandling.GetRuleByName(Me.dgvResult.Rows(e.RowIndex).Cells(Me.colRuleID.DisplayIndex).Value.ToString)
             ' The schema refresh reason takes priority over the limitation message.
-            If he.NeedToRefreshSchemaBeforeGenerateScript Then
-                e.ToolTipText = CYVETO.SQLAuditor.Common.StringHelper.FormattingStringForToolTipText(he.NeedToRefreshSchemaString, 60, False, True)
-            ElseIf he.HTMLMessageWhyScriptCantAlwaysRun <> String.Empty Then
+            If rule.NeedToRefreshSchemaBeforeGenerateScript Then
+                e.ToolTipText = CYVETO.SQLAuditor.Common.StringHelper.FormattingStringForToolTipText(rule.NeedToRefreshSchemaString, 60, False, True)
+            ElseIf rule.HTMLMessageWhyScriptCantAlwaysRun <> String.Empty Then
                 e.ToolTipText = CYVETO.SQLAuditor.Common.StringHelper.FormattingStringForToolTipText("This script can't always run. Click 'Script' button for more information.", 60, False, True)
             Else
                 e.ToolTipText = String.Empty

@@ -29,11 +29,11 @@ Public Class PageQueryLimitation
         End Set
     End Property
 
-    Public Shared Sub CreateSingleTon(ByVal m_rule As SQLAuditorRuleBase)
+    Public Shared Sub CreateSingleTon(ByVal rule As SQLAuditorRuleBase)
         If m_singleTonPage Is Nothing Then
             m_singleTonPage = New PageQueryLimitation()
         End If
-        m_singleTonPage.Rule = m_rule
+        m_singleTonPage.Rule = rule
     End Sub
 
     Public Shared ReadOnly Property SingleTonPage() As PageQueryLimitation

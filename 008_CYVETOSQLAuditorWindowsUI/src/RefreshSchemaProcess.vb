@@ -510,9 +510,9 @@ Public Class RefreshSchemaProcess
     ''' Returns Abort when the connection test fails or Run raised a SQL error, Cancel when
     ''' cancelled, and Yes otherwise.
     ''' </summary>
-    Public Shared Function ShowProgressForm(ByVal onwer As Form, ByVal loadSchema As Boolean, ByVal processRule As Boolean, Optional ByVal isUnitTest As Boolean = False) As DialogResult
+    Public Shared Function ShowProgressForm(ByVal owner As Form, ByVal loadSchema As Boolean, ByVal processRule As Boolean, Optional ByVal isUnitTest As Boolean = False) As DialogResult
         Dim progForm As ProgressForm
-        Dim impGroup As RefreshSchemaProcess
+        Dim refreshProcess As RefreshSchemaProcess
         Dim connString As ConnectionStringBuilder
         Dim SQLDMOTestResult As ESQLDMOTester
         Dim strServer As String
@@ -537,36 +537,36 @@ Public Class RefreshSchemaProcess
         End If
 
 
-        impGroup = New RefreshSchemaProcess
+        refreshProcess = New RefreshSchemaProcess
         If loadSchema Then
-            impGroup.HasToLoadSchema = True
+            refreshProcess.HasToLoadSchema = True
         End If
 
         If processRule Then
-            impGroup.HasToProcessRules = True
+            refreshProcess.HasToProcessRules = True
         End If
-        impGroup.IsUnitTest = isUnitTest
-        progForm = New ProgressForm(impGroup, True, True)
+        refreshProcess.IsUnitTest = isUnitTest
+        progForm = New ProgressForm(refreshProcess, True, True)
 
         progForm.ShowTimeTaken = True
         progForm.CancelEnabled = True
         progForm.ShowInTaskbar = False
         progForm.ConfirmOnCancel = True
 
-        impGroup.ProgressForm = progForm
-        If Not (onwer Is Nothing) Then
+        refreshProcess.ProgressForm = progForm
+        If Not (owner Is Nothing) Then
             ' Centres the dialog over the owner. With no owner the form keeps its own position.
-            progForm.Top = onwer.Top + CInt((onwer.Height - progForm.Height) / 2 - 1)
-            progForm.Left = onwer.Left + CInt((onwer.Width - progForm.Width) / 2 - 1)
+            progForm.Top = owner.Top + CInt((owner.Height - progForm.Height) / 2 - 1)
+            progForm.Left = owner.Left + CInt((owner.Width - progForm.Width) / 2 - 1)
 
         End If
         progForm.ShowDialog()
         ' Cancel is checked before HasException, so a cancelled run returns Cancel even if an
         ' error was also flagged.
-        If impGroup.ForceCancel() Then
+        If refreshProcess.ForceCancel() Then
             Return DialogResult.Cancel
         End If
-        If impGroup.HasException Then
+        If refreshProcess.HasException Then
             Return DialogResult.Abort
         End If
 
