@@ -116,7 +116,7 @@ Partial Public Class Page02DataSource
         ' Timeout value has changed
         builder.ConnectTimeout = IntegerHelper.Parse(txtTimeOut.Text, 5)
 
-        'To fix bug 2101, this should use txtCnnString.Text or the builder's connection 
+        'This should use txtCnnString.Text or the builder's connection 
         'string to check the connection, otherwise, if the connection string has the construct 
         'Database=, then builder.DatabaseName would be null and the test would fail.
         If Not VerifyConnectionProcess.VerifyConnection(builder.ConnectionString, False, False) = String.Empty Then

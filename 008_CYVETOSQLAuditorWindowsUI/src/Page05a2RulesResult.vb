@@ -240,7 +240,7 @@ Public Class Page05a2RulesResult
         ' Only rules in problem state (0) lead anywhere; for other statuses the action does
         ' nothing.
         If rule.Status = ERuleStatus.RedCross Then
-            'Resolved: 694. When user clicks on 'Script' button after he has clicked 'Next' button some where else in the program, it gives following error - 'Securable class 'LOGIN' not supported in this version of the SQL Server.'
+            'Resolved: when user clicks on 'Script' button after he has clicked 'Next' button some where else in the program, it gives following error - 'Securable class 'LOGIN' not supported in this version of the SQL Server.'
             Business.CYVETOGeneral.SQLServerCurr.Databases.Current.ResetObjectNameCollection()
 
             If rule.GeneratedResultType = EGeneratedRuleResult.Information OrElse rule.GeneratedResultType = EGeneratedRuleResult.Script Then
