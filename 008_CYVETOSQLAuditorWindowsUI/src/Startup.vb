@@ -48,7 +48,7 @@ Module Startup
         Application.SetCompatibleTextRenderingDefault(False)
 
         Dim blnNew As Boolean
-        Dim m As New System.Threading.Mutex(True, "SQLAuditor", blnNew)
+        Dim instanceMutex As New System.Threading.Mutex(True, "SQLAuditor", blnNew)
 
         ' Set the exception managmenet block
         Microsoft.ApplicationBlocks.ExceptionManagement.ExceptionManager.ApplicationName = Application.ProductName
@@ -93,7 +93,7 @@ Module Startup
 
                 ' Keeps the named mutex reachable until Application.Run returns, so it is not
                 ' collected while the app runs.
-                GC.KeepAlive(m)
+                GC.KeepAlive(instanceMutex)
 
             End If
 
