@@ -30,7 +30,7 @@ namespace CYVETO.Framework.WindowsUI.WizardForms
 		/// </summary>
 		private int m_descriptionTextWidth = 324;
 		bool hasLoaded = false;
-		TimeSpan timeTaken = new TimeSpan(0);
+		TimeSpan timeTaken = TimeSpan.Zero;
 		#endregion
 		public ContentWizardPage()
 		{
@@ -453,7 +453,7 @@ namespace CYVETO.Framework.WindowsUI.WizardForms
 
 		public void ResetTimeTaken()
 		{
-			timeTaken = new TimeSpan(0);
+			timeTaken = TimeSpan.Zero;
 		}
 
 		protected virtual void Page_Load()
