@@ -111,7 +111,7 @@ Partial Friend Class ctl08Payment
         txtAusdirectDetails.Visible = False
         pnlCreditCard.Visible = False
 
-        'bug 2190 - We clear the combobox when user input invalid entry in any other 
+        'We clear the combobox when user input invalid entry in any other 
         'controls,we set the default index to 0
         If cboPaymentType.SelectedItem Is Nothing Then
             Try
