@@ -85,7 +85,7 @@ Public Class DataAnalysisManager
                             ' null column on the typed row.
                             rule.RuleAgreementState = CType(analysisRow.RuleOpinionID, Common.ERuleAgreement)
                         Catch
-                            rule.RuleAgreementState = CType(-1, Common.ERuleAgreement)
+                            rule.RuleAgreementState = Common.ERuleAgreement.Unknown
                         End Try
                     End If
                 Next
@@ -167,7 +167,7 @@ Public Class DataAnalysisManager
 #Region " Public Methods "
 
 
-    Public Sub LogDatabaseAndStatsAsync(ByVal shcemaDataSet As DataSet)
+    Public Sub LogDatabaseAndStatsAsync(ByVal schemaDataSet As DataSet)
 
         ' Stats have no offline queue; when offline they are simply not sent.
         If Not Me.IsConnectedToInternet Then Exit Sub
@@ -182,7 +182,7 @@ Public Class DataAnalysisManager
         End If
 
         '1. Add schema
-        logDataSet.Tables.Add(CType(MyBase.GenerateDatabaseSchemaTable(shcemaDataSet), DataTable))
+        logDataSet.Tables.Add(MyBase.GenerateDatabaseSchemaTable(schemaDataSet))
 
         Try
             Dim webservice As RuleUsageLoggingService = Me.CreateWebService()
@@ -344,8 +344,7 @@ Public Class DataAnalysisManager
     Public Function Clone() As DataAnalysisManager
         ' Only the two names are copied; the downloaded analysis table and any event handlers
         ' are not.
-        Dim returnDataAnalysisManager As New DataAnalysisManager(Me.m_sqlServerName, Me.m_databaseName)
-        Return returnDataAnalysisManager
+        Return New DataAnalysisManager(Me.m_sqlServerName, Me.m_databaseName)
     End Function
 
 #End Region

@@ -71,7 +71,7 @@ Partial Friend Class ctl08Payment
         ParentWizardForm.PushPage(New ctl09Working)
     End Sub
 
-    Private Sub ctl07Payment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ctl08Payment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         txtAusChequeDetails.Visible = False
         txtAusdirectDetails.Visible = False
@@ -111,7 +111,7 @@ Partial Friend Class ctl08Payment
         txtAusdirectDetails.Visible = False
         pnlCreditCard.Visible = False
 
-        'bug 2190 - We clear the combobox when user input invalid entry in any other 
+        'We clear the combobox when user input invalid entry in any other 
         'controls,we set the default index to 0
         If cboPaymentType.SelectedItem Is Nothing Then
             Try

@@ -132,10 +132,7 @@ Friend Class WizardForm
         ' LoadData runs each time a page is shown, including on return through PopPage.
         newPage.LoadData()
 
-        Dim t As New System.TimeSpan
-        t = DateTime.Now.Subtract(start)
-
-        Me.TimeTakenStatusBar.Text = String.Format("Load Time: {0}", FormatLoadTimeValue(t))
+        Me.TimeTakenStatusBar.Text = String.Format("Load Time: {0}", FormatLoadTimeValue(DateTime.Now.Subtract(start)))
     End Sub
 
     Private Function FormatLoadTimeValue(ByVal timeTaken As TimeSpan) As String
@@ -239,7 +236,7 @@ Friend Class WizardForm
         End Try
     End Sub
 
-    Private Sub frmWizard_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub WizardForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Accept sets this flag before Close, so leaving through Accept never asks for
         ' confirmation.
         If RegistrationInfo.HasAcceptedUserAgreement Then Return

@@ -101,8 +101,8 @@ namespace CYVETO.Framework.Data.SqlServer
 		}
 		protected virtual void OnSQLFileProcessFinished(SQLFileFinishedEventArgs e)
 		{
-			// bolSuccess follows the last finished event, so the value UpgradeDatabase returns
-			// after a SqlException depends on earlier runs of this instance.
+			// bolSuccess follows the last finished event. UpgradeDatabase sets it to false
+			// after a SqlException.
 			bolSuccess = e.IsSuccess;
 			if (this.sqlFileProcessFinishedHandler != null)
 			{
@@ -209,7 +209,7 @@ namespace CYVETO.Framework.Data.SqlServer
 				string sqlCmd =
 					"select count(*) from INFORMATION_SCHEMA.TABLES where TABLE_NAME='_zsDataVersion' and DB_NAME() != 'master' ";
 			   
-				SqlCommand cmd = new SqlCommand(sqlCmd.ToString(), conn);
+				SqlCommand cmd = new SqlCommand(sqlCmd, conn);
 				
 				// A SqlException, for example from a failed login or a missing database, is
 				// reported as "no table" rather than raised to the caller.
@@ -361,8 +361,8 @@ namespace CYVETO.Framework.Data.SqlServer
 			// differs. The live database is scripted first, then the temporary copy.
 			ConnectionStringBuilder connectionBuilder = new ConnectionStringBuilder(settings.Connection);
 			connectionBuilder.InitialCatalog = databaseName;
-			string ConnectionNewDB = connectionBuilder.ToString();
-			string ExistingDBScript = Microsoft.ApplicationBlocks.Data.SqlScripter.ScriptDatabase(ConnectionNewDB);
+			string ConnectionExistingDB = connectionBuilder.ToString();
+			string ExistingDBScript = Microsoft.ApplicationBlocks.Data.SqlScripter.ScriptDatabase(ConnectionExistingDB);
 
 			OnSQLFileProcessStatus(new SQLFileStatusEventArgs("Scripting out the Temp Database." + Environment.NewLine + "Please wait...","",null,90));
 			connectionBuilder.InitialCatalog = settings.NewDatabaseName;
@@ -597,6 +597,7 @@ namespace CYVETO.Framework.Data.SqlServer
 			}
 			catch (SqlException exp)
 			{
+				bolSuccess = false;
 				mLastError = new UpgradeDatabaseErrorArgs(exp);
 				OnUpgradeDatabaseError(mLastError);
 			}
@@ -792,7 +793,7 @@ namespace CYVETO.Framework.Data.SqlServer
 							trans.Rollback();
 						}
 						// The SqlException is rethrown after rollback. UpgradeDatabase catches it,
-						// raises UpgradeDatabaseError and returns the last value of bolSuccess.
+						// raises UpgradeDatabaseError and returns false.
 						throw;
 					}
 				}

@@ -697,9 +697,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 		{
 			try
 			{
-				string currentCodeString = txtConnectionString.Text;
-
-				ConnectionStringBuilder connectionBuilder = new ConnectionStringBuilder(currentCodeString);
+				ConnectionStringBuilder connectionBuilder = new ConnectionStringBuilder(txtConnectionString.Text);
 				connectionBuilder.Provider = "SQLOLEDB";
 				string udlConnectionString = connectionBuilder.ToUDLString();
 				Enabled = false;
@@ -736,9 +734,9 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 			try
 			{
 				Cursor = Cursors.AppStarting;
-                string ConnectionString = BuildConnectionString(true);
-                string ConnectionString2 = BuildConnectionString(false);
-				if (!SqlHelper.ValidateConnectionString (SqlHelper.DatabaseProvider.SqlClient, ConnectionString))
+                string masterConnectionString = BuildConnectionString(true);
+                string connectionString = BuildConnectionString(false);
+				if (!SqlHelper.ValidateConnectionString (SqlHelper.DatabaseProvider.SqlClient, masterConnectionString))
 				{
                     if (!isValidateFinished)
                     {
@@ -837,7 +835,6 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
         /// </summary>
         private string BuildConnectionString(bool IsMasterConnectionString)
         {
-		    string connectionString;
 		    ConnectionStringBuilder connectionBuilder = new ConnectionStringBuilder();
             if (IsMasterConnectionString)
             {
@@ -859,8 +856,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
                 connectionBuilder.Password = txtPassword.Text;
             }
 		    connectionBuilder.Pooling = false;
-		    connectionString = connectionBuilder.ToString();
-		    return connectionString;
+		    return connectionBuilder.ToString();
         }
 
 		/// <summary>
@@ -954,10 +950,10 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 			{
 				Cursor = Cursors.AppStarting;
 
-				string connectionStringSimplified = BuildConnectionString(true);
+				string masterConnectionString = BuildConnectionString(true);
                 string connectionString = BuildConnectionString(false);
 
-                if (!SqlHelper.ValidateConnectionString(SqlHelper.DatabaseProvider.SqlClient, connectionStringSimplified))
+                if (!SqlHelper.ValidateConnectionString(SqlHelper.DatabaseProvider.SqlClient, masterConnectionString))
                 {
                     if (isValidateFinished) return;
                     MessageBoxHelper.ShowError(this,
@@ -966,7 +962,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
                 else
                 {
                     //find the any connections to the specific database		
-                    using (SqlConnection con = new SqlConnection(connectionStringSimplified))
+                    using (SqlConnection con = new SqlConnection(masterConnectionString))
                     {
                         int cntConnections = 0;
                         try

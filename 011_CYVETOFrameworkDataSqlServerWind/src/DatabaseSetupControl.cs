@@ -268,7 +268,8 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 			
 			try
 			{
-				SqlConnection conn = new SqlConnection(Configuration.ConnectionBuilder.ConnectionString);
+				string queriedConnectionString = Configuration.ConnectionBuilder.ConnectionString;
+				SqlConnection conn = new SqlConnection(queriedConnectionString);
 				// sp_msForEachTable runs the quoted query once per table, with ? replaced by the
 				// table name. PARSENAME(..., 1) keeps only the bare table name. The temp table is
 				// created and dropped in this same batch, so each run starts empty.
@@ -295,7 +296,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 				// The background fill can finish after the user has picked another database. Rows
 				// are shown only if the connection string used for the query still matches the
 				// current configuration, so stale counts are dropped.
-				if (conn.ConnectionString.Equals(Configuration.ConnectionBuilder.ConnectionString))
+				if (queriedConnectionString.Equals(Configuration.ConnectionBuilder.ConnectionString))
 				{
 					PopulateRowCounts(ds);
 				}
@@ -336,7 +337,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 					dgTableStatus.Items.Add(li);	
 				}
 			}
-			ResizeDatagrid();
+			ResizeListViewColumns();
 		}
 
 
@@ -449,7 +450,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 			dgTableStatus.Refresh();
 		}
 
-		private void ResizeDatagrid()
+		private void ResizeListViewColumns()
 		{
 			// The columns exist only after SetupListViewColumns runs in Load. Resize events that
 			// come earlier are ignored.
@@ -505,7 +506,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 
 		private void DatabaseSetupControl_Resize(object sender, System.EventArgs e)
 		{
-			ResizeDatagrid();
+			ResizeListViewColumns();
 		}
 
 		private void lblScriptVersion_LinkClicked(object sender, System.Windows.Forms.LinkLabelLinkClickedEventArgs e)
@@ -552,7 +553,7 @@ namespace CYVETO.Framework.Data.SqlServer.WindowsUI
 
 		private void btnSelectDatabase_Click(object sender, System.EventArgs e)
 		{
-			bool result = SelectDatabaseDialog();
+			SelectDatabaseDialog();
 		}
 
 		private void btnRefreshStatus_Click(object sender, System.EventArgs e)

@@ -19,11 +19,11 @@ namespace CYVETO.Framework.WindowsUI.Controls
         /// </summary>
         private class NotifyIconNativeWindow : NativeWindow
         {
-            private BalloonNotifyIcon reference;
+            private BalloonNotifyIcon owner;
 
-            internal NotifyIconNativeWindow(BalloonNotifyIcon control)
+            internal NotifyIconNativeWindow(BalloonNotifyIcon owner)
             {
-                this.reference = control;
+                this.owner = owner;
             }
 
             /// <summary>
@@ -44,7 +44,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
             {
                 // The component sees every message first; base processing still runs afterwards,
                 // so unhandled messages keep their default behaviour.
-                this.reference.WndProc(ref msg);
+                this.owner.WndProc(ref msg);
                 base.WndProc(ref msg);
             }
 
@@ -144,7 +144,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
             }
         }
 
-        [Description("The popup menu to show when the user right-clicks the icon."), Category("Behavior"), DefaultValue((string) null)]
+        [Description("The popup menu to show when the user right-clicks the icon."), Category("Behavior"), DefaultValue(null)]
         public ContextMenu ContextMenu
         {
             get
@@ -166,7 +166,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
             }
         }
 
-        [Description("The icon to display in the notification area."), Category("Appearance"), DefaultValue((string) null)]
+        [Description("The icon to display in the notification area."), Category("Appearance"), DefaultValue(null)]
         public Icon Icon
         {
             get
@@ -192,7 +192,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
             }
         }
 
-        [DefaultValue((string) null), Category("Appearance"), Description("The text that will be displayed when the mouse hovers over the icon.")]
+        [DefaultValue(null), Category("Appearance"), Description("The text that will be displayed when the mouse hovers over the icon.")]
         public string Text
         {
             get
@@ -345,6 +345,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
 
                     case 3:
                         this.WmMouseDown(ref msg, MouseButtons.Left, 2);
+                        this.OnDoubleClick(EventArgs.Empty);
                         return;
 
                     case 4:
@@ -370,22 +371,34 @@ namespace CYVETO.Framework.WindowsUI.Controls
                         return;
                 }
             }
+            else if (msg.Msg == 0x111)
+            {
+                // A menu command carries the item id in the low word of WParam and a zero LParam.
+                if (msg.LParam == IntPtr.Zero)
+                {
+                    typeof(Control).Assembly.GetType("System.Windows.Forms.Command").InvokeMember("DispatchID", BindingFlags.Public | BindingFlags.NonPublic | BindingFlags.Static | BindingFlags.InvokeMethod, null, null, new object[] { msg.WParam.ToInt32() & 0xffff });
+                }
+            }
+            else if ((msg.Msg == 0x117) && (this.contextMenu != null))
+            {
+                this.contextMenu.GetType().InvokeMember("ProcessInitMenuPopup", BindingFlags.NonPublic | BindingFlags.Instance | BindingFlags.InvokeMethod, null, this.contextMenu, new object[] { msg.WParam });
+            }
         }
 
         public void ShowBalloon(string title, string text, BalloonIcon icon)
         {
-            NOTIFYICONDATA structure = new NOTIFYICONDATA();
-            structure.cbSize = Marshal.SizeOf(structure);
-            structure.hWnd = this.window.Handle;
-            structure.uID = this.id;
-            // Flag 0x10 marks only the balloon fields as valid, so this modify call (1) leaves the
+            NOTIFYICONDATA iconData = new NOTIFYICONDATA();
+            iconData.cbSize = Marshal.SizeOf(iconData);
+            iconData.hWnd = this.window.Handle;
+            iconData.uID = this.id;
+            // NIF_INFO marks only the balloon fields as valid, so this NIM_MODIFY call leaves the
             // icon and tooltip unchanged; it expects the icon to have already been added with the
             // same window handle and id.
-            structure.uFlags = 0x10;
-            structure.szInfoTitle = title;
-            structure.szInfo = text;
-            structure.dwInfoFlags = icon;
-            NativeMethods.Shell_NotifyIcon(1, ref structure);
+            iconData.uFlags = NativeMethods.NIF_INFO;
+            iconData.szInfoTitle = title;
+            iconData.szInfo = text;
+            iconData.dwInfoFlags = icon;
+            NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_MODIFY, ref iconData);
         }
 
         private void UpdateIcon(bool showIconInTray)
@@ -394,45 +407,45 @@ namespace CYVETO.Framework.WindowsUI.Controls
             {
                 if (!this.DesignMode)
                 {
-                    NOTIFYICONDATA structure = new NOTIFYICONDATA();
-                    structure.cbSize = Marshal.SizeOf(structure);
-                    structure.uCallbackMessage = 0x800;
-                    // Flags 1 and 4 make the callback message and tooltip valid; flag 2 is added
+                    NOTIFYICONDATA iconData = new NOTIFYICONDATA();
+                    iconData.cbSize = Marshal.SizeOf(iconData);
+                    iconData.uCallbackMessage = 0x800;
+                    // NIF_MESSAGE and NIF_TIP make the callback message and tooltip valid; NIF_ICON is added
                     // below only when there is an icon handle to send.
-                    structure.uFlags = 5;
+                    iconData.uFlags = NativeMethods.NIF_MESSAGE | NativeMethods.NIF_TIP;
                     // The hidden window is created lazily, only when the icon has to be shown,
                     // because the shell needs a valid hWnd to send callbacks to.
                     if (showIconInTray && (this.window.Handle == IntPtr.Zero))
                     {
                         this.window.CreateHandle(new CreateParams());
                     }
-                    structure.hWnd = this.window.Handle;
-                    structure.uID = this.id;
-                    structure.hIcon = IntPtr.Zero;
+                    iconData.hWnd = this.window.Handle;
+                    iconData.uID = this.id;
+                    iconData.hIcon = IntPtr.Zero;
                     if (this.icon != null)
                     {
-                        structure.uFlags |= 2;
-                        structure.hIcon = this.icon.Handle;
+                        iconData.uFlags |= NativeMethods.NIF_ICON;
+                        iconData.hIcon = this.icon.Handle;
                     }
-                    structure.szTip = this.text;
-                    // Add (0) runs on first show and modify (1) after that; hiding or a null icon
-                    // sends delete (2), but only if the icon was added, which keeps 'added' in
+                    iconData.szTip = this.text;
+                    // NIM_ADD runs on first show and NIM_MODIFY after that; hiding or a null icon
+                    // sends NIM_DELETE, but only if the icon was added, which keeps 'added' in
                     // step with the shell.
                     if (showIconInTray && (this.icon != null))
                     {
                         if (this.added)
                         {
-                            NativeMethods.Shell_NotifyIcon(1, ref structure);
+                            NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_MODIFY, ref iconData);
                         }
                         else
                         {
-                            NativeMethods.Shell_NotifyIcon(0, ref structure);
+                            NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_ADD, ref iconData);
                             this.added = true;
                         }
                     }
                     else if (this.added)
                     {
-                        NativeMethods.Shell_NotifyIcon(2, ref structure);
+                        NativeMethods.Shell_NotifyIcon(NativeMethods.NIM_DELETE, ref iconData);
                         this.added = false;
                     }
                 }
@@ -462,8 +475,8 @@ namespace CYVETO.Framework.WindowsUI.Controls
 
         private void WmMouseDown(ref Message m, MouseButtons button, int clicks)
         {
-            // The coordinates are read from the low and high words of LParam.
-            this.OnMouseDown(new MouseEventArgs(button, clicks, (short) m.LParam, m.LParam.ToInt32() >> 16, 0)); 
+            // The coordinates are taken from the current cursor position.
+            this.OnMouseDown(new MouseEventArgs(button, clicks, Control.MousePosition.X, Control.MousePosition.Y, 0)); 
         }
 
         private void WmMouseUp(ref Message m, MouseButtons button, int clicks)
@@ -481,14 +494,14 @@ namespace CYVETO.Framework.WindowsUI.Controls
                     this.OnDoubleClick(EventArgs.Empty);
                 }
             }
-            this.OnMouseUp(new MouseEventArgs(button, clicks, (short) m.LParam, m.LParam.ToInt32() >> 16, 0));
+            this.OnMouseUp(new MouseEventArgs(button, clicks, Control.MousePosition.X, Control.MousePosition.Y, 0));
         }
 
         private void WmMouseMove(ref Message m)
         {
             // The button state comes from Control.MouseButtons, because the callback itself
             // carries no button information.
-            this.OnMouseMove(new MouseEventArgs(Control.MouseButtons, 0, (short) m.LParam, m.LParam.ToInt32() >> 16, 0));
+            this.OnMouseMove(new MouseEventArgs(Control.MouseButtons, 0, Control.MousePosition.X, Control.MousePosition.Y, 0));
         }
 
         private void WmBalloonClick()

@@ -8,7 +8,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
 	public class ValidateTextBox : System.Windows.Forms.TextBox, IValidatable
 	{
 		#region Private fields
-		private const string m_defaultFailedMassage = "Please input a valid value.";
+		private const string m_defaultFailedMessage = "Please input a valid value.";
 		/// <summary>
 		/// Required designer variable.
 		/// </summary>
@@ -17,7 +17,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
 		private ErrorProvider m_errorProvider;
 		private bool m_isPassValidating = false;
 		private bool m_trimWhiteSpace = true;
-		private string m_validateFailedMessage = "Please input a valid value.";
+		private string m_validateFailedMessage = m_defaultFailedMessage;
 		#endregion
 
 		public ValidateTextBox()
@@ -82,7 +82,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
 		}
 
 		[Browsable(true)]
-		[DefaultValue("Please input a valid value.")]
+		[DefaultValue(m_defaultFailedMessage)]
 		[Category("Validating")]
 		[EditorBrowsable(EditorBrowsableState.Always)]
 		[Bindable(true)]
@@ -139,7 +139,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
 			}		
 			// An empty message falls back to the default text; a null message passes through as
 			// null.
-			m_errorProvider.SetError(this, ValidateFailedMessage == string.Empty ? m_defaultFailedMassage : ValidateFailedMessage);
+			m_errorProvider.SetError(this, ValidateFailedMessage == string.Empty ? m_defaultFailedMessage : ValidateFailedMessage);
 
 		}
 

@@ -283,6 +283,8 @@ namespace CYVETO.Framework.WindowsUI.Threading
 			// Reset the clock and the display before the worker starts, so the first tick and the
 			// first report don't mix with old values.
 			timeStarted = DateTime.Now;
+			taskState = TaskState.InProgress;
+			cancelButton.Text = "Cancel";
 			timeTakenTimer.Start();
 			detailsLabel.Text = String.Empty;
 			mainProgressBar.Value = mainProgressBar.Minimum;
@@ -296,10 +298,10 @@ namespace CYVETO.Framework.WindowsUI.Threading
 
 				// Fire off a thread to keep the UI active
 				ProgressWorkerRunDelegate dlgt = new ProgressWorkerRunDelegate(Task.Run);
-				AsyncCallback iar = new AsyncCallback(task_CompleteCallback);
+				AsyncCallback callback = new AsyncCallback(task_CompleteCallback);
 				// The delegate is passed as the async state so CompleteTask can call EndInvoke on
 				// it and get back any exception from Run.
-				dlgt.BeginInvoke(iar, dlgt);					
+				dlgt.BeginInvoke(callback, dlgt);					
 
 			}
 		}
@@ -334,8 +336,8 @@ namespace CYVETO.Framework.WindowsUI.Threading
 			// we have to doctor the call back to make sure its on the right thread!
 			if (this.InvokeRequired) 
 			{
-				AsyncCallback dat = new AsyncCallback(task_CompleteCallback);
-				this.BeginInvoke(dat, new object[] {iar});
+				AsyncCallback callback = new AsyncCallback(task_CompleteCallback);
+				this.BeginInvoke(callback, new object[] {iar});
 				return;
 			}
 			CompleteTask(iar);
@@ -351,8 +353,8 @@ namespace CYVETO.Framework.WindowsUI.Threading
 			TaskState state = TaskState.Completed;
 			try
 			{				
-				dlgt.EndInvoke(iar);
-				state = iar.IsCompleted ? TaskState.Completed : TaskState.Failed;
+				bool succeeded = dlgt.EndInvoke(iar);
+				state = succeeded ? TaskState.Completed : TaskState.Failed;
 				if(taskState != TaskState.InProgress)
 					state = taskState;  //Error from cancel or failure
 			}

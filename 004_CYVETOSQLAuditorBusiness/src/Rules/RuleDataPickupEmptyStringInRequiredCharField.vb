@@ -62,7 +62,7 @@ Namespace Rules
 
         Public Overrides Function ScriptGenerate() As String
             'Create and Script the Header for this Scipt
-            Dim objScript As SQLScript = GetSQLScirptBuilder()
+            Dim objScript As SQLScript = GetSQLScriptBuilder()
             ' Names Management Studio only when the detected server version is SQL2005, and
             ' Enterprise Manager otherwise.
             Dim strNote As String = String.Format("Note: SQL Auditor only generate SELECT script for you, please use SQL Server {0} to update data.", _
@@ -76,12 +76,12 @@ Namespace Rules
             Dim strMgs As String = String.Empty
 
             ' Take the oppotunity to give the user detailed message
-            Dim srtTotalRecords As Object = objResultTable.Compute(String.Format("sum({0})", viewschemaColumnsTable.EmptyNotNullStringCount.ToString), String.Empty)
+            Dim objTotalRecords As Object = objResultTable.Compute(String.Format("sum({0})", viewschemaColumnsTable.EmptyNotNullStringCount.ToString), String.Empty)
             Dim intTotalRecords As Integer = 0
-            If srtTotalRecords Is Nothing OrElse srtTotalRecords Is DBNull.Value Then
+            If objTotalRecords Is Nothing OrElse objTotalRecords Is DBNull.Value Then
                 intTotalRecords = 0
             Else
-                intTotalRecords = Integer.Parse(srtTotalRecords.ToString)
+                intTotalRecords = Integer.Parse(objTotalRecords.ToString)
             End If
 
             ' Rows.Count counts columns, so a table with two matching columns is counted twice

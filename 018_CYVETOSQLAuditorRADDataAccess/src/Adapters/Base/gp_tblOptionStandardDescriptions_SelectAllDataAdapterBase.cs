@@ -18,10 +18,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		}
 
 		/// <summary>
-		/// This field is static but reassigned by every constructor, so all instances share the
-		/// command created most recently.
+		/// Each instance has its own command, created by its constructor.
 		/// </summary>
-		private		static	IDbCommand m_GetIdentityCommand;
+		private		IDbCommand m_GetIdentityCommand;
 		
 		protected	string			SelectByIDCommandName	=	"gp_gp_tblOptionStandardDescriptions_SelectAll_SelectByID";
 
@@ -57,6 +56,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				// The identity query must run on the same connection as the insert, because
 				// @@IDENTITY is tracked per connection.
 				m_GetIdentityCommand.Connection = e.Command.Connection;
+				m_GetIdentityCommand.Transaction = e.Command.Transaction;
 				e.Row["ID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());
 				// Accepting changes marks the row unchanged, so setting the new ID does not queue
 				// it for another save.

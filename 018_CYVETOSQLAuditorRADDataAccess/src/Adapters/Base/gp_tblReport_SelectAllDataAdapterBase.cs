@@ -17,10 +17,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 	public abstract class gp_tblReport_SelectAllDataAdapterBase : DataAccessObject
 	{	
 		/// <summary>
-		/// Static, so every instance shares one identity command; each new instance replaces it and
-		/// adds its own handler.
+		/// Each instance has its own identity command and adds its own handler.
 		/// </summary>
-		private static IDbCommand m_GetIdentityCommand; 
+		private IDbCommand m_GetIdentityCommand; 
 		protected gp_tblReport_SelectAllDataAdapterBase(DatabaseConnection dbconnection) : this()
 		{
 			this.UseConnectionAndTransaction(dbconnection);
@@ -60,6 +59,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				// The identity query must run on the insert's own connection, or @@IDENTITY would
 				// report another session's value.
 				m_GetIdentityCommand.Connection = e.Command.Connection;
+				m_GetIdentityCommand.Transaction = e.Command.Transaction;
 				// int.Parse throws if the scalar is null or not an integer, for example when the
 				// insert produced no identity.
 				e.Row["ReportItemID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString()); 

@@ -16,10 +16,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
     public abstract class gp_tblReservedWordSource_SelectAllDataAdapterBase : DataAccessObject
     {
         /// <summary>
-        /// Static, so every instance shares one identity command; each new instance rebuilds it and
-        /// points it at its own connection.
+        /// Each instance has its own identity command, pointed at the insert's connection.
         /// </summary>
-        private static IDbCommand m_GetIdentityCommand;
+        private IDbCommand m_GetIdentityCommand;
         protected gp_tblReservedWordSource_SelectAllDataAdapterBase(DatabaseConnection dbconnection)
             : this()
         {
@@ -52,6 +51,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
                 // inserted. If an insert fires a trigger that inserts into another identity table,
                 // it returns that table's value instead.
                 m_GetIdentityCommand.Connection = e.Command.Connection;
+                m_GetIdentityCommand.Transaction = e.Command.Transaction;
                 // int.Parse throws when no identity exists, since ExecuteScalar then gives DBNull
                 // and it becomes an empty string.
                 e.Row["KeywordSourceID"] =

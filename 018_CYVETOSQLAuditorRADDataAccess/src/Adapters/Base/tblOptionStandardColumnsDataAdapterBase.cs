@@ -34,7 +34,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		protected string SelectByColumnIDCommandName = "gp_tblOptionStandardColumns_SelectByColumnID";
        
         // get ole db auto incremented primary key
-        private static IDbCommand m_GetIdentityCommand;
+        private IDbCommand m_GetIdentityCommand;
 
 		public tblOptionStandardColumnsDataAdapterBase()
 		{
@@ -71,6 +71,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 
                 // use the connection from after update event
                 m_GetIdentityCommand.Connection = e.Command.Connection;
+                m_GetIdentityCommand.Transaction = e.Command.Transaction;
 
                 // add the returning value to the row passed by the event
                 e.Row["ColumnID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());

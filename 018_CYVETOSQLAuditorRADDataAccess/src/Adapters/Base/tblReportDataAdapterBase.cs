@@ -13,10 +13,9 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 public abstract class tblReportDataAdapterBase :DataAccessObject
 {
 	/// <summary>
-	/// Static, so every tblReport adapter shares one identity command and each constructor run
-	/// replaces it with a fresh one.
+	/// Each tblReport adapter has its own identity command, made by its constructor.
 	/// </summary>
-	private static IDbCommand m_GetIdentityCommand = null;
+	private IDbCommand m_GetIdentityCommand = null;
 		
 	// Constructors
 	public tblReportDataAdapterBase () :base() 
@@ -71,9 +70,9 @@ public abstract class tblReportDataAdapterBase :DataAccessObject
 		// Get the Identity and update the key field in the row
 		if (e.Status == UpdateStatus.Continue && e.StatementType == StatementType.Insert)
 		{
-			// Bound to the insert's own connection at the moment of use, since the shared command
-			// may last have been bound by another adapter.
+			// Bound to the insert's own connection and transaction at the moment of use.
 			m_GetIdentityCommand.Connection = e.Command.Connection;
+			m_GetIdentityCommand.Transaction = e.Command.Transaction;
 			// ExecuteScalar result goes through ToString and int.Parse, so a null identity or a
 			// value past Int32 range throws here and stops the update.
 			e.Row["ReportItemID"] =  int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());
@@ -149,24 +148,24 @@ public abstract class tblReportDataAdapterBase :DataAccessObject
 			DbConnection.Open();
 			
 			// Store Procedure strings with specific Name Strings and Return Table Where Clauses
-			IDbCommand cmd = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
-			cmd.CommandText = InsertCommandName;
+			IDbCommand insertCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+			insertCommand.CommandText = InsertCommandName;
 			// Lets a row the procedure sends back overwrite the DataRow, so server-set values
 			// reach the client.
-			cmd.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
-			AddInsertCommandParameters(cmd);
-			AdapterCommands.InsertCommand = cmd;
+			insertCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
+			AddInsertCommandParameters(insertCommand);
+			AdapterCommands.InsertCommand = insertCommand;
 			
-			IDbCommand cmd2 = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
-			cmd2.CommandText = UpdateCommandName;
-			cmd2.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
-			AddUpdateCommandParameters(cmd2);
-			AdapterCommands.UpdateCommand = cmd2;
+			IDbCommand updateCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+			updateCommand.CommandText = UpdateCommandName;
+			updateCommand.UpdatedRowSource = UpdateRowSource.FirstReturnedRecord;
+			AddUpdateCommandParameters(updateCommand);
+			AdapterCommands.UpdateCommand = updateCommand;
 
-			IDbCommand cmd3 = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
-			cmd3.CommandText = DeleteCommandName;
-			AddDeleteCommandParameters(cmd3);
-			AdapterCommands.DeleteCommand = cmd3;
+			IDbCommand deleteCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+			deleteCommand.CommandText = DeleteCommandName;
+			AddDeleteCommandParameters(deleteCommand);
+			AdapterCommands.DeleteCommand = deleteCommand;
 		}
 		else
 		{

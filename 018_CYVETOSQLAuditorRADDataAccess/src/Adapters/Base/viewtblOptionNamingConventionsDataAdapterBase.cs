@@ -188,8 +188,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			// the adapter's row count for the total returned.
 			try
 			{
-				int updateResult = baseResult + Adapter.Update(dataSetUpdate);
-				return updateResult;
+				return baseResult + Adapter.Update(dataSetUpdate);
 			}
 			finally
 			{
@@ -213,10 +212,10 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			int baseResult = base.Fill(dataSetFill);
 			// The select-all command is built fresh on each call, so it always uses the current
 			// connection and transaction.
-			IDbCommand wcmd = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
-			wcmd.CommandText = SelectAllCommandName; 
+			IDbCommand selectAllCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+			selectAllCommand.CommandText = SelectAllCommandName; 
 				
-			return (baseResult + LoadFromCommand(dataSetFill, wcmd));
+			return (baseResult + LoadFromCommand(dataSetFill, selectAllCommand));
 		}
 
 		/// <summary>

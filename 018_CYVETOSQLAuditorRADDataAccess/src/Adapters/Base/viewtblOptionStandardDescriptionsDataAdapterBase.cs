@@ -48,8 +48,6 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			DeleteCommandName = "gp_viewtblOptionStandardDescriptions_Delete";
 			SelectAllCommandName = "gp_viewtblOptionStandardDescriptions_SelectAll";
 			this.Adapter.TableMappings.Add("Table","viewtblOptionStandardDescriptions");
-			// m_GetIdentityCommand is static, so all instances share one command. Each constructor
-			// call replaces it.
 			m_GetIdentityCommand = DataObjectFactory.CreateCommand(CommandType.Text);
 			m_GetIdentityCommand.CommandText = "SELECT @@IDENTITY";
 			// After each row is sent, the handler copies the new identity into that row.
@@ -59,7 +57,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		#endregion
 
 		#region Identity Handling Code
-		private static IDbCommand m_GetIdentityCommand;
+		private IDbCommand m_GetIdentityCommand;
 
 		private void Adapter_RowUpdated(object sender, System.Data.Common.RowUpdatedEventArgs e)
 		{
@@ -70,6 +68,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				// The identity query must run on the connection that did the insert. @@IDENTITY is
 				// kept per connection in SQL Server.
 				m_GetIdentityCommand.Connection = e.Command.Connection;
+				m_GetIdentityCommand.Transaction = e.Command.Transaction;
 				// The scalar is read through its text form. For example, a returned 42 becomes
 				// "42" and then the int 42.
 				e.Row["ID"] = int.Parse(m_GetIdentityCommand.ExecuteScalar().ToString());

@@ -12,21 +12,20 @@ using DataAccess = CYVETO.SQLAuditor.RAD.DataAccess;
 namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base 
 {
 	///<summary>
-	/// qryReportRuleDateDataViolatesUserSettingsDataAdapterBase Data Class. 
+	/// tblRuleExceptDataAdapterBase Data Class. 
 	/// Provides access to the data source.
 	/// </summary>
-	public abstract class qryReportRuleDateDataViolatesUserSettingsDataAdapterBase : DataAccessObject 
+	public abstract class tblRuleExceptDataAdapterBase : DataAccessObject 
 	{
 		#region Constructors ********************************************************
 		/// <summary>
 		/// Preferred - Constructor to provide for the database connection
 		/// </summary>
 		/// <param name="dbconnection">database connection</param>
-		protected qryReportRuleDateDataViolatesUserSettingsDataAdapterBase(DatabaseConnection dbconnection) : this()
+		protected tblRuleExceptDataAdapterBase(DatabaseConnection dbconnection) : this()
 		{
-			// Runs after the parameterless constructor has set the command names and table
-			// mapping, so the connection and transaction passed in replace whatever the default
-			// setup chose.
+			// Binds the shared connection and transaction after this() has set up the names and
+			// mapping.
 			UseConnectionAndTransaction( dbconnection );
 		}
 		#endregion
@@ -34,29 +33,27 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		/// <summary>
 		/// Select Specific Filter
 		/// </summary>
-		protected string SelectByCommandName = "gp_qryReportRuleDateDataViolatesUserSettings_SelectBy";
+		protected string SelectByExceptIDCommandName = "gp_tblRuleExcept_SelectByExceptID";
 		#endregion
 		#region Constructors ********************************************************
 		/// <summary>
 		/// Provides base initialization which includes setting the table mapping,
 		/// define stored procedure names, and create a SqlDataAdapter object.
 		/// </summary>
-		public qryReportRuleDateDataViolatesUserSettingsDataAdapterBase () 
+		public tblRuleExceptDataAdapterBase () 
 		{
 			
 			//Set stored procedure names
-			InsertCommandName = "gp_qryReportRuleDateDataViolatesUserSettings_Insert";
-			// These names are used only when Update builds its own commands; changing them after
-			// the first Update has no effect, because the built commands keep the old text.
-			UpdateCommandName = "gp_qryReportRuleDateDataViolatesUserSettings_Update";
-			DeleteCommandName = "gp_qryReportRuleDateDataViolatesUserSettings_Delete";
-			// Fill appends this procedure's rows after any rows the base Fill already loaded.
-			SelectAllCommandName = "gp_qryReportRuleDateDataViolatesUserSettings_SelectAll";
+			InsertCommandName = "gp_tblRuleExcept_Insert";
+			// These names are read only when the commands are first built; later changes are not
+			// picked up.
+			UpdateCommandName = "gp_tblRuleExcept_Update";
+			DeleteCommandName = "gp_tblRuleExcept_Delete";
+			SelectAllCommandName = "gp_tblRuleExcept_SelectAll";
 			
-			// Rows come back in a table the adapter calls "Table"; this mapping sends them to the
-			// dataset table of this name, so the dataset must use exactly this name or the rows
-			// land in a new table.
-			Adapter.TableMappings.Add("Table","qryReportRuleDateDataViolatesUserSettings");
+			// Results map to the dataset table named tblRuleExcept, but FillByQuery defaults to
+			// viewtblRuleExcept as its source.
+			Adapter.TableMappings.Add("Table","tblRuleExcept");
 		}
 		#endregion
 		#region CreateDataObjectFactory method **************************************
@@ -67,8 +64,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		/// <returns></returns>
 		protected override DatabaseAccessObjectFactory CreateDataObjectFactory() 
 		{
-			// The factory returned here decides which provider builds every command and parameter
-			// in this class.
+			// All commands and parameters come from the common factory.
 			return Common.CommonFactory.CreateDataObjectFactory();
 		}
 
@@ -81,10 +77,11 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		protected override void AddInsertCommandParameters( IDbCommand insertCommand ) 
 		{
 			base.AddInsertCommandParameters(insertCommand);
-			// The insert procedure gets no key parameter, only the two name columns, each up to
-			// 255 characters.
-			insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@TableName", "TableName", OleDbType.VarWChar, 255));			
-			insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ColumnName", "ColumnName", OleDbType.VarWChar, 255));			
+			// ExceptID is a text key of up to 50 characters that the caller supplies; longer
+			// values do not fit the declared size.
+			insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ExceptID", "ExceptID", OleDbType.VarWChar, 50));			
+			insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@RuleID", "RuleID", OleDbType.VarWChar, 50));			
+			insertCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ObjectID", "ObjectID",OleDbType.Integer));			
 		}
 		#endregion
 		#region AddUpdateCommandParameters method ***********************************
@@ -95,10 +92,14 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		protected override void AddUpdateCommandParameters( IDbCommand updateCommand ) 
 		{
 			base.AddUpdateCommandParameters (updateCommand);
-			// The update procedure gets no original-value parameter, so it receives only the new
-			// TableName and ColumnName values to work out which row is meant.
-			updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@TableName", "TableName", OleDbType.VarWChar, 255));			
-			updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ColumnName", "ColumnName", OleDbType.VarWChar, 255));			
+			// primary key(s).
+			// Update the where clause to compare with original values.
+			updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ExceptIDOriginal", "ExceptID", OleDbType.VarWChar, 50, DataRowVersion.Original));			
+			// The original ExceptID finds the row and the current one is written, so an update can
+			// rename the key.
+			updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ExceptID", "ExceptID", OleDbType.VarWChar, 50));			
+			updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@RuleID", "RuleID", OleDbType.VarWChar, 50));			
+			updateCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ObjectID", "ObjectID",OleDbType.Integer));			
 		}
 		#endregion
 		#region AddDeleteCommandParameters method ***********************************
@@ -108,9 +109,10 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		/// <param name="deleteCommand"></param>
 		protected override void AddDeleteCommandParameters( IDbCommand deleteCommand ) 
 		{
-			// No key parameter is added, so the delete procedure receives only what the base class
-			// adds.
+			// Delete matches only on ExceptID.
 			base.AddDeleteCommandParameters (deleteCommand);
+			// primary key(s)
+			deleteCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ExceptID", "ExceptID", OleDbType.VarWChar, 50));			
 		}
 		#endregion
 		#region Update method *******************************************************
@@ -132,8 +134,8 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			// call DataAdapter overridden to get IDbCommand objects from StoreProcedureCommands
 			int intRecordsAffected = base.Update(dataSetUpdate);
 			
-			// The commands are built only on the first call; later calls reuse them and just
-			// rebind the connection and transaction.
+			// The commands are built once and then cached; any parameter change needs a new
+			// adapter.
 			if (AdapterCommands.InsertCommand == null)
 			{
 				// Create a connection and set this to all of the Adapter 
@@ -143,8 +145,6 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				//Create Insert Command
 				IDbCommand insertCommand = DataObjectFactory.CreateCommand( DbConnection, CommandType.StoredProcedure );
 				
-				// This is a stored procedure name, not SQL text, because the command type is
-				// StoredProcedure.
 				insertCommand.CommandText = InsertCommandName;
 
 				// Set the update row source to allow the updated primary key column to be used
@@ -154,8 +154,6 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				// Call Add Command Parameters
 				AddInsertCommandParameters(insertCommand);
 				
-				// After this line the check above finds a command, so later calls take the
-				// rebinding branch.
 				AdapterCommands.InsertCommand = insertCommand;
 
 
@@ -171,9 +169,6 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				// Call Add Command Parameters
 				AddUpdateCommandParameters(updateCommand);
 				
-				// With FirstReturnedRecord, the first row the procedure returns is copied back
-				// into the DataRow; if the procedure returns a row whose columns do not match,
-				// those values overwrite the row.
 				AdapterCommands.UpdateCommand = updateCommand;
 
 
@@ -185,8 +180,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				// Call Add Command Parameters
 				AddDeleteCommandParameters(deleteCommand);
 				
-				// The delete command has no UpdatedRowSource setting, so no values from its result
-				// are copied back.
+				// Setting this means later calls skip the builder and take the rebinding branch.
 				AdapterCommands.DeleteCommand = deleteCommand;
 			}
 			else
@@ -195,9 +189,8 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				// commands.
 				DbConnection.Open();
 
-				// The connection and transaction are set again on every call because the
-				// DatabaseConnection may have started a new transaction since the commands were
-				// built.
+				// Rebinds to the connection's current transaction so that each Update runs inside
+				// it.
 				AdapterCommands.InsertCommand .Connection = (IDbConnection)DbConnection.Connection;
 				AdapterCommands.InsertCommand.Transaction = (IDbTransaction)DbConnection.Transaction;
 
@@ -207,7 +200,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 				AdapterCommands.DeleteCommand.Connection = (IDbConnection)DbConnection.Connection;
 				AdapterCommands.DeleteCommand.Transaction = (IDbTransaction)DbConnection.Transaction;				
 			}
-			// Open runs before the try, so if it throws, Close is not called here.
+			// Open happens before the try, so a failed Open is not followed by Close.
 			try 
 			{
 				// Get Records Affected
@@ -226,7 +219,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 		#region Fill methods ********************************************************
 
 		///<summary>
-		/// Gets all records from qryReportRuleDateDataViolatesUserSettings 
+		/// Gets all records from tblRuleExcept 
 		///</summary>
 		///<param name="dataSetFill">dataset to be filled</param>
 		///<returns>records affected</returns>
@@ -236,18 +229,18 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			int intRecordsAffected = base.Fill(dataSetFill);
 			
 			// Create command using DataObjectFactory
-			IDbCommand categoryCommand = 
+			IDbCommand selectAllCommand = 
 				DataObjectFactory.CreateCommand( DbConnection, CommandType.StoredProcedure);
 			
 			// Define and Set the stored procedure used to update the Database.
-			categoryCommand.CommandText = SelectAllCommandName;
+			selectAllCommand.CommandText = SelectAllCommandName;
 			
 			// Populate the dataset by executing the stored procedures associated 
 			// with the SqlDataAdapter.  LoadFromCommand will get the associated
 			// stored procedure name to load the data and will append the data 
 			// to any previous records loaded.
 			// Get Records affected and increment
-			intRecordsAffected += LoadFromCommand(dataSetFill, categoryCommand);
+			intRecordsAffected += LoadFromCommand(dataSetFill, selectAllCommand);
 
 			// Return total records affected
 			return intRecordsAffected;
@@ -277,7 +270,7 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			// complex query logic, however this should be sufficient for most
 			// scenarios.
 			if (queryDefinition.TableName.Length == 0)
-				queryDefinition.TableName = "qryReportRuleDateDataViolatesUserSettings";
+				queryDefinition.TableName = "viewtblRuleExcept";
 
 			// Build the command with defaults.  The Query definition object
 			// will take care of providing the query defintion for us.  We can
@@ -294,6 +287,30 @@ namespace CYVETO.SQLAuditor.RAD.DataAccess.Adapters.Base
 			return LoadFromCommand(dataSetFill, queryCommand);
 		}
 
+		/// <summary>
+		/// Gets all records in tblRuleExcept based on selected filters
+		/// </summary>
+		/// <param name="dataSetFill">dataset to be filled</param>
+		/// <param name="ExceptID">filter column</param>
+		/// <returns>records affected</returns>
+		public int FillByExceptID(DataSet dataSetFill, string ExceptID) 
+		{
+			// Create command using DataObjectFactory
+			IDbCommand selectByExceptIDCommand = DataObjectFactory.CreateCommand(DbConnection, CommandType.StoredProcedure);
+			
+			// Define and Set the stored procedure used to update the Database.
+			selectByExceptIDCommand.CommandText = SelectByExceptIDCommandName;
+			
+			// Add Command Parameters
+
+				selectByExceptIDCommand.Parameters.Add(DataObjectFactory.CreateCommandParameter("@ExceptID",OleDbType.VarWChar, 50, ExceptID));
+			
+			// Populate the dataset by executing the stored procedures associated 
+			// with the SqlDataAdapter.  LoadFromCommand will get the associated
+			// stored procedure name to load the data and will append the data 
+			// to any previous records loaded.
+			return LoadFromCommand(dataSetFill, selectByExceptIDCommand);
+		}
 		#endregion
 	}
 }
