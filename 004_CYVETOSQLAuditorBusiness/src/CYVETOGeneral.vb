@@ -350,11 +350,13 @@ Public Module CYVETOGeneral
     Public Sub DrawFrameBorderLine(ByRef e As PaintEventArgs, ByVal pntStart As Point, ByVal pntEnd As Point)
         Dim pn As New Pen(Color.FromKnownColor(System.Drawing.KnownColor.ControlDark), 2)
         e.Graphics.DrawLine(pn, pntStart, pntEnd)
+        pn.Dispose()
 
         ' Drawn second over the same points, so the thin light line sits on the wider dark one
         ' and gives an etched edge.
         Dim pn1 As New Pen(Color.FromKnownColor(System.Drawing.KnownColor.ControlLightLight), 1)
         e.Graphics.DrawLine(pn1, pntStart, pntEnd)
+        pn1.Dispose()
     End Sub
 
     ''' <summary>
