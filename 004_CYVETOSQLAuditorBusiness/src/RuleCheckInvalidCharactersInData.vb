@@ -64,6 +64,8 @@ Public Class RuleCheckInvalidCharactersInData
                 End If
                 ' Goes through a placeholder because repeatedly replacing ' with '' would
                 ' never end, as the result still contains '.
+                ' [, % and _ are bracketed so LIKE matches them as plain characters.
+                chr = chr.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]")
                 While chr.IndexOf("'") >= 0
                     chr = chr.Replace("'", "[@@]")
                 End While
@@ -164,6 +166,7 @@ Public Class RuleCheckInvalidCharactersInData
                 If columns Is Nothing Then
                     Continue For
                 End If
+                Dim tableHit As Boolean = False
                 For Each col As String In columns
                     ' One query per column, so each column with matches gets its own report
                     ' row and count.
@@ -175,13 +178,18 @@ Public Class RuleCheckInvalidCharactersInData
                     Dim objNum As Object = cmdSQL.ExecuteScalar()
                     Dim num As Integer = SQLAuditor.Common.IntegerHelper.Parse(objNum.ToString, 0)
                     If num > 0 Then
-                        tableCount += 1
-                        recordCount += num
+                        tableHit = True
                         ' ObjectName holds the column and ParentName holds [owner].[name];
                         ' ScriptGenerate reads these two back.
-                        InsertReportRow(tbl.ID, String.Format("{0}.{1}", tbl.Name, col), String.Format("{0} record(s)", num), String.Format("[{0}].[{1}]", tbl.Owner, tbl.Name), col)
+                        InsertReportRow(tbl.ID, String.Format("{0}.{1}", tbl.Name, col), String.Format("{0} record(s)", num), String.Format("{0}[{1}]", IIf(tbl.Owner = String.Empty, String.Empty, String.Format("[{0}].", Replace(tbl.Owner, "]", "]]"))), Replace(tbl.Name, "]", "]]")), col)
                     End If
                 Next
+                If tableHit Then
+                    ' Each table and each matching row is counted once for the summary.
+                    tableCount += 1
+                    cmdSQL.CommandText = MakeScriptForReportGenerate(tbl.Owner, tbl.Name, columns)
+                    recordCount += SQLAuditor.Common.IntegerHelper.Parse(cmdSQL.ExecuteScalar().ToString, 0)
+                End If
             Next
         Finally
             If cnnSQL.State = ConnectionState.Open Then
@@ -246,7 +254,7 @@ Public Class RuleCheckInvalidCharactersInData
             RuleOptionsManager.SetRuleOptionValue(MyRuleOption.EnumRuleID, EOptionField.IsTreatAsFullWord, MyRuleOption.IsTreatAsFullWord)
             'restore the session values
             MyRuleOption.InvalidCharacterString = sessionInvalidCharacters
-            ScriptActionDescription = String.Format("Run this script to report {1} ({0}) in the character data", MyRuleOption.InvalidCharacterString, IIf(MyRuleOption.IsTreatAsFullWord, "Special Words", "Invalid Characters"))
+            ScriptActionDescription = String.Format("Run this script to report {1} ({0}) in the character data", IIf(MyRuleOption.IsTreatAsFullWord, MyRuleOption.SpecialWords, MyRuleOption.InvalidCharacterString), IIf(MyRuleOption.IsTreatAsFullWord, "Special Words", "Invalid Characters"))
             Return True
         End If
     End Function
