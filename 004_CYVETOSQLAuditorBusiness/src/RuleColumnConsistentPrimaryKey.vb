@@ -1,6 +1,6 @@
 Option Compare Text
 ''' <summary>
-''' Flags every table lacking a column named table name plus "ID", and, when IsTreatAsPrimaryKey
+''' Flags every table lacking a column named table name plus the configured suffix, and, when IsTreatAsPrimaryKey
 ''' is set, one where that column is not a key.
 ''' </summary>
 Public Class RuleColumnConsistentPrimaryKey
@@ -12,9 +12,9 @@ Public Class RuleColumnConsistentPrimaryKey
         IsDefaultSuffix
     End Enum
     Private numberOfTablesFound As Integer = 0
-    Private strFormatNotFound As String = "Column [{0}ID] does not exist."
+    Private strFormatNotFound As String = "Column [{0}] does not exist."
     Private strFormatNotFoundInTable As String = "Column [{0}ID] does not exist in Table [{0}]."
-    Private strFormatNotPramiryKey As String = "Column [{0}ID] is not a primary key column."
+    Private strFormatNotPramiryKey As String = "Column [{0}] is not a primary key column."
     Private strFormatNotPramiryKeyInTable As String = "Column [{0}ID] is not a primary key column in Table [{0}]."
     Private defaultReportIDString As String = "0"
     Public Sub New()
@@ -45,11 +45,11 @@ Public Class RuleColumnConsistentPrimaryKey
             If preTableName = reportRow.ObjectName Then Continue For
             preTableName = reportRow.ObjectName
             If Not FindColumn(reportRows, reportRow.ObjectName) Then
-                msg = String.Format(strFormatNotFound, reportRow.ObjectName)
+                msg = String.Format(strFormatNotFound, GetDestPrimaryColumnName(reportRow.ObjectName))
                 numberOfTablesFound += 1
                 InsertReportRow(defaultReportIDString, reportRow.ObjectName, msg)
             ElseIf Not FindColumn(reportRows, reportRow.ObjectName, MyRuleOption.IsTreatAsPrimaryKey) Then
-                msg = String.Format(strFormatNotPramiryKey, reportRow.ObjectName)
+                msg = String.Format(strFormatNotPramiryKey, GetDestPrimaryColumnName(reportRow.ObjectName))
                 numberOfTablesFound += 1
                 InsertReportRow(defaultReportIDString, reportRow.ObjectName, msg)
             End If
@@ -66,7 +66,7 @@ Public Class RuleColumnConsistentPrimaryKey
     End Function
     Private Function GetResultTable() As RAD.Data.viewschemaColumnsDataSet.viewschemaColumnsDataTable
         Dim ds As New RAD.Data.viewschemaColumnsDataSet.viewschemaColumnsDataTable
-        clsLocalDataHandling.GetTableFromAccessDB(ds, "select * from schemaColumns WHERE objecttype='Table'", CommandType.Text)
+        clsLocalDataHandling.GetTableFromAccessDB(ds, "select * from schemaColumns WHERE objecttype='Table' ORDER BY ObjectName", CommandType.Text)
 
         Return ds
     End Function
@@ -85,7 +85,7 @@ Public Class RuleColumnConsistentPrimaryKey
     End Function
 
     Private Function GetDestPrimaryColumnName(ByVal tblName As String) As String
-        Return String.Format("{0}ID", tblName)
+        Return String.Format("{0}{1}", tblName, IIf(MyRuleOption.IsDefaultSuffix, _defaultValue_primaryKeySuffix, MyRuleOption.OtherSuffix))
     End Function
     Public ReadOnly Property MyRuleOption() As Common.RuleColumnConsistentPrimaryKeyOption
         Get
