@@ -96,12 +96,12 @@ Partial Public Class RuleObjectNameInvalidCharacters
     ' This function will generate the script of rename.
     Private Sub MakeScript(ByRef script As SQLScript, ByVal enumObject As EDatabaseObject, ByVal oldName As String, ByVal newName As String, Optional ByVal generateScript As Boolean = True)
         ' With generateScript False, only print statements are written, telling the user the
-        ' new name is taken. Names go into sp_rename unbracketed.
+        ' new name is taken. The old name goes into sp_rename bracketed, the new name unbracketed.
         script.AppendComment(String.Format("{0}: [{1}]", enumObject.ToString, oldName))
         script.AppendPrintStatement(String.Format("Renaming {0} [{1}] to [{2}]", enumObject.ToString, oldName, newName))
         If generateScript Then
             script.AppendLine(String.Format("--EXEC sp_depends '{0}'", SqlLiteral(oldName)))
-            script.AppendLine(String.Format("EXEC sp_rename '{0}', '{1}'", SqlLiteral(oldName), SqlLiteral(newName)))
+            script.AppendLine(String.Format("EXEC sp_rename '{0}', '{1}'", SqlLiteral("[" & oldName.Replace("]", "]]") & "]"), SqlLiteral(newName)))
         Else
             script.AppendPrintStatement(String.Format("There is already a {0} named [{1}], please rename [{2}] manually.", enumObject.ToString, newName, oldName))
         End If
