@@ -196,8 +196,8 @@ Namespace Rules
 
                                 blnFoundCheckConstraints = False
 
-                                ' A column with no constraints at all counts as passing and gives
-                                ' no row.
+                                ' A column with no constraints at all has no check, so it is
+                                ' reported.
                                 If objCol.Constraints.Count > 0 Then
                                     For Each objConstraint In objCol.Constraints
 
@@ -218,7 +218,7 @@ Namespace Rules
 
                                 Else
                                     ' No constraints at all means column allows empty strings and no nulls
-                                    blnFoundCheckConstraints = True
+                                    blnFoundCheckConstraints = False
                                 End If
 
                                 ' This is a violation if no check constraint exists with correcponding <> ''
@@ -290,7 +290,7 @@ Namespace Rules
 
                                     Else
                                         ' No constraints at all means column allows empty strings and no nulls
-                                        blnFoundCheckConstraints = True
+                                        blnFoundCheckConstraints = False
                                     End If
 
                                     ' This is a violation if no check constraint exists with correcponding <> ''
@@ -315,16 +315,13 @@ skipColumn:
 
             Next
 
-            ' Counts the rows in tblReport for the first three rule IDs, whichever run wrote them.
-            ' RuleCharNoEmptyStringCheckConstraint is not in the filter.
+            ' Counts the rows in tblReport for the current rule ID.
             If IsUnitTest Then
 
                 Dim strSql As String = _
                     String.Format( _
-                    "SELECT COUNT(*) FROM tblReport WHERE RuleID='{0}' OR RuleID ='{1}' OR RuleID = '{2}'" _
-                    , "RuleBitColumnAllowsNull" _
-                    , "RuleCharNoNullAllowEmptyString" _
-                    , "RuleCharAllowNullNoEmptyString")
+                    "SELECT COUNT(*) FROM tblReport WHERE RuleID='{0}'" _
+                    , strRuleID)
 
                 Dim cn As New System.Data.OleDb.OleDbConnection(gstrCnnStrAccessAuditorData)
                 Try
@@ -608,12 +605,15 @@ skipColumn:
                                             blnFoundCheckConstraints = True
                                             If Not htReapplyDefaults.Contains(objConstraint.ConstraintName) Then
                                                 htReapplyDefaults.Add(objConstraint.ConstraintName, objConstraint.ConstraintName)
-                                                ' The name also goes into colReapplyDefaults, which
-                                                ' marks it as already created. The per-table
-                                                ' re-creation pass then drops this constraint
-                                                ' without putting it back, so the constraint that
-                                                ' mentions the column is gone after the script runs.
-                                                colReapplyDefaults.Add(objConstraint.ConstraintName)
+                                                ' A "<>''" check on the column also goes into
+                                                ' colReapplyDefaults, which marks it as already
+                                                ' created. The per-table re-creation pass then drops
+                                                ' it without putting it back; other constraints found
+                                                ' here are re-created.
+                                                strTempConstraint = objConstraint.Text.ToLower.Replace(" <> ''", "<>''")
+                                                If strTempConstraint.IndexOf("[" & objColumn.Name.ToLower & "]<>''") > 0 Then
+                                                    colReapplyDefaults.Add(objConstraint.ConstraintName.ToLower)
+                                                End If
                                             End If
                                             Exit For
                                         End If
@@ -740,7 +740,7 @@ skipColumn:
 
                                     For Each objConstraint In objColumn.Constraints
                                         strTempConstraint = objConstraint.Text.Replace(" <> ''", "<>''")
-                                        strTempConstraint = objConstraint.Text.Replace("<> ''", "<>''")
+                                        strTempConstraint = strTempConstraint.Replace("<> ''", "<>''")
 
                                         lngTempConstraintIdx = strTempConstraint.IndexOf("[" & objColumn.Name & "]<>''")
 
@@ -879,9 +879,9 @@ skipColumn:
                                     For Each objConstraint In objColumn.Constraints
 
                                         strTempConstraint = objConstraint.Text.Replace(" <> ''", "<>''")
-                                        strTempConstraint = objConstraint.Text.Replace("<> ''", "<>''")
+                                        strTempConstraint = strTempConstraint.Replace("<> ''", "<>''")
 
-                                        lngTempConstraintIdx = strTempConstraint.IndexOf("[" & objColumn.Name & "] <> ''")
+                                        lngTempConstraintIdx = strTempConstraint.IndexOf("[" & objColumn.Name & "]<>''")
 
                                         If lngTempConstraintIdx > 0 Then
                                             blnFoundCheckConstraints = True
@@ -910,11 +910,11 @@ skipColumn:
                             ' (except for primary keys and foreign keys)
                             ' CONSTRAINT is defined here as defaults, and constraints
 
-                            If Not blnFirstDroppedConstraint Then
+                            If Not blnFirstDroppedConstraint OrElse htReapplyDefaults.Count > 0 Then
 
-                                ' The table constraints are dropped once per table, at its first
-                                ' suitable column. Names that later columns of the same table add
-                                ' to htReapplyDefaults do not cause further drops. SQL Server
+                                ' The table constraints are dropped at the first suitable column,
+                                ' and again for names that later columns of the same table add
+                                ' to htReapplyDefaults. SQL Server
                                 ' refuses ALTER COLUMN while a constraint, index or default still
                                 ' refers to the column, so every drop comes before the rule's
                                 ' ALTER below.
@@ -965,8 +965,8 @@ skipColumn:
 
                                 End If
 
-                                ' Set once the table constraints are handled, so later suitable
-                                ' columns of the same table skip that drop.
+                                ' Set once the table constraints are handled; later suitable
+                                ' columns drop only recorded names not dropped yet.
                                 blnFirstDroppedConstraint = True
 
                             End If
@@ -1223,7 +1223,7 @@ skipColumn:
                                         objConstraint.IsExcludedFromReplication = False
                                         objConstraint.Text = "[" & objColumn.Name & "] <> ''"
 
-                                        If Not colReapplyDefaults.Contains(objConstraint.ConstraintName) Then
+                                        If Not colReapplyDefaults.Contains(objConstraint.ConstraintName.ToLower) Then
 
 
                                             If htReapplyDefaults.Count = 0 _
@@ -1275,7 +1275,7 @@ skipColumn:
                                             objConstraint.IsExcludedFromReplication = False
                                             objConstraint.Text = "[" & objColumn.Name & "] <> ''"
 
-                                            If Not colReapplyDefaults.Contains(objConstraint.ConstraintName) Then
+                                            If Not colReapplyDefaults.Contains(objConstraint.ConstraintName.ToLower) Then
 
                                                 objScript.AppendPrintStatement( _
                         "Column " & strReportDesc & ": " & _
@@ -1355,7 +1355,7 @@ skipColumn:
                             objScript.AppendPrintStatement("Table " & "[" & objTable.Name & "]: " & _
                                "not re-creating constraint " & "[" & objConstraint.ConstraintName & "]")
 
-                        ElseIf Not colReapplyDefaults.Contains(objConstraint.ConstraintName) Then
+                        ElseIf Not colReapplyDefaults.Contains(objConstraint.ConstraintName.ToLower) Then
                             'Create the constraint in the script
                             objScript.AppendPrintStatement("Table " & "[" & objTable.Name & "]: re-creating constraint " & _
                                    "[" & objConstraint.ConstraintName & "]")
