@@ -159,6 +159,9 @@ Namespace Rules
                 If objConnGeneral.State = ConnectionState.Open Then
                     objConnGeneral.Close()
                 End If
+                If objConnAccess.State = ConnectionState.Open Then
+                    objConnAccess.Close()
+                End If
             End Try
 
         End Function
