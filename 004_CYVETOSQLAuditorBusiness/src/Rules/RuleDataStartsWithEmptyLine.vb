@@ -148,7 +148,7 @@ Namespace Rules
                     ' DATALENGTH is in bytes, which is at least the character count, so the rest
                     ' is never cut short. Only one leading pair is removed per run, so values
                     ' starting with two pairs still match afterwards.
-                    objScript.Append("UPDATE [" + objRows.Item("TableName").ToString + "]" & Chr(13) & Chr(10) & "" & Chr(9) & "SET [" + objRows.Item("ColumnName").ToString + "] = SUBSTRING([" + objRows.Item("ColumnName").ToString + "], 3, DATALENGTH([" + objRows.Item("ColumnName").ToString + "]))" & Environment.NewLine & "WHERE CHARINDEX(char(13),[" + objRows.Item("ColumnName").ToString + "],1) = 1 AND CHARINDEX(char(10),[" + objRows.Item("ColumnName").ToString + "],1) = 2")
+                    objScript.Append("UPDATE [" + objRows.Item("TableName").ToString.Replace("]", "]]") + "]" & Chr(13) & Chr(10) & "" & Chr(9) & "SET [" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "] = SUBSTRING([" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "], 3, DATALENGTH([" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "]))" & Environment.NewLine & "WHERE CHARINDEX(char(13),[" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "],1) = 1 AND CHARINDEX(char(10),[" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "],1) = 2")
                     objScript.AppendNewLine()
                 Next
 
