@@ -146,16 +146,16 @@ Namespace Rules
                     ' Under Option Compare Text this comparison ignores case, so "TEXT" also takes
                     ' the SUBSTRING branch.
                     If objRows.Item("DataType").ToString = "text" Or objRows.Item("DataType").ToString = "ntext" Then
-                        objScript.Append("UPDATE [" & objRows.Item("TableName").ToString & "]" & Environment.NewLine & _
-                                         Microsoft.VisualBasic.ChrW(9) & "SET [" & objRows.Item("ColumnName").ToString & "] = SUBSTRING([" & objRows.Item("ColumnName").ToString & "], 2, DATALENGTH([" & objRows.Item("ColumnName").ToString & "]))" & Environment.NewLine & _
-                                         "WHERE CHARINDEX(char(32),[" & objRows.Item("ColumnName").ToString & "],1) = 1" & Environment.NewLine & _
-                                         "AND DATALENGTH([" & objRows.Item("ColumnName").ToString & "]) > 0 ")
+                        objScript.Append("UPDATE [" & objRows.Item("TableName").ToString.Replace("]", "]]") & "]" & Environment.NewLine & _
+                                         Microsoft.VisualBasic.ChrW(9) & "SET [" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "] = SUBSTRING([" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "], 2, DATALENGTH([" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "]))" & Environment.NewLine & _
+                                         "WHERE CHARINDEX(char(32),[" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "],1) = 1" & Environment.NewLine & _
+                                         "AND DATALENGTH([" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "]) > 0 ")
                     Else
                         ' LTRIM removes all leading spaces in one pass, so '   abc' becomes 'abc'.
-                        objScript.Append("UPDATE [" & objRows.Item("TableName").ToString & "]" & Environment.NewLine & _
-                                         Microsoft.VisualBasic.ChrW(9) & "SET [" & objRows.Item("ColumnName").ToString & "] = LTRIM([" & objRows.Item("ColumnName").ToString & "])" & Environment.NewLine & _
-                                         "WHERE CHARINDEX(char(32),[" & objRows.Item("ColumnName").ToString & "],1) = 1" & Environment.NewLine & _
-                                         "AND DATALENGTH([" & objRows.Item("ColumnName").ToString & "]) > 0 ")
+                        objScript.Append("UPDATE [" & objRows.Item("TableName").ToString.Replace("]", "]]") & "]" & Environment.NewLine & _
+                                         Microsoft.VisualBasic.ChrW(9) & "SET [" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "] = LTRIM([" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "])" & Environment.NewLine & _
+                                         "WHERE CHARINDEX(char(32),[" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "],1) = 1" & Environment.NewLine & _
+                                         "AND DATALENGTH([" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "]) > 0 ")
                     End If
 
                     objScript.AppendNewLine()
