@@ -71,13 +71,14 @@ Namespace Rules
         End Function
 
         ''' <summary>
-        ''' Refresh follows the database and stored-procedure schema state, which ScriptHasBeenRun
-        ''' marks stale.
+        ''' Refresh follows the database, table and stored-procedure schema state; ScriptHasBeenRun
+        ''' marks the stored-procedure schema stale.
         ''' </summary>
         Public Overrides Function IsRefreshRequired() As Boolean
             Dim curDatabase As SQLSchemaDatabase = SQLServerCurr.Databases.Current()
 
             If curDatabase.IsSchemaCurrent AndAlso _
+                    curDatabase.Tables.IsSchemaCurrent AndAlso _
                     curDatabase.StoredProcedures.IsSchemaCurrent Then
                 Return False
             Else
