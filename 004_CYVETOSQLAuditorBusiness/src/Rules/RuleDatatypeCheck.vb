@@ -660,18 +660,17 @@ Namespace Rules
         End Sub
 
         Private Shadows Sub ResetRuleOptions()
+            LoadRuleOptions()
+
             MyRuleOption.EnabledRules = True
             MyRuleOption.IsEnglishCharacterSelected = True
-            MyRuleOption.FromDataType = Nothing
-            MyRuleOption.ToDataType = Nothing
+            MyRuleOption.FromDataType = MyRuleOption.FromDataType_DefaultValue
+            MyRuleOption.ToDataType = MyRuleOption.ToDataType_DefaultValue
 
             MyRuleOption.EnableToChangeBigintToInt = True
             MyRuleOption.EnableToChangeBitToSmallint = True
             MyRuleOption.EnableToChangeIntToSmallint = True
             MyRuleOption.EnableToChangeSmallintToTinyint = False
-
-
-            LoadRuleOptions()
         End Sub
 
 #End Region
