@@ -240,13 +240,14 @@ Namespace Rules
 
                         ' BETWEEN includes both bounds. Because the upper bound is midnight,
                         ' values later that same day fall outside it.
-                        strSQL = String.Format("SELECT [{0}] FROM [{1}] WHERE [{0}] NOT BETWEEN CAST('{2}' AS datetime) AND CAST('{3}' AS datetime)", columnName, tableName, dateFrom, dateTo)
+                        strSQL = String.Format("SELECT [{0}] FROM [{1}] WHERE [{0}] NOT BETWEEN CAST('{2}' AS datetime) AND CAST('{3}' AS datetime)", Replace(columnName, "]", "]]"), Replace(tableName, "]", "]]"), dateFrom, dateTo)
 
-                        .AppendComment("Table: [" & tableName & "], Column: [" & columnName & "]")
-                        .AppendPrintStatement("Table: [" & tableName & "], Column: [" & columnName & "]")
+                        Dim strLabel As String = OneLine("Table: [" & Replace(tableName, "]", "]]") & "], Column: [" & Replace(columnName, "]", "]]") & "]")
+                        .AppendComment(strLabel)
+                        .AppendPrintStatement(strLabel)
                         ' The SELECT is written commented out, so running the script only prints
                         ' the table and column names.
-                        .Append("--" & strSQL & System.Environment.NewLine)
+                        .Append("--" & OneLine(strSQL) & System.Environment.NewLine)
                     Next
 
                 End With
@@ -258,6 +259,10 @@ Namespace Rules
 
             Return strScript.ToString()
 
+        End Function
+
+        Private Shared Function OneLine(ByVal text As String) As String
+            Return text.Replace(vbCr, " ").Replace(vbLf, " ")
         End Function
 
 #End Region
