@@ -43,9 +43,10 @@ Public Class RuleFillFactorNotStandard
 		Dim Parameters As String
 
 		For Each objSchemaTable In objSchemaDatabase.Tables
+			CurrentIndexName = ""
 			For Each objSchemaIndex In objSchemaTable.Indexes
-				' Only the name of the previous entry is remembered, so consecutive entries with
-				' the same name are reported once.
+				' Only the name of the previous entry is remembered, so consecutive entries of a
+				' table with the same name are reported once.
 				If objSchemaIndex.Name = CurrentIndexName Then
 					'NOTHING
 				Else
@@ -102,6 +103,7 @@ Public Class RuleFillFactorNotStandard
 		Dim colStoredProcedures As New System.Collections.Specialized.StringCollection
 
 		For Each objTbl In objDb.Tables
+			strCurrentIndexName = ""
 			For Each objIndex In objTbl.Indexes
 				If objIndex.Name = strCurrentIndexName Then
 					'NOTHING
