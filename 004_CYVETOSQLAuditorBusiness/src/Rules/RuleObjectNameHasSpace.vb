@@ -94,7 +94,7 @@ Namespace Rules
                             ' The sp_depends call is written commented out, so dependents can be
                             ' checked by hand before the rename runs.
                             script.AppendLine(String.Format("--EXEC sp_depends '[{0}]'", SqlLiteral(BracketName(name))))
-                            script.AppendLine(String.Format("EXEC sp_rename '[{0}]', '[{1}]'", SqlLiteral(BracketName(name)), SqlLiteral(renamed)))
+                            script.AppendLine(String.Format("EXEC sp_rename '[{0}]', '{1}'", SqlLiteral(BracketName(name)), SqlLiteral(renamed)))
 
                         Case "Stored"
                             ' System procedures are skipped and never renamed.
@@ -147,7 +147,7 @@ Namespace Rules
                             script.AppendLine(String.Format("EXEC sp_rename '[{0}].[{1}]', '{2}', '{3}'", SqlLiteral(BracketName(table)), SqlLiteral(BracketName(name)), SqlLiteral(renamed), SqlLiteral(type)))
 
                         Case "Table"
-                            If database.FindObjectName(EDatabaseObject.View, renamed) Then
+                            If database.FindObjectName(EDatabaseObject.Table, renamed) OrElse database.FindObjectName(EDatabaseObject.View, renamed) Then
                                 script.AppendPrintStatement(String.Format("There is already a {0} named '{2}', please rename '{1}' manually.", EDatabaseObject.Table.ToString(), name, renamed))
                             Else
                                 script.AppendPrintStatement("Renaming " & type & " [" & name & "] to [" & renamed & "]")
