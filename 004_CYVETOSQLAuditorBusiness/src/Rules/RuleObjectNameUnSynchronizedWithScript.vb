@@ -85,10 +85,12 @@ Namespace Rules
                 End If
 
                 ' A procedure is reported when the trimmed names differ, ignoring case under
-                ' Option Compare Text, and the script name contains no "dbo." anywhere. For
+                ' Option Compare Text, the script name contains no "dbo." anywhere, and the
+                ' script name is not the "Owner.Name" form. For
                 ' example, "GetOrders" against "dbo.GetOrder" is not reported, while "GetOrders"
                 ' against "GetOrder" is.
-                If objProceduresOutOfSync.Name.Trim <> objProceduresOutOfSync.NameInSQLScript.Trim And InStr(objProceduresOutOfSync.NameInSQLScript, "dbo.", CompareMethod.Text) = 0 Then
+                If objProceduresOutOfSync.Name.Trim <> objProceduresOutOfSync.NameInSQLScript.Trim And InStr(objProceduresOutOfSync.NameInSQLScript, "dbo.", CompareMethod.Text) = 0 And _
+                    objProceduresOutOfSync.NameInSQLScript <> String.Format("{0}.{1}", objProceduresOutOfSync.Owner, objProceduresOutOfSync.Name) Then
                     sSummary = "Stored Procedure object name [" & objProceduresOutOfSync.Name & "] does not match name [" & objProceduresOutOfSync.NameInSQLScript & "] in SQL script"
                     ' Single quotes are doubled so names and summaries containing ' stay valid
                     ' Access string literals. Procedure rows carry the real ID.
@@ -154,9 +156,9 @@ Namespace Rules
                 End If
 
                 ' This test differs from ReportGenerate: it does not trim, and it excludes only
-                ' the exact "Owner.Name" form rather than any name containing "dbo.". For example,
-                ' owner "sales", name "X" and script name "sales.X" are reported there but produce
-                ' no script here.
+                ' the exact "Owner.Name" form rather than also any name containing "dbo.". For example,
+                ' owner "sales", name "X" and script name "dbo.Y" produce a script here but are
+                ' not reported there.
                 If objProceduresOutOfSync.Name <> objProceduresOutOfSync.NameInSQLScript And _
                     objProceduresOutOfSync.NameInSQLScript <> String.Format("{0}.{1}", objProceduresOutOfSync.Owner, objProceduresOutOfSync.Name) Then
 
