@@ -164,9 +164,9 @@ Namespace Rules
 					If maxVariableColumnSize = 0 Then
 						nullBitmapLength = 0
 					Else
-						' For example, 10 columns give Ceiling((10 + 7) / 8) = Ceiling(2.125) = 3
+						' For example, 10 columns give (10 + 7) \ 8 = 2
 						' bytes. This is skipped when there is no fixed data.
-						nullBitmapLength = Convert.ToInt32(Math.Ceiling(((fixedColumnCount + 7) / 8)))
+						nullBitmapLength = (fixedColumnCount + 7) \ 8
 					End If
 
 					If variableColumnCount = 0 Then
@@ -218,9 +218,7 @@ Namespace Rules
 				End If
 
 			Finally
-				If willInsertReportRow Then
-					conMS.Close()
-				End If
+				conMS.Close()
 				conSS.Close()
 			End Try
 
