@@ -42,7 +42,9 @@ Namespace Rules
 					' The tags are slash-separated in the same order as the header ScriptGenerate
 					' uses, with the date as day-month-year and 24-hour time.
 					tags = String.Format("{0}/{1}/{2}/{3}", table.Owner, table.CreateDate.ToString("dd-MM-yyyy HH:mm:ss"), table.DataSpaceUsed, table.Rows)
-					InsertReportRow(table.ID, table.Name, tags, table.Owner, table.Name)
+					If willInsertReportRow Then
+						InsertReportRow(table.ID, table.Name, tags, table.Owner, table.Name)
+					End If
 				End If
 
 			Next
