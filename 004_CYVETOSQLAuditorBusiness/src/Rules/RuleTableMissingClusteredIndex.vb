@@ -100,10 +100,12 @@ Public Class RuleTableMissingClusteredIndex
         With indexClustered
             .ColumnName = columnCurr.Name
             .FileGroup = Convert.ToString(hshIndexSettings("FileGroup"))
-            ' A value that cannot be cast to Int32 falls back to 0.
+            ' A value that cannot be converted to Int32 falls back to 0.
             Try
                 .FillFactor = Convert.ToInt32(hshIndexSettings("FillFactor"))
             Catch ex As InvalidCastException
+                .FillFactor = 0
+            Catch ex As FormatException
                 .FillFactor = 0
             End Try
             .IsIgnoreDuplicates = Convert.ToBoolean(hshIndexSettings("IgnoreDuplicates"))
