@@ -139,7 +139,7 @@ Public Class RuleTableMissingStandardColumns
                             ' hand.
                             script.AppendLine(String.Format("--EXEC sp_depends '[{0}].[{1}]'", rowColumnTimestampToRename(0).ObjectName, rowColumnTimestampToRename(0).Name))
                             ' The new name sits inside an N'' literal, so its quotes are doubled.
-                            script.AppendLine(String.Format("EXEC sp_rename N'[{0}].[{1}]', N'{2}', 'Column'", rowColumnTimestampToRename(0).ObjectName, rowColumnTimestampToRename(0).Name, column.Name.Replace("'", "''")))
+                            script.AppendLine(String.Format("EXEC sp_rename N'[{0}].[{1}]', N'{2}', 'Column'", rowColumnTimestampToRename(0).ObjectName.Replace("'", "''"), rowColumnTimestampToRename(0).Name.Replace("'", "''"), column.Name.Replace("'", "''")))
                             script.AppendLine("GO")
                         Else
                             script.AppendPrintStatement(String.Format("You skipped this renaming."))
