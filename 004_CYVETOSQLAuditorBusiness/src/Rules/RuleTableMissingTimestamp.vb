@@ -110,6 +110,7 @@ Public Class RuleTableMissingTimestamp
 
         Dim objTempDBsOld As SQLSchemaDatabase = CYVETOGeneral.SQLServerCurr.Databases.Current()
         Dim strSqlInsert As String
+        Dim intIssueCount As Integer = 0
 
         If objTempDBsOld Is Nothing Then
             ' A report result of 0 is returned when no database is current.
@@ -138,10 +139,12 @@ Public Class RuleTableMissingTimestamp
                 ' string literals in the Access insert.
                 strSqlInsert = "INSERT INTO tblReport (ObjectID, Name, CategoryID, Summary, RuleID) VALUES (" & objTempTable.ID & ",'" & Replace(objTempTable.Name, "'", "''") & "'," & CategoryID.ToString & ", '" & Replace(strSummary, "'", "''") & "','" & strRuleID & "')"
                 clsLocalDataHandling.ModifyDataInAccessDB(strSqlInsert, CommandType.Text)
+                intIssueCount = intIssueCount + 1
 
             End If
 
         Next
+        Return New ReportGenerateResult(intIssueCount)
     End Function
     Public Overrides Function ScriptGenerate() As String
         Dim sqlScriptBuilder As SQLScript = GetSQLScriptBuilder()
