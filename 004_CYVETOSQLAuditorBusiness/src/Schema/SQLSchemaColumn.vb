@@ -436,6 +436,10 @@ Namespace Schema
                                 strScript.Append("(" & mintLength & ")")
                             End If
 
+                        Case "datetime2", "time", "datetimeoffset"
+                            ' Fractional seconds precision is held in the scale.
+                            strScript.Append("(" & mintScale & ")")
+
                         Case "smallint", "tinyint", "int", "bigint", "bit", "money", "smallmoney", "datetime", "smalldatetime", "ntext", "text", "image", "timestamp", "uniqueidentifier", "sql_variant", "sysname", "real"
                             'No length properties available, do nothing
                         Case Else
@@ -487,11 +491,11 @@ Namespace Schema
 
                     End If
 
-                    ' ROWGUIDCOL is decided from the column name and type, not from Is_RowGUID.
-                    ' Under Option Compare Text, both the Like and the "=" match regardless of
-                    ' case, so "RowGuid" and "UNIQUEIDENTIFIER" also qualify. This clause is
-                    ' written for Alter as well as Create.
-                    If mstrName Like "*rowguid*" And mstrDatatype = "uniqueidentifier" Then
+                    ' ROWGUIDCOL is written for Create only, because T-SQL ALTER COLUMN does not
+                    ' accept it. A standard column carries no Is_RowGUID flag, so a uniqueidentifier
+                    ' whose name holds rowguid also qualifies; under Option Compare Text both the
+                    ' Like and the "=" match regardless of case.
+                    If scriptType = SQLScriptType.Create AndAlso (mbolIs_RowGUID OrElse (mstrName Like "*rowguid*" And mstrDatatype = "uniqueidentifier")) Then
                         strScript.Append(Environment.NewLine & vbTab & vbTab & "ROWGUIDCOL ")
                     End If
 
