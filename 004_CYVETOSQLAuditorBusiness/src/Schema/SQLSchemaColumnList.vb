@@ -204,12 +204,12 @@ Namespace Schema
         Public Overloads Function Add(ByVal column As SQLSchemaColumn) As Integer
             ' CheckSchemaLoaded runs before the column is appended.
             CheckSchemaLoaded()
-            maylColumn.Add(column)
+            Return maylColumn.Add(column)
         End Function
 
         Private Overloads Function Add(ByVal value As Object) As Integer Implements System.Collections.IList.Add
             CheckSchemaLoaded()
-            maylColumn.Add(value)
+            Return maylColumn.Add(value)
         End Function
 
         Public Sub Clear() Implements System.Collections.IList.Clear
