@@ -84,6 +84,7 @@ Namespace Schema
             ' Filters on TableName only; TableOwner is read from each row. Apostrophes are doubled
             ' so the name stays inside the literal.
             Dim dr As OleDbDataReader = GetSchemaDataReader("SELECT * FROM [" & mstrSchemaSourceSQL & "] WHERE [TableName]='" & Replace(mstrTableNameOwner, "'", "''") & "' ORDER BY [ConstraintName]")
+            Try
             maylConstraint.Clear()
             Do While dr.Read()
                 constraint = New SQLSchemaConstraint(mstrSchemaSourceConnectionString)
@@ -97,7 +98,9 @@ Namespace Schema
 
                 maylConstraint.Add(constraint)
             Loop
+            Finally
             dr.Close()
+            End Try
             mbolIsSchemaLoaded = True
             mbolIsSchemaCurrent = True
 
