@@ -269,14 +269,16 @@ Namespace Schema
 
         ''' <summary>
         ''' Returns False and changes nothing when objName is not in the set. The new name is added
-        ''' whether or not it is already present.
+        ''' only when it is not already present.
         ''' </summary>
         Public Function RenameObjectName(ByVal objType As EDatabaseObject, ByVal objName As String, ByVal objNewName As String) As Boolean
 
             If (GetObjectNameCollection(objType).Contains(objName.ToLower())) Then
                 ' Remove deletes the first matching entry only.
                 GetObjectNameCollection(objType).Remove(objName.ToLower())
-                GetObjectNameCollection(objType).Add(objNewName.ToLower())
+                If Not GetObjectNameCollection(objType).Contains(objNewName.ToLower()) Then
+                    GetObjectNameCollection(objType).Add(objNewName.ToLower())
+                End If
 
                 Return True
             Else
