@@ -87,7 +87,9 @@ Namespace Schema
             Dim db As SQLSchemaDatabase
 
             maylDatabase.Clear()
+            mdbCurrent = Nothing
 
+            Try
             Do While dr.Read()
                 ' Each new database builds its name sets in its constructor, so this loop loads
                 ' every database's child lists.
@@ -126,8 +128,9 @@ Namespace Schema
                 maylDatabase.Add(db)
                 If db.IsCurrentDatabase = True Then mdbCurrent = db
             Loop
-
-            dr.Close()
+            Finally
+                dr.Close()
+            End Try
             mbolIsSchemaLoaded = True
             mbolIsSchemaCurrent = True
         End Function
