@@ -83,6 +83,7 @@ Namespace Schema
             End If
 
             Dim dr As OleDbDataReader = GetSchemaDataReader(mstrSchemaSourceSQL)
+            Try
             maylDefault.Clear()
             Do While dr.Read()
                 dflt = New SQLSchemaDefault(mstrSchemaSourceConnectionString)
@@ -103,7 +104,9 @@ Namespace Schema
 
                 maylDefault.Add(dflt)
             Loop
+            Finally
             dr.Close()
+            End Try
             mbolIsSchemaLoaded = True
             mbolIsSchemaCurrent = True
         End Function
