@@ -438,7 +438,8 @@ Namespace Schema
         ''' For each candidate column from the audit store, counts the table's rows, the column's
         ''' distinct values and its blank strings on the working database, and writes them to
         ''' schemaColumns. Returns True when all rows are processed. Returns False after showing the
-        ''' error when a distinct, blank or update step exits on a SqlException.
+        ''' error when a row count, distinct or blank step exits on a SqlException, or the update
+        ''' step exits on an OleDbException.
         ''' </summary>
         Public Shared Function PrepareClusteredIndexCandidateColumns() As Boolean
 
@@ -528,6 +529,7 @@ Namespace Schema
                             intRecCount = Convert.ToInt32(sqlCmd.ExecuteScalar())
                         Catch exSql As SqlException
                             SqlAuditorMessageBox.ShowErrorMsg(strErrorLoc, exSql, True)
+                            Exit Function
                         End Try
 
 
@@ -602,7 +604,7 @@ Namespace Schema
                         Dim paramRecCount As New OleDbParameter("@pRecCount", intRecCount)
                         Dim paramUniqueCount As New OleDbParameter("@pUniqueCount", intUniqueCount)
                         Dim paramEmptyNotNullCount As New OleDbParameter("@pEmptyNotNULLStringCount", intEmptyCount)
-                        Dim paramSchemaObjectOwner As New OleDbParameter("@pObjectOwner", strObjectOwner)
+                        Dim paramSchemaObjectOwner As New OleDbParameter("@pObjectOwner", objField("ObjectOwner").ToString)
                         Dim paramObjectName As New OleDbParameter("@pObjectName", ObjectName)
                         Dim paramColumnName As New OleDbParameter("@pName", strColumnName)
 
@@ -618,7 +620,7 @@ Namespace Schema
                             'Save the collected statistics to the column schema.
                             numRowsUpdated = .ExecuteNonQuery
 
-                        Catch ex As SqlException
+                        Catch ex As OleDbException
                             SqlAuditorMessageBox.ShowErrorMsg(strErrorLoc, ex, True)
                             Exit Function
                         End Try
