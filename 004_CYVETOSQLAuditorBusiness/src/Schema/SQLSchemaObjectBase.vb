@@ -79,6 +79,7 @@ Public Class SQLSchemaObjectBase
 			objConnection.Open()
 			objDataReader = objCommand.ExecuteReader(CommandBehavior.CloseConnection)
 		Catch ex As System.Data.OleDb.OleDbException
+			objConnection.Close()
 			MessageBox.Show(ex.ToString, Application.ProductName & " " & New System.Version(Application.ProductVersion).ToString(2), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 		End Try
 		Return objDataReader
@@ -288,7 +289,7 @@ Public Class SQLSchemaObjectBase
 		strOwnerName = "owner"
 		strStringDelimeter = "bracket"
 
-		strPattern = "\bCREATE\s+PROC(?:EDURE)?\s+(?:(?:\[|"")?(?<owner>[^""\]\r\n]+)(?:""|\])?\.)?(?:(?:\[|"")?(?<procname>[^""\]\r\n]+)(?:""|\])?)"
+		strPattern = "\bCREATE\s+PROC(?:EDURE)?\s+(?:(?:\[|"")?(?<owner>[^""\]\r\n]+)(?:""|\])?\.)?(?:(?<bracket>\[|"")?(?<procname>[^""\]\r\n]+)(?:""|\])?)"
 
 		' Get the name of the procedure
 		r = New Regex(strPattern, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
@@ -349,11 +350,11 @@ Public Class SQLSchemaObjectBase
 		'(the type of object
 		'e.g. "PROCEDURE", "PROC", "TRIGGER", "VIEW")
 		If objectType = DatabaseObjectType.Proc Then
-			strProcNameRegex = "\bCREATE\s+PROC(?:EDURE)?\s+(?:(?:\[|"")?(?<owner>[^""\]\r\n]+)(?:""|\])?\.)?(?:(?:\[|"")?(?<procname>[^""\]\s\r\n]+)(?:""|\])?)(?:\s+|\n+|\r+)?"
+			strProcNameRegex = "\bCREATE\s+PROC(?:EDURE)?\s+(?:(?:\[|"")?(?<owner>[^""\]\r\n]+?)(?:""|\])?\.)?(?:(?:\[|"")?(?<procname>[^""\]\s\r\n]+)(?:""|\])?)(?:\s+|\n+|\r+)?"
 		ElseIf objectType = DatabaseObjectType.Trigger Then
 			strProcNameRegex = "\bCREATE\s+TRIGGER\s+(?:(?:\[|"")?(?:""|\])?\.)?(?:(?:\[|"")?(?<procname>[^""\]\s\r\n]+)(?:""|\])?)(?:\s+|\n+|\r+)"
 		Else
-			strProcNameRegex = "\bCREATE\s+VIEW\s+(?:(?:\[|"")?(?<owner>[^""\]\r\n]+)(?:""|\])?\.)?(?:(?:\[|"")?(?<procname>[^""\]\s\r\n]+)(?:""|\])?)(?:\s+|\n+|\r+)"
+			strProcNameRegex = "\bCREATE\s+VIEW\s+(?:(?:\[|"")?(?<owner>[^""\]\r\n]+?)(?:""|\])?\.)?(?:(?:\[|"")?(?<procname>[^""\]\s\r\n]+)(?:""|\])?)(?:\s+|\n+|\r+)"
 		End If
 
 		' Get the name of the procedure
