@@ -144,6 +144,7 @@ Public Class SQLSchemaRelationList
 		End Select
 
 		myDataReader = GetSchemaDataReader(strSQL.ToString)
+		Try
 		Do While myDataReader.Read
 
 			objRelation = New SQLSchemaRelation(mstrSchemaSourceConnectionString, _
@@ -169,8 +170,10 @@ Public Class SQLSchemaRelationList
 			maylRelation.Add(objRelation)
 		Loop
 
+		Finally
 		' Closing the reader also closes its connection because of CloseConnection.
 		myDataReader.Close()
+		End Try
 		mbolIsSchemaLoaded = True
 		mbolIsSchemaCurrent = True
 
