@@ -128,6 +128,8 @@ Namespace Schema
             mbolIsSchemaLoaded = True
             mbolIsSchemaCurrent = True
 
+            Return True
+
         End Function
 
 
