@@ -100,8 +100,7 @@ Namespace Schema
                 ' Convert.ToDateTime and Convert.ToBoolean throw on a null column.
                 view.Name = Convert.ToString(rdr("Name"))
                 view.Owner = Convert.ToString(rdr("Owner"))
-                view.NameInSQLScript = view.Name
-                GetNameFromSQLScript(Convert.ToString(rdr("SQLScript")), DatabaseObjectType.View, view.Owner)
+                view.NameInSQLScript = GetNameFromSQLScript(Convert.ToString(rdr("SQLScript")), DatabaseObjectType.View, view.Owner)
                 view.CreateDate = Convert.ToDateTime(rdr("CreateDate"))
                 view.IsVerified = Convert.ToBoolean(rdr("Verified"))
                 view.SQLScript = Convert.ToString(rdr("SQLScript"))
