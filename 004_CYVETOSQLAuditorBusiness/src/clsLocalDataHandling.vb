@@ -40,6 +40,7 @@ Public Module clsLocalDataHandling
 
     Public Function UpdatedStandardProcDescription(ByVal strDescription As String) As Boolean
         Configuration.StandardProcDescription = strDescription
+        Return True
     End Function
 
     Public Function GetStandardProcDescriptionRegex() As String
@@ -557,6 +558,7 @@ Public Module clsLocalDataHandling
 
         Catch oleex As OleDbException
             Console.WriteLine(oleex.ToString)
+            Throw New ApplicationException(oleex.ToString, oleex.InnerException)
         Finally
             If cnn.State = ConnectionState.Open Then
                 cnn.Close()
@@ -676,6 +678,9 @@ Public Module clsLocalDataHandling
                 .Item("LastProcessedDate") = Date.Now
                 .EndEdit()
             End With
+            If drwToUpdate.RowState = DataRowState.Detached Then
+                dtbToUpdate.Rows.Add(drwToUpdate)
+            End If
             dat.UpdateCommand = cbr.GetUpdateCommand
             dat.InsertCommand = cbr.GetInsertCommand
             dat.Update(dtbToUpdate)
@@ -1296,8 +1301,8 @@ Public Module clsLocalDataHandling
         Try
             cnn.Open()
             ' Only a value of "0", after trimming spaces, means not allowed. A null value
-            ' makes the cast fail and counts as allowed.
-            isAllowed = Not (CType(cmd.ExecuteScalar, String).Trim = "0")
+            ' or a missing row counts as allowed.
+            isAllowed = Not (Convert.ToString(cmd.ExecuteScalar).Trim = "0")
         Catch ex As InvalidCastException
             isAllowed = True
         Finally
