@@ -808,7 +808,7 @@ Public Class Configuration
     Public Shared Property ExWordsEndWithId() As ArrayList
         Get
             Dim TempValue As Object = ConfigurationManager.Items(EConfigurationFields.ExWordsEndWithId.ToString)
-            If IsNullObject(TempValue) Then 'PAID
+            If Not TypeOf TempValue Is ArrayList Then 'PAID
                 If Not ExWordsEndWithIdDefaultValue.Contains("paid") Then
                     ExWordsEndWithIdDefaultValue.Add("paid")
                 End If
@@ -818,7 +818,7 @@ Public Class Configuration
             End If
         End Get
         Set(ByVal Value As ArrayList)
-            SetConfigurationValue(EConfigurationFields.ExWordsEndWithId.ToString, Value)
+            Write(EConfigurationFields.ExWordsEndWithId.ToString, Value)
         End Set
     End Property
 
