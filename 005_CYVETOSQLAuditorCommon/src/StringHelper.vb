@@ -19,7 +19,7 @@ Public Class StringHelper
         Dim i As Integer
         For i = 0 To strArray.Length - 1
             If caseSensitive Then
-                If strArray.GetValue(i).ToString() = findString Then
+                If String.CompareOrdinal(strArray.GetValue(i).ToString(), findString) = 0 Then
                     Return i
                 End If
             Else
