@@ -162,7 +162,7 @@ Public Class SQLAuditorRegexTests
 
 
         scriptFinal9 = "CREATE TRIGGER sysmember ON New_E WITH ENCRYPTION FOR INSERT,UPDATE AS EXEC master.xp_sendmail 'TestUser' "
-        result = obj2.ReplaceTableName(tnOption, scriptSource9, "E")
+        result = obj2.ReplaceTableName(tnOption, scriptSource9, "sysmember")
         Assert.AreEqual(result, scriptFinal9)
     End Sub
 
