@@ -49,14 +49,18 @@ Public Class UnitTestUtility
 
         connectionString = New ConnectionString(Business.WorkingDatabaseSettings.CnnString)
 
+        Dim scriptFile As String = Nothing
+
         Try
-            RunSQLDeploy(connectionString.ConnectionString, False, CreateScriptFile(scriptSQL))
+            scriptFile = CreateScriptFile(scriptSQL)
+            RunSQLDeploy(connectionString.ConnectionString, False, scriptFile)
             Return String.Empty
 
         Catch ex As Exception
             Return ex.Message
         Finally
             connectionString = Nothing
+            If scriptFile IsNot Nothing Then File.Delete(scriptFile)
         End Try
 
     End Function
