@@ -79,9 +79,9 @@ Partial Friend Class ctl08Payment
         pnlCreditCard.Visible = False
         txtComments.Text = RegistrationInfo.Order.Comments
 
-        ' Placeholder entries until the combo is clicked; the click handler replaces the whole
-        ' list.
+        ' Placeholder entries, replaced at once by the whole list from the click handler.
         cboPaymentType.Items.AddRange(New Object() {"Please Select", "", "", "", "", "", "", "", "", ""})
+        cboPaymentType_Refresh(cboPaymentType, EventArgs.Empty)
         ' Runs validation straight away, so the payment method error shows until a method is
         ' chosen.
         Me.Valid()
@@ -89,6 +89,7 @@ Partial Friend Class ctl08Payment
     End Sub
 
     Private Sub cboPaymentType_Refresh(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboPaymentType.Click
+        If cboPaymentType.Items.Contains("Cheque") Then Return
         ' Clearing the items drops the selection, which raises SelectedIndexChanged with no
         ' selected item.
         cboPaymentType.Items.Clear()
