@@ -18,10 +18,12 @@ Public Class SimpleSerializer
  Public Sub Serialize(ByVal output As System.IO.Stream, ByVal o As RegistrationSetting)
   Dim writer As New XmlTextWriter(output, System.Text.Encoding.Unicode)
   Serialize(writer, o)
+  writer.Flush()
  End Sub
  Public Sub Serialize(ByVal output As System.IO.TextWriter, ByVal o As RegistrationSetting)
   Dim writer As New XmlTextWriter(output)
   Serialize(writer, o)
+  writer.Flush()
  End Sub
 
 
