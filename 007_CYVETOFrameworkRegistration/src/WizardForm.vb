@@ -172,7 +172,7 @@ Friend Class WizardForm
     Public Sub MoveNext()
 
         ' do currently loaded page validation and automatic saving
-        If Not CurrentPage.Valid Then Return
+        If CurrentPage Is Nothing OrElse Not CurrentPage.Valid Then Return
         If Not CurrentPage Is Nothing Then
             CurrentPage.SaveData()
             CurrentPage.OnNext()
