@@ -128,7 +128,7 @@ Friend Class ctl02Method
 
     Private Sub txtRegBox_Validating(ByVal sender As Object, ByVal e As CancelEventArgs) Handles txtRegBox.Validating
         If radRegisterNow.Checked And txtRegBox.Text.Trim.Length = 0 Then
-            If errErrorProvider.GetError(txtRegBox) Is Nothing Then
+            If String.IsNullOrEmpty(errErrorProvider.GetError(txtRegBox)) Then
                 txtRegBox.Focus()
             End If
             errErrorProvider.SetError(txtRegBox, "Please enter a key.")
