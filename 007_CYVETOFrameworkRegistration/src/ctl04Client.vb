@@ -125,11 +125,12 @@ Friend Class ctl04Client
             ElseIf newClientRadioButton.Checked Then
                 Dim newEmail As Boolean = False
                 Try
-                    ' Any exception here leaves newEmail False, so the address is treated as
-                    ' already registered.
+                    ' Any exception here is reported and the user stays on this page.
                     newEmail = RegistrationInfo.CheckIsNewEmail(email)
                 Catch ex As Exception
-
+                    prgForm.Hide()
+                    MessageBoxHelper.ShowInformation(Parent, "Unable to check the email address: " & ex.Message)
+                    Exit Sub
                 End Try
                 If newEmail Then
                     SaveUserEmail(txtNewEmail.Text.Trim)
@@ -147,6 +148,8 @@ Friend Class ctl04Client
             End If
 
         Catch ee As Web.Services.Protocols.SoapException
+            prgForm.Hide()
+            MessageBoxHelper.ShowInformation(Parent, "The server reported an error: " & ee.Message)
 
         Finally
             ' Runs on every path, including those that already hid the progress form.
