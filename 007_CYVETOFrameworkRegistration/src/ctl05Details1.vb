@@ -166,9 +166,9 @@ Friend Class ctl05Details1
     End Sub
 
     Private Sub txtPassword_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPassword.LostFocus
-        ' A field fails only when both calls return True. AndAlso skips CheckFilled when
-        ' ValidPassword returns False.
-        If Validation.ValidPassword(txtPassword, errErrorProvider) AndAlso Validation.CheckFilled(txtPassword, errErrorProvider) Then
+        ' A field fails when the password is too short or blank. OrElse skips CheckFilled when
+        ' ValidPassword returns False, so its message stays.
+        If Not Validation.ValidPassword(txtPassword, errErrorProvider) OrElse Validation.CheckFilled(txtPassword, errErrorProvider) Then
             SetFocus(txtPassword)
             blnHasErrors = True
         End If
