@@ -139,14 +139,20 @@ Public Class BarChartCell : Inherits DataGridViewImageCell
       drawRectangle = New Rectangle(2, 2, bitmap.Width - 4, bitmap.Height - 4)
 
       ' Clear background, draw bar and outline
-      graphic.FillRectangle(New SolidBrush(cellStyle.BackColor), drawRectangle)
+      Using backBrush As New SolidBrush(cellStyle.BackColor)
+        graphic.FillRectangle(backBrush, drawRectangle)
+      End Using
       ' The outline uses the unfaded color, so it stays solid while the cell is selected.
-      graphic.DrawRectangle(New Pen(FillFromColor), outerRectangle)
+      Using outlinePen As New Pen(FillFromColor)
+        graphic.DrawRectangle(outlinePen, outerRectangle)
+      End Using
       ' The lower band runs its gradient in reverse, so the two bands mirror each other.
       Dim toBrush As LinearGradientBrush = New LinearGradientBrush(textRectangle, fillTo, fillFrom, LinearGradientMode.Vertical)
       graphic.FillRectangle(toBrush, textRectangle)
+      toBrush.Dispose()
       Dim fromBrush As LinearGradientBrush = New LinearGradientBrush(fillRectangle, fillFrom, fillTo, LinearGradientMode.Vertical)
       graphic.FillRectangle(fromBrush, fillRectangle)
+      fromBrush.Dispose()
 
       '--------------------------------------------
       ' Sets the graphic quality to the highest
@@ -169,7 +175,9 @@ Public Class BarChartCell : Inherits DataGridViewImageCell
       '--------------------------------------------
       ' Draw the text onto the cell bitmap
       '--------------------------------------------
-      graphic.DrawString(mValueText, cellStyle.Font, New SolidBrush(cellStyle.ForeColor), drawRectangle, strFormat)
+      Using textBrush As New SolidBrush(cellStyle.ForeColor)
+        graphic.DrawString(mValueText, cellStyle.Font, textBrush, drawRectangle, strFormat)
+      End Using
 
     Else
       ' If out of range just draw a rectangle
@@ -202,6 +210,8 @@ Public Class BarChartCell : Inherits DataGridViewImageCell
     '------------------------------------------------------------
     ' Return bitmap so it draws in the cell
     '------------------------------------------------------------
+    strFormat.Dispose()
+    graphic.Dispose()
     Return bitmap
 
   End Function
