@@ -189,7 +189,7 @@ Public Class DateDataEditForm
 
         If Not blnError Then
             'to check 'From date' should be less than 'To date'
-            If dtpicketDateStartStatic.Value.Date.CompareTo(dtpicketDateEndStatic.Value.Date) > 0 Then
+            If radDateStartStatic.Checked AndAlso radDateEndStatic.Checked AndAlso dtpicketDateStartStatic.Value.Date.CompareTo(dtpicketDateEndStatic.Value.Date) > 0 Then
                 blnError = True
                 str = "'Start Date' should be earlier than or equal to 'End Date'."
             End If
@@ -280,9 +280,11 @@ Public Class DateDataEditForm
     End Sub
 
     Private Sub btnDefault_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDefault.Click
-        ' Only the pickers change here; configuration is written only from OK.
+        ' Only the controls change here; configuration is written only from OK.
+        LoadDateTimeValidation()
+        radDateStartStatic.Checked = True
+        radDateEndStatic.Checked = True
         dtpicketDateStartStatic.Value = CYVETO.SQLAuditor.Common.Configuration.MinValueOfSmallDateTime
         dtpicketDateEndStatic.Value = CYVETO.SQLAuditor.Common.Configuration.MaxValueOfSmallDateTime
-        LoadDateTimeValidation()
     End Sub
 End Class
