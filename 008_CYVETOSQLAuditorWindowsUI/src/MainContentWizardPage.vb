@@ -16,9 +16,10 @@ Partial Public Class MainContentWizardPage
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
         If Me.DesignMode Then
-            Dim myPen As New Pen(System.Drawing.Color.Red)
-            ' This line is drawn only in the designer, as a layout guide.
-            e.Graphics.DrawLine(myPen, 0, 123, Me.Width, 123)
+            Using myPen As New Pen(System.Drawing.Color.Red)
+                ' This line is drawn only in the designer, as a layout guide.
+                e.Graphics.DrawLine(myPen, 0, 123, Me.Width, 123)
+            End Using
         End If
     End Sub
 #End Region
