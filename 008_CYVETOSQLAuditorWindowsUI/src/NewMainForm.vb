@@ -187,9 +187,8 @@ Public Class NewMainForm
             ' Option Compare Text makes this match case-insensitive, so a Category of "h" or "
             ' H " also becomes a link.
             If theqryMenuLevel2Row.Category.Trim = "H" Then
-                ' If a MenuName repeats, NameValueCollection keeps one key and joins the URLs
-                ' with commas.
-                databaseLinks.Add(theqryMenuLevel2Row.MenuName, theqryMenuLevel2Row.URL)
+                ' If a MenuName repeats, NameValueCollection keeps one key and the last URL.
+                databaseLinks.Set(theqryMenuLevel2Row.MenuName, theqryMenuLevel2Row.URL)
             End If
         Next
         Me.mLink = New ToolStripMenuItem("Rules")
@@ -294,9 +293,10 @@ Public Class NewMainForm
         If clsLocalDataHandling.IsReportAvailable = True Then
             ' This runs before the report form is created.
             clsLocalDataHandling.SetExcludedTablesString()
-            Dim reportForm As New ReportForm
-            reportForm.ShowInTaskbar = False
-            reportForm.ShowDialog(Me)
+            Using reportForm As New ReportForm
+                reportForm.ShowInTaskbar = False
+                reportForm.ShowDialog(Me)
+            End Using
         Else
             SqlAuditorMessageBox.Show("The current database has not been processed. Please process the Database then generate the 'Database Optimization' report.")
         End If
@@ -529,9 +529,10 @@ Public Class NewMainForm
     End Sub
 
     Private Sub mToolsOption_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mToolsOption.Click
-        Dim optionForm As New NewOptionsForm
-        Application.DoEvents()
-        optionForm.ShowDialog(Me)
+        Using optionForm As New NewOptionsForm
+            Application.DoEvents()
+            optionForm.ShowDialog(Me)
+        End Using
     End Sub
 
 End Class
