@@ -222,7 +222,7 @@ Partial Public Class NewOptionsForm
                 ' Agreement is SelectedTimes / TotalTimes and Implementation is ImplementTimes /
                 ' SelectedTimes. For example, 30, 120 and 15 give "Popularity: 25.00% Agreement
                 ' (30 in 120), 50.00% Implementation (15 in 30)".
-                arrayofPopularityLabel(i).Text = String.Format("Popularity: {2} Agreement ({0} in {1}), {4} Implementation ({3} in {0})", currentRule.SelectedTimes, currentRule.TotalTimes, (currentRule.SelectedTimes * 1 / currentRule.TotalTimes).ToString("P2"), currentRule.ImplementTimes, (currentRule.ImplementTimes * 1 / currentRule.SelectedTimes).ToString("P2"))
+                arrayofPopularityLabel(i).Text = String.Format("Popularity: {2} Agreement ({0} in {1}), {4} Implementation ({3} in {0})", currentRule.SelectedTimes, currentRule.TotalTimes, CDbl(IIf(currentRule.TotalTimes = 0, 0, currentRule.SelectedTimes * 1 / currentRule.TotalTimes)).ToString("P2"), currentRule.ImplementTimes, CDbl(IIf(currentRule.SelectedTimes = 0, 0, currentRule.ImplementTimes * 1 / currentRule.SelectedTimes)).ToString("P2"))
             Else
                 arrayofPopularityLabel(i).Text = "not available"
             End If
