@@ -454,6 +454,7 @@ Partial Public Class NewOptionsForm
 
         chkCollationAllColumns.Checked = rule.MyRuleOption.CheckColumnCollation
         radCheckCollationAllDatabase.Checked = rule.MyRuleOption.IsCheckAllDatabase
+        radCheckCollationCurrentDatabase.Checked = Not rule.MyRuleOption.IsCheckAllDatabase
     End Sub
 
     ' Call this method to reset the data in the Date Data part
