@@ -362,18 +362,19 @@ txtInvalidCharInDataOtherChar.TextChanged, chkInvalidCharacterColumns.CheckedCha
             standardColumnRow.Description = String.Empty
             formType = EnumEditFormType.NewRecord
         End If
-        Dim editForm As New StandardColumnEditForm(formType, Me.dsDataType.tblOptionsDataType, standardColumnRow, allowEditTimeStampField)
+        Using editForm As New StandardColumnEditForm(formType, Me.dsDataType.tblOptionsDataType, standardColumnRow, allowEditTimeStampField)
 
-        If editForm.ShowDialog(Me) = DialogResult.OK Then
-            If sender Is Me.btnNewStandardColumn Then
-                Me.dsStandardColumns.tblOptionStandardColumns.AddtblOptionStandardColumnsRow(standardColumnRow)
-                Me.SetStandardColumnButtonsState()
+            If editForm.ShowDialog(Me) = DialogResult.OK Then
+                If sender Is Me.btnNewStandardColumn Then
+                    Me.dsStandardColumns.tblOptionStandardColumns.AddtblOptionStandardColumnsRow(standardColumnRow)
+                    Me.SetStandardColumnButtonsState()
 
+                End If
+                Me.btnResetStandardColumn.Enabled = True
+                Me.btnResetAll.Enabled = True
+                Me.MakeStandardColumnModifiedFlag()
             End If
-            Me.btnResetStandardColumn.Enabled = True
-            Me.btnResetAll.Enabled = True
-            Me.MakeStandardColumnModifiedFlag()
-        End If
+        End Using
 
     End Sub
 
@@ -627,6 +628,7 @@ txtInvalidCharInDataOtherChar.TextChanged, chkInvalidCharacterColumns.CheckedCha
             Return optionsForm.ShowDialog
         Finally
             optionsForm.m_isShowSelectedOptions = False
+            optionsForm.Dispose()
         End Try
     End Function
 
