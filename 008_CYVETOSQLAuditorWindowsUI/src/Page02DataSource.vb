@@ -152,13 +152,14 @@ Partial Public Class Page02DataSource
 
 #Region "Configure Button for Sample Database"
     Private Sub btnSample_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnConfigureSampleDatabase.Click
-        Dim dlg As New ConfigureSampleDatabaseForm
-        ' Pending window messages are processed before the modal dialog opens.
-        Application.DoEvents()
-        If dlg.ShowDialog(StartupForm) = DialogResult.OK Then
-            ' The sample string is reloaded from Configuration only when the dialog returns OK.
-            SetConnectionString()
-        End If
+        Using dlg As New ConfigureSampleDatabaseForm
+            ' Pending window messages are processed before the modal dialog opens.
+            Application.DoEvents()
+            If dlg.ShowDialog(StartupForm) = DialogResult.OK Then
+                ' The sample string is reloaded from Configuration only when the dialog returns OK.
+                SetConnectionString()
+            End If
+        End Using
     End Sub
 #End Region
 
@@ -421,7 +422,7 @@ Partial Public Class Page02DataSource
             balloon.AutomaticDelay = 100
             balloon.InitialDelay = 0
             balloon.ReshowDelay = 100
-            balloon.AutomaticDelay = 5000
+            balloon.AutoPopDelay = 5000
             balloon.UseFading = True
             balloon.ToolTipTitle = "Configure sample database"
         End If
