@@ -47,9 +47,9 @@ Public Class Page03ProcessSchema
                 Dim dtEnd As Date = Date.Now
                 Dim ts As TimeSpan = dtEnd.Subtract(dtStart)
                 Me.StatusControl1.StatusIsPass = True
-                ' Minutes and Seconds are components, not totals: a run of 1 hour 2 minutes 5
-                ' seconds shows "2 minute(s), 5 seconds".
-                Me.StatusControl1.StatusMessage = "Completed - " & ts.Minutes & " minute(s), " & ts.Seconds & " seconds"
+                ' Minutes are whole minutes of the total and Seconds is the remainder: a run of
+                ' 1 hour 2 minutes 5 seconds shows "62 minute(s), 5 seconds".
+                Me.StatusControl1.StatusMessage = "Completed - " & Math.Floor(ts.TotalMinutes) & " minute(s), " & ts.Seconds & " seconds"
 
                 Me.StatusControl1.Update()
                 ' Selecting Skip after a successful refresh means pressing Next again uses the
