@@ -72,7 +72,7 @@ Public Class Page04JobSelection
         Me.lblDetails.Links.Clear()
 
         If taskinfo.URL.Trim = "" Then
-            lblDescription.Text = ""
+            Me.lblDetails.Text = ""
         Else
             Dim urlText As String = "More Information: "
             Me.lblDetails.Text = urlText & taskinfo.URL
@@ -113,8 +113,8 @@ Public Class Page04JobSelection
                         End If
                     Next
                     ' Exit For in the child loop leaves only that loop; this check ends the outer
-                    ' loop once a child was selected.
-                    If Not Me.trvWizards.SelectedNode Is Nothing Then Exit For
+                    ' loop once the remembered child was selected, not the one LoadJobs selected.
+                    If Not Me.trvWizards.SelectedNode Is Nothing AndAlso Me.trvWizards.SelectedNode.Text = LastSelectNodeText Then Exit For
                 End If
             Next
         End If
@@ -180,9 +180,9 @@ Public Class Page04JobSelection
                     Select Case _taskinfo2.Category
 
                         Case "U"
-                            node1.ForeColor = System.Drawing.Color.Red
+                            node2.ForeColor = System.Drawing.Color.Red
                         Case "H"
-                            node1.ForeColor = System.Drawing.Color.Blue
+                            node2.ForeColor = System.Drawing.Color.Blue
                     End Select
 
                     node1.Nodes.Add(node2)
