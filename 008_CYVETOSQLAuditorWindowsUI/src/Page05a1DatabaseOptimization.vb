@@ -343,7 +343,7 @@ Partial Public Class Page05a1DatabaseOptimization
             txtDescription.Text = ""
         Else
             Dim rule As Business.QryRulesAll.qryRulesAllRow = _
-                CType(tblRules.Rows(currentRowIndex), Business.QryRulesAll.qryRulesAllRow)
+                CType(tblRules.DefaultView(currentRowIndex).Row, Business.QryRulesAll.qryRulesAllRow)
             ' Example: title "A", description "B" and URL u give "Rule A:", a new line, then "B.
             ' More on u". The period is added only when the description lacks one.
             txtDescription.Text = _
@@ -622,7 +622,7 @@ Partial Public Class Page05a1DatabaseOptimization
 
     'On page leave store last selected rule -> if navigate back to this page (it would be on last selected cell and ruleId)
     Protected Overrides Sub Page_Leave(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
-        If dgvRule.CurrentCell.RowIndex >= 0 Then
+        If dgvRule.CurrentCell IsNot Nothing AndAlso dgvRule.CurrentCell.RowIndex >= 0 Then
             ' The stored rule id lets the page reopen on the same row when the user navigates
             ' back.
             m_lastSelectedRule = dgvRule.Rows(dgvRule.CurrentCell.RowIndex).Cells(colRuleID.Name).Value.ToString()
@@ -823,7 +823,7 @@ Partial Public Class Page05a1DatabaseOptimization
             If dataGridColumn.Displayed Then others = others + dataGridColumn.Width
         Next
 
-        Dim scrollBarWidth As Integer = IIf(dgvRule.ScrollBars And ScrollBars.Vertical <> 0, 20, 2)
+        Dim scrollBarWidth As Integer = IIf((dgvRule.ScrollBars And ScrollBars.Vertical) <> 0, 20, 2)
         ' The Rule column is only resized when the grid is wider than the displayed columns plus
         ' scrollBarWidth.
         If dgvRule.Width > others + scrollBarWidth Then
