@@ -166,9 +166,13 @@ Public Class Page05c1PrimaryKey
 
         txtNote.Text = m_IndexStrategy.Note(0)
         radTablesMissingOnly.Text = m_IndexStrategy.ShowTablesMissingText
-        ' Checking the radio raises CheckedChanged, which reloads the list with the filter
-        ' applied.
-        radTablesMissingOnly.Checked = True
+        ' Checking the saved radio raises CheckedChanged, which reloads the list with the
+        ' matching filter.
+        If _ShowAllTables Then
+            radAllTables.Checked = True
+        Else
+            radTablesMissingOnly.Checked = True
+        End If
 
         ' -1 means nothing was saved, so the first row is selected. A saved index is used only if
         ' it is still in range.
