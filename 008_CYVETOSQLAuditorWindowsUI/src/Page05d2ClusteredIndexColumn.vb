@@ -130,7 +130,7 @@ Public Class Page05d2ClusteredIndexColumn
 
     Protected Overridable Sub SaveCurrentSelection()
         If dgvResult.SelectedRows.Count > 0 Then
-            Me.m_strColumnName = dgvResult.CurrentRow.Cells(Me.colColumnName.DisplayIndex).Value.ToString
+            Me.m_strColumnName = dgvResult.SelectedRows.Item(0).Cells(Me.colColumnName.DisplayIndex).Value.ToString
         End If
     End Sub
 
