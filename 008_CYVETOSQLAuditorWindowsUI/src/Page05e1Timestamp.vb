@@ -79,6 +79,7 @@ Public Class Page05e1Timestamp
             StatusControl1.StatusMessage = "Congratulations! Each table already has a Timestamp column."
         Else
             StatusControl1.Visible = False
+            grpTimestampColumnName.Visible = True
         End If
 
         radThisTable.Enabled = (myTables.Rows.Count > 0)
