@@ -150,12 +150,15 @@ Public Class PageQueryAnalyzer
     End Sub
 
     ''' <summary>
-    ''' Wraps a value in double quotes and escapes inner quotes with a backslash. Nothing
-    ''' becomes an empty pair. For example, ab"c becomes "ab\"c".
+    ''' Wraps a value in double quotes and escapes inner quotes with a backslash; backslashes
+    ''' before a quote or at the end are doubled. Nothing becomes an empty pair. For example,
+    ''' ab"c becomes "ab\"c" and pa\ becomes "pa\\".
     ''' </summary>
     Private Shared Function QuoteArgument(ByVal value As String) As String
         If value Is Nothing Then value = String.Empty
-        Return """" & value.Replace("""", "\""") & """"
+        Dim escaped As String = System.Text.RegularExpressions.Regex.Replace(value, "(\\*)""", "$1$1\""")
+        escaped = System.Text.RegularExpressions.Regex.Replace(escaped, "(\\+)$", "$1$1")
+        Return """" & escaped & """"
     End Function
 
     Private Sub RunScript()
@@ -202,9 +205,9 @@ Public Class PageQueryAnalyzer
         cnnStringArguments.Append(QuoteArgument(DatabaseName))
         cnnStringArguments.Append(" ")
 
-        ' This comparison is case-insensitive. Only SSPI selects -E; any other value sends the
+        ' This comparison is case-insensitive. SSPI, True or Yes selects -E; any other value sends the
         ' user name and password.
-        If isNT.ToUpper = "SSPI" Then
+        If isNT.ToUpper = "SSPI" OrElse isNT.ToUpper = "TRUE" OrElse isNT.ToUpper = "YES" Then
             cnnStringArguments.Append("-E")
         Else
             cnnStringArguments.Append("-U ")
