@@ -50,7 +50,7 @@ Public Class PageQueryLimitation
     End Sub
 
     Protected Overrides Sub Page_Enter()
-        MyBase.Page_Load()
+        MyBase.Page_Enter()
 
         Dim str As String = "Rule: "
         lnkTitle.Text = str & Rule.RuleTitle
