@@ -150,7 +150,7 @@ Friend Class QueryAnalysisForm
 		sArgs_.Append(QuoteArgument(database))
 		sArgs_.Append(" ")
 
-		If integrated.ToUpper = "SSPI" Then
+		If integrated.ToUpper = "SSPI" OrElse integrated.ToUpper = "TRUE" OrElse integrated.ToUpper = "YES" Then
 			sArgs_.Append("-E")
 		Else
 			sArgs_.Append("-U ")
@@ -224,9 +224,9 @@ Friend Class QueryAnalysisForm
      sArgs_.Append(QuoteArgument(database))
      sArgs_.Append(" ")
 
-		' Only SSPI, in any letter case, selects -E. Any other value, including True, sends
+		' SSPI, True or Yes, in any letter case, selects -E. Any other value sends
 		' the user ID and password.
-		If integrated.ToUpper = "SSPI" Then
+		If integrated.ToUpper = "SSPI" OrElse integrated.ToUpper = "TRUE" OrElse integrated.ToUpper = "YES" Then
 			sArgs_.Append("-E")
 		Else
 			sArgs_.Append("-U ")
