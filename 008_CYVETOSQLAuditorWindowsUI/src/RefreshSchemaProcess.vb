@@ -193,10 +193,10 @@ Public Class RefreshSchemaProcess
             Return True
         Catch ex As SqlClient.SqlException
             Select Case ex.Number
-                Case 17  'Server not found or SQL Server does not allow remote connections.
-                Case 233 'Connection to SQL Server'
-                Case 17142
-                    'An attempt to run a query failed because the service does not allow any more connections at this time.
+                Case 17, 233, 17142
+                    '17: Server not found or SQL Server does not allow remote connections.
+                    '233: Connection to SQL Server'
+                    '17142: An attempt to run a query failed because the service does not allow any more connections at this time.
                     strExceptionMessage = "Could not connect to SQL Server '" + serverName + "'" + Environment.NewLine + Environment.NewLine + _
                                         "Please check:" & Environment.NewLine & _
                                         "-  the service is running;" & Environment.NewLine & _
