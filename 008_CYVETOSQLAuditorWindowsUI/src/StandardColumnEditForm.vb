@@ -87,7 +87,8 @@ Public Class StandardColumnEditForm
 #End Region
    
     Private Sub txtColumnName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtColumnName.TextChanged
-        Me.dataEntryControl1.OKButtonEnabled = txtColumnName.Text.Trim.Length > 0
+        Me.dataEntryControl1.OKButtonEnabled = txtColumnName.Text.Trim.Length > 0 AndAlso _
+            Not (cmbDataType.Text.ToLower = "timestamp" AndAlso Not m_canBeTimestampDataType)
 
         If txtColumnName.Text.Trim.Length > 0 Then
             ErrorProvider1.SetError(txtColumnName, String.Empty)
@@ -125,7 +126,7 @@ Public Class StandardColumnEditForm
             dataEntryControl1.OKButtonEnabled = False
         Else
             ErrorProvider1.SetError(cmbDataType, String.Empty)
-            dataEntryControl1.OKButtonEnabled = True
+            dataEntryControl1.OKButtonEnabled = txtColumnName.Text.Trim.Length > 0
 
             If m_editType = EnumEditFormType.NewRecord Then
                 txtDefaultValue.Text = row.DefaultValue
