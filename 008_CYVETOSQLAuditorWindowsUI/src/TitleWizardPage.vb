@@ -22,6 +22,7 @@ Public Class TitleWizardPage
         Dim myBrush As New SolidBrush(Color.FromArgb(240, 241, 243))
         Dim myRectangle As New Rectangle(0, 0, Me.Width, 100)
         e.Graphics.FillRectangle(myBrush, myRectangle)
+        myBrush.Dispose()
 
         'draw the image
         Dim myImage As Image = My.Resources.SQLAuditorMessageResource.SQLAuditorLogo
@@ -40,6 +41,8 @@ Public Class TitleWizardPage
         ' and 98-100.
         e.Graphics.FillRectangle(myLBrush, myLBrush.Rectangle)
         e.Graphics.FillRectangle(myLGB, myLGB.Rectangle)
+        myLBrush.Dispose()
+        myLGB.Dispose()
 
         If Me.DesignMode Then
 
@@ -48,6 +51,7 @@ Public Class TitleWizardPage
             'backage markings
             e.Graphics.DrawLine(TopPen, 23, 100, 23, Me.Height)
             e.Graphics.DrawLine(TopPen, Me.Width - 23, 100, Me.Width - 23, Me.Height)
+            TopPen.Dispose()
 
         End If
 
