@@ -84,7 +84,7 @@ Public Class VerifyConnectionProcess
         Try
             cnn.ConnectionString = cnnBuilder.ConnectionString
             cnn.Open()
-            Me.m_isValid = True
+            Me.m_isValid = Not Me.m_isCanceled
         Catch argEx As ArgumentException
             Me.m_errorMessage = "Connection String parsing has failed:" + Environment.NewLine + argEx.Message + Environment.NewLine + "Please check your connection string and try again."
 
