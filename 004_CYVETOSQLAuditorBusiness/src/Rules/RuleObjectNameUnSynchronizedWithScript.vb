@@ -103,7 +103,8 @@ Namespace Rules
             Dim objViewOutOfSync As SQLSchemaView
             For Each objViewOutOfSync In objCurrentDB.Views
 
-                If Not objViewOutOfSync.Name.Trim = objViewOutOfSync.NameInSQLScript.Trim And InStr(objViewOutOfSync.NameInSQLScript, "dbo.", CompareMethod.Text) = 0 Then
+                If Not objViewOutOfSync.Name.Trim = objViewOutOfSync.NameInSQLScript.Trim And InStr(objViewOutOfSync.NameInSQLScript, "dbo.", CompareMethod.Text) = 0 And _
+                    objViewOutOfSync.NameInSQLScript <> String.Format("{0}.{1}", objViewOutOfSync.Owner, objViewOutOfSync.Name) Then
                     sSummary = "View object name [" & objViewOutOfSync.Name & "] does not match name [" & objViewOutOfSync.NameInSQLScript & "] in SQL script"
                     '' entered a temp hard coded objectID to insert
                     sSQL = "INSERT INTO tblReport (ObjectID, Name, CategoryID, Summary, RuleID) VALUES (" & 0 & ",'" & Replace(objViewOutOfSync.Name, "'", "''") & "'," & CategoryID.ToString() & ", '" & Replace(sSummary, "'", "''") & "','" & strRuleID & "')"
@@ -117,7 +118,8 @@ Namespace Rules
 
                 ' Unlike procedures and views, trigger names are compared without Trim, so
                 ' trailing spaces alone count as a mismatch.
-                If objTriggerOutOfSync.Name <> objTriggerOutOfSync.NameInSQLScript And InStr(objTriggerOutOfSync.NameInSQLScript, "dbo.", CompareMethod.Text) = 0 Then
+                If objTriggerOutOfSync.Name <> objTriggerOutOfSync.NameInSQLScript And InStr(objTriggerOutOfSync.NameInSQLScript, "dbo.", CompareMethod.Text) = 0 And _
+                    objTriggerOutOfSync.NameInSQLScript <> String.Format("{0}.{1}", objTriggerOutOfSync.Owner, objTriggerOutOfSync.Name) Then
                     sSummary = "Trigger object name [" & objTriggerOutOfSync.Name & "] does not match name [" & objTriggerOutOfSync.NameInSQLScript & "] in SQL script"
                     '' entered a temp hard coded objectID to insert
                     sSQL = "INSERT INTO tblReport (ObjectID, Name, CategoryID, Summary, RuleID) VALUES (" & 0 & ",'" & Replace(objTriggerOutOfSync.Name, "'", "''") & "'," & CategoryID.ToString() & ", '" & Replace(sSummary, "'", "''") & "','" & strRuleID & "')"
