@@ -152,14 +152,14 @@ Namespace Rules
                             Else
                                 script.AppendPrintStatement("Renaming " & type & " [" & name & "] to [" & renamed & "]")
                                 script.Append("--EXEC sp_depends '" & SqlLiteral(name) & "'" & Environment.NewLine)
-                                script.Append("EXEC sp_rename '" & SqlLiteral(name) & "', '" & SqlLiteral(renamed) & "'" & Environment.NewLine)
+                                script.Append("EXEC sp_rename '[" & SqlLiteral(BracketName(name)) & "]', '" & SqlLiteral(renamed) & "'" & Environment.NewLine)
                                 database.RenameObjectName(EDatabaseObject.Table, name, renamed)
                             End If
 
                         Case Else
                             script.AppendPrintStatement("Renaming " & type & " [" & name & "] to [" & renamed & "]")
                             script.Append("--EXEC sp_depends '" & SqlLiteral(name) & "'" & Environment.NewLine)
-                            script.Append("EXEC sp_rename '" & SqlLiteral(name) & "', '" & SqlLiteral(renamed) & "'" & Environment.NewLine)
+                            script.Append("EXEC sp_rename '[" & SqlLiteral(BracketName(name)) & "]', '" & SqlLiteral(renamed) & "'" & Environment.NewLine)
                     End Select
                 Next
 
