@@ -92,7 +92,7 @@ Namespace Rules
             Dim result As viewschemaColumnsDataSet.viewschemaColumnsRow
             For Each result In objResultTable.Rows
                 ' The script holds only SELECT statements; the user updates the data by hand.
-                strSQL = String.Format("SELECT * FROM [{0}] WHERE [{1}]=''", result.ObjectName, result.Name)
+                strSQL = String.Format("SELECT * FROM [{0}] WHERE [{1}]=''", result.ObjectName.Replace("]", "]]"), result.Name.Replace("]", "]]"))
                 objScript.AppendComment(String.Format("Column [{0}] of table [{1}]: {2} record{3}.", result.Name, _
                                         result.ObjectName, result.EmptyNotNULLStringCount, IIf(result.EmptyNotNULLStringCount > 1, "s", String.Empty)))
                 objScript.AppendLine(strSQL)
