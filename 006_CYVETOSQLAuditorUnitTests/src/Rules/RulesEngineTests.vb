@@ -79,6 +79,34 @@ Public Class RulesEngineTests
     End Sub
 
     <Test()> _
+    Public Sub EmptyStringCheckRulesReportCharColumnsWithoutConstraints()
+        ' Of each group of choices only the recommended rule is enabled.
+        Rule("RuleCharAllowNullNoEmptyString").Enabled = True
+        Rule("RuleCharNoEmptyStringCheckConstraint").Enabled = True
+        Assert.IsTrue(Run("RuleCharAllowNullNoEmptyString", "RuleCharNoEmptyStringCheckConstraint"))
+
+        ' The sample schema has no constraints; key and relationship columns are left out.
+        Assert.AreEqual(New String() {"Order Details", "Orders", "tblCustomers", "tblCustomers", "tblCustomers"}, ReportNames("RuleCharAllowNullNoEmptyString"))
+        Assert.AreEqual(New String() {"Orders", "tblCustomers"}, ReportNames("RuleCharNoEmptyStringCheckConstraint"))
+    End Sub
+
+    <Test()> _
+    Public Sub ConsistentKeyColumnIsLookedForOncePerTableWithTheChosenSuffix()
+        ' Read after the other tables' columns, as when one table's schema is read again.
+        clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO schemaColumns (ObjectOwner, ObjectName, Name, ObjectType, [Key], Datatype) VALUES ('dbo', 'tblCustomers', 'tblCustomersKey', 'Table', True, 'int')", CommandType.Text)
+        Dim keyRule As RuleColumnConsistentPrimaryKey = CType(Rule("RuleColumnConsistentPrimaryKey"), RuleColumnConsistentPrimaryKey)
+
+        Assert.IsTrue(Run("RuleColumnConsistentPrimaryKey"))
+        Assert.AreEqual(New String() {"Order Details", "Orders", "tblCustomers", "tblEmployeeTerritoriesHistory"}, ReportNames("RuleColumnConsistentPrimaryKey"))
+
+        keyRule.MyRuleOption.OtherSuffix = "Key"
+        keyRule.MyRuleOption.IsDefaultSuffix = False
+        Assert.IsTrue(Run("RuleColumnConsistentPrimaryKey"))
+        Assert.AreEqual(New String() {"Order Details", "Orders", "tblEmployeeTerritoriesHistory"}, ReportNames("RuleColumnConsistentPrimaryKey"))
+        Assert.AreEqual("Column [OrdersKey] does not exist.", clsLocalDataHandling.GetScalarFromAccessDB("SELECT Summary FROM tblReport WHERE Name = 'Orders'", CommandType.Text))
+    End Sub
+
+    <Test()> _
     Public Sub ChangedVoteMovesTheCount()
         Dim voted As SQLAuditorRuleBase = Rule("RuleTableMissingPrimaryKey")
         Dim agree As Integer = voted.AgreeTimes
