@@ -98,6 +98,7 @@ Namespace Schema
             Dim column As SQLSchemaColumn
 
             rdr = MyBase.GetSchemaDataReader(mstrSchemaSourceSQL)
+            Try
             ' Clearing first keeps a reload from appending duplicate columns.
             maylColumn.Clear()
 
@@ -153,7 +154,9 @@ Namespace Schema
                 maylColumn.Add(column)
             Loop
 
+            Finally
             rdr.Close()
+            End Try
 
             MyBase.mbolIsSchemaLoaded = True
             MyBase.mbolIsSchemaCurrent = True

@@ -178,6 +178,7 @@ Namespace Schema
             strSQL = strSQL + "ORDER BY [Name], [ColumnOrder]"
 
             rdr = Me.GetSchemaDataReader(strSQL)
+            Try
 
             ' Cleared so a reload replaces the entries instead of appending to them.
             maylIndex.Clear()
@@ -212,7 +213,9 @@ Namespace Schema
 
             End While
 
+            Finally
             rdr.Close()
+            End Try
 
             mbolIsSchemaLoaded = True
             mbolIsSchemaCurrent = True

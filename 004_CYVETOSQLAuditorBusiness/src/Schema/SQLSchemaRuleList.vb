@@ -76,6 +76,7 @@ Namespace Schema
 
         Protected Overrides Function LoadSchema() As Boolean
             Dim objReader As OleDbDataReader = GetSchemaDataReader("SELECT * FROM [schemaRules] ORDER BY [Name]")
+            Try
             ' Clearing first keeps a reload from duplicating rules.
             maylRule.Clear()
             Do While objReader.Read
@@ -89,7 +90,9 @@ Namespace Schema
                 objRule.Text = Convert.ToString(objReader.Item("Text"))
                 maylRule.Add(objRule)
             Loop
+            Finally
             objReader.Close()
+            End Try
 
             Me.mbolIsSchemaLoaded = True
             Me.mbolIsSchemaCurrent = True

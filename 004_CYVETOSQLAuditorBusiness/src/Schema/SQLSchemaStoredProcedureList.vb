@@ -85,6 +85,7 @@ Namespace Schema
 
         Protected Overrides Function LoadSchema() As Boolean
             Dim objReader As OleDbDataReader = GetSchemaDataReader("SELECT * FROM [schemaStoredProcedures] ORDER BY [Name]")
+            Try
             ' Clearing first keeps a reload from duplicating entries.
             maylStoredProcedure.Clear()
 
@@ -107,7 +108,9 @@ Namespace Schema
                 objStoredProcedure.SQLScript = Convert.ToString(objReader.Item("SQLScript"))
                 maylStoredProcedure.Add(objStoredProcedure)
             Loop
+            Finally
             objReader.Close()
+            End Try
 
             Me.mbolIsSchemaLoaded = True
             Me.mbolIsSchemaCurrent = True

@@ -99,6 +99,7 @@ Namespace Schema
 
         Protected Overrides Function LoadSchema() As Boolean
             Dim objReader As OleDbDataReader = GetSchemaDataReader("SELECT * FROM [" & mstrSchemaSourceSQL & "] ORDER BY [Name]")
+            Try
             ' Clearing first keeps a reload from duplicating tables.
             maylTable.Clear()
             Do While objReader.Read
@@ -116,7 +117,9 @@ Namespace Schema
                 objTable.ParentDatabase = Me.mParentDatabase
                 maylTable.Add(objTable)
             Loop
+            Finally
             objReader.Close()
+            End Try
 
             Me.mbolIsSchemaLoaded = True
             Me.mbolIsSchemaCurrent = True

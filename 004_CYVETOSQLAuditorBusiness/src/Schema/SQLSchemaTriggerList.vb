@@ -90,6 +90,7 @@ Namespace Schema
 
             'Get the store
             rdr = GetSchemaDataReader("SELECT * FROM [schemaTriggers] ORDER BY [TriggerName]")
+            Try
 
             ' Clearing before the read makes a reload replace the earlier triggers.
             maylTrigger.Clear()
@@ -122,7 +123,9 @@ Namespace Schema
 
             End While
 
+            Finally
             rdr.Close()
+            End Try
 
             ' These flags are reached only after the reader has been read to the end and closed.
             mbolIsSchemaLoaded = True

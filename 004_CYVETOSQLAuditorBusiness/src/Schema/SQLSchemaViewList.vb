@@ -88,6 +88,7 @@ Namespace Schema
 
             ' Rows are sorted by Name, so the integer indexer and enumeration follow that order.
             rdr = GetSchemaDataReader("SELECT * FROM [schemaViews] ORDER BY [Name]")
+            Try
 
             ' Clearing first makes a reload replace the earlier views instead of adding to them.
             maylView.Clear()
@@ -110,7 +111,9 @@ Namespace Schema
 
             End While
 
+            Finally
             rdr.Close()
+            End Try
 
             ' The flags are set only after every row has been read. If reading throws, this line
             ' is not reached.
