@@ -1,0 +1,48 @@
+Imports NUnit.Framework
+Imports CYVETO.SQLAuditor.Business
+
+Namespace Functional
+''' <summary>
+''' Scripts that rules build from the schema kept in a copy of the local data file.
+''' </summary>
+<TestFixture()> _
+Public Class SchemaScriptTests
+    Inherits DataFileFixture
+
+    <Test()> _
+    Public Sub ViewsOfAnotherOwnerAreRecreatedUnderDboFromTheirStoredScripts()
+        ' A one-line header whose select list holds a qualified column, and a view renamed on the
+        ' server, whose script still holds its former name.
+        clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [schemaViews] ([Owner], [Name], [CreateDate], [SQLScript], [Verified], [ViewProblem]) " & _
+            "VALUES ('sales', 'vwOrders', #2002-06-01#, 'CREATE VIEW sales.vwOrders AS SELECT o.OrderID FROM dbo.Orders o', True, '')", CommandType.Text)
+        clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [schemaViews] ([Owner], [Name], [CreateDate], [SQLScript], [Verified], [ViewProblem]) " & _
+            "VALUES ('sales', 'Client List', #2002-06-01#, 'CREATE VIEW [sales].[Customer Names] AS SELECT CompanyName FROM dbo.tblCustomers', True, '')", CommandType.Text)
+
+        Dim script As String = Rule("RuleObjectIsOwnedByDbo").ScriptGenerate()
+
+        StringAssert.Contains("CREATE VIEW dbo.vwOrders AS SELECT o.OrderID FROM dbo.Orders o", script)
+        StringAssert.Contains("CREATE VIEW [dbo].[Client List] AS SELECT CompanyName FROM dbo.tblCustomers", script)
+    End Sub
+
+    <Test()> _
+    Public Sub StandardRowguidColumnIsAddedAsRowGuidButAlteredWithout()
+        clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [tblOptionStandardColumns] ([ColumnName], [Datatype], [DefaultValue], [AllowNulls], [Description], [WithCheck], [DataLength]) " & _
+            "VALUES ('rowguid', 'uniqueidentifier', '(newid())', False, '', False, 16)", CommandType.Text)
+        ' Orders holds a rowguid column of another type, which is altered; the other three tables
+        ' get the column added.
+        clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [schemaColumns] ([ObjectOwner], [ObjectName], [Name], [ObjectType], [Key], [Datatype], [Length], [Precision], [Scale], [Allow_Nulls], " & _
+            "[Default_Value], [Default_Object], [Default_Owner], [Rule], [Rule_Owner], [Identity], [Identity_Seed], [Identity_Increment], [Is_RowGUID], [Formula], [Collation], [Description], [Order], " & _
+            "[RecCount], [UniqueCount], [UniquePercentage], [IsClusteredIndexCandidate], [EmptyNotNULLStringCount]) " & _
+            "VALUES ('dbo', 'Orders', 'rowguid', 'Table', False, 'int', 4, 10, 0, False, '', False, '', '', '', False, 0, 0, False, '', '', '', 6, 3, 3, 100, False, 0)", CommandType.Text)
+
+        Dim script As String = Rule("RuleTableMissingStandardColumns").ScriptGenerate()
+
+        StringAssert.Contains("ALTER COLUMN [rowguid] uniqueidentifier NOT NULL", script)
+        ' One ROWGUIDCOL for each ADD, and none for the ALTER COLUMN.
+        Assert.AreEqual(3, script.Split(New String() {"ADD [rowguid]"}, StringSplitOptions.None).Length - 1)
+        Assert.AreEqual(3, script.Split(New String() {"ROWGUIDCOL"}, StringSplitOptions.None).Length - 1)
+    End Sub
+
+End Class
+
+End Namespace
