@@ -58,6 +58,47 @@ Namespace UnitTests
             End Using
         End Sub
 
+        <Test()> _
+        Public Sub DetailsPageRefusesShortPasswordAndTakesLongerOne()
+            Using wizard As New WizardForm(NewRegistration(10))
+                wizard.Show()
+                Dim page As New ctl05Details1
+                wizard.PushPage(page)
+                For Each box As TextBox In New TextBox() {page.txtFirstName, page.txtLastName, page.txtIndustry, page.txtState, page.txtCountry}
+                    box.Text = "x"
+                Next
+
+                page.txtPassword.Text = "abc"
+                page.txtReEnter.Text = "abc"
+                Assert.IsFalse(page.Valid(), "a password of 3 characters")
+
+                page.txtPassword.Text = "abcd"
+                page.txtReEnter.Text = "abcd"
+                Assert.IsTrue(page.Valid(), "a password of 4 characters")
+            End Using
+        End Sub
+
+        <Test()> _
+        Public Sub PaymentPageKeepsTheMethodPickedWithoutAndWithAClick()
+            Dim reg As Registration = NewRegistration(10)
+            reg.ProductInfo = New CYVETOWebService.Product
+            Using wizard As New WizardForm(reg)
+                wizard.Show()
+                Dim page As New ctl08Payment
+                wizard.PushPage(page)
+
+                ' Picked with the keyboard, before the combo is ever clicked.
+                page.cboPaymentType.SelectedIndex = 2
+                Assert.AreEqual("Cheque", page.cboPaymentType.SelectedItem)
+                Assert.IsTrue(page.txtAusChequeDetails.Visible)
+
+                ' A click on the combo once a method is chosen.
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(page.cboPaymentType, New Object() {EventArgs.Empty})
+                Assert.AreEqual("Cheque", page.cboPaymentType.SelectedItem)
+                Assert.IsTrue(page.txtAusChequeDetails.Visible)
+            End Using
+        End Sub
+
     End Class
 
 End Namespace
