@@ -110,9 +110,12 @@ Friend Class QueryAnalysisForm
 			value = String.Empty
 		End If
 		' Wraps the value in double quotes and backslash-escapes inner quotes so that spaces
-		' stay in one argument, e.g. my "db" becomes "my \"db\"". Nothing becomes "", so the
-		' flag still gets a value.
-		Return """" & value.Replace("""", "\""") & """"
+		' stay in one argument, e.g. my "db" becomes "my \"db\"". Backslashes before a quote or
+		' at the end are doubled, e.g. pa\ becomes "pa\\". Nothing becomes "", so the flag
+		' still gets a value.
+		Dim escaped As String = System.Text.RegularExpressions.Regex.Replace(value, "(\\*)""", "$1$1\""")
+		escaped = System.Text.RegularExpressions.Regex.Replace(escaped, "(\\+)$", "$1$1")
+		Return """" & escaped & """"
 	End Function
 
 	Private Sub btnQueryAnalyzer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQueryAnalyzer.Click
