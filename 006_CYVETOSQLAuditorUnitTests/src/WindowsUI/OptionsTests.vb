@@ -119,6 +119,45 @@ Public Class OptionsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The edit form of the tab's New button, while the sample already has a timestamp column: OK
+    ''' stays off for a type picked before any name, and for a second timestamp once it is named.
+    ''' </summary>
+    <Test()> _
+    Public Sub NewStandardColumnNeedsANameAndNoSecondTimestamp()
+        Dim dataFile As String = DataFileFixture.CopyDataFile()
+        DataFileFixture.UseDataFile(dataFile)
+        Configuration.IsNoDatabaseSelected = True
+        Dim okEnabled As New List(Of Boolean)
+        Dim form As New NewOptionsForm
+        Dim timer As New Timer With {.Interval = 300}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.OfType(Of StandardColumnEditForm)().ToArray()
+                                       Dim dataType As ComboBox = CType(f.Controls.Find("cmbDataType", True)(0), ComboBox)
+                                       dataType.SelectedItem = "char"
+                                       okEnabled.Add(ButtonOf(f, "OK").Enabled)
+                                       dataType.SelectedItem = "timestamp"
+                                       f.Controls.Find("txtColumnName", True)(0).Text = "RowVersion"
+                                       okEnabled.Add(ButtonOf(f, "OK").Enabled)
+                                       ButtonOf(f, "Cancel").PerformClick()
+                                   Next
+                               End Sub
+        AddHandler form.Shown, Sub()
+                                   CType(form.Controls.Find("dgdUserDefinedNamingConvention", True)(0), TabControl).SelectedTab = CType(form.Controls.Find("tpgStandardColumn", True)(0), TabPage)
+                                   CType(form.Controls.Find("btnNewStandardColumn", True)(0), Button).PerformClick()
+                                   ButtonOf(form, "Cancel").PerformClick()
+                               End Sub
+        timer.Start()
+        Try
+            form.ShowDialog()
+        Finally
+            timer.Stop()
+            CYVETOGeneral.RuleCollection = Nothing
+            IO.File.Delete(dataFile)
+        End Try
+        CollectionAssert.AreEqual(New Boolean() {False, False}, okEnabled)
+    End Sub
+
     <Test()> _
     Public Sub LoginAndWebRegistrationAreRefusedByTheLicenceServer()
         Using standIn As New StandInDomain("CYVETO.Registration.WebService", "RegistrationWebService/Registration_v2.asmx")
