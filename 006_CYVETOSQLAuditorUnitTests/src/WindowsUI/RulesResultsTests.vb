@@ -34,6 +34,20 @@ Public Class RulesResultsTests
         Assert.AreEqual(2, CYVETOGeneral.RuleCollection.RuleTableForDisplay.Select("Problems > 0").Length)
     End Sub
 
+    ''' <summary>The rules page, sorted by a column header, describes the rule of the row clicked.</summary>
+    <Test()> _
+    Public Sub SortedRulesPageDescribesTheClickedRow()
+        Dim page As Page05a1DatabaseOptimization = CType(WizardsTests.Startup("Page05a1DatabaseOptimization"), Page05a1DatabaseOptimization)
+        Dim grid As DataGridView = CType(GetType(Page05a1DatabaseOptimization).GetProperty("dgvRule", WizardsTests.Members).GetValue(page, Nothing), DataGridView)
+        Dim title As DataGridViewColumn = CType(GetType(Page05a1DatabaseOptimization).GetProperty("colRuleTitle", WizardsTests.Members).GetValue(page, Nothing), DataGridViewColumn)
+        grid.Sort(title, System.ComponentModel.ListSortDirection.Descending)
+        grid.CurrentCell = Nothing
+        grid.CurrentCell = grid.Rows(0).Cells(title.Index)
+
+        Dim description As RichTextBox = CType(GetType(Page05a1DatabaseOptimization).GetProperty("txtDescription", WizardsTests.Members).GetValue(page, Nothing), RichTextBox)
+        StringAssert.StartsWith("Rule " & grid.Rows(0).Cells(title.Index).Value.ToString() & ":", description.Text)
+    End Sub
+
     ''' <summary>The data set that the report form hands to the report: one rule's rows, or all of them.</summary>
     <Test()> _
     Public Sub ReportFormReportsTheRuleRowsAndReportAllEveryRow()
