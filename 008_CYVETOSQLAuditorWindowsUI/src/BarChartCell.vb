@@ -182,14 +182,20 @@ Public Class BarChartCell : Inherits DataGridViewImageCell
     Else
       ' If out of range just draw a rectangle
       drawRectangle = New Rectangle(2, 2, bitmap.Width - 4, bitmap.Height - 4)
-      graphic.FillRectangle(New SolidBrush(fillFrom), drawRectangle)
+      Using rangeBrush As New SolidBrush(fillFrom)
+        graphic.FillRectangle(rangeBrush, drawRectangle)
+      End Using
 
       ' Fill outside of range with blank values
       Dim rectangle As Rectangle = New Rectangle(0, 0, OwningColumn.Width, OwningRow.Height)
       If Me.Selected Then
-        graphic.FillRectangle(New SolidBrush(cellStyle.SelectionBackColor), rectangle)
+        Using selectionBrush As New SolidBrush(cellStyle.SelectionBackColor)
+          graphic.FillRectangle(selectionBrush, rectangle)
+        End Using
       Else
-        graphic.FillRectangle(New SolidBrush(cellStyle.BackColor), rectangle)
+        Using backBrush As New SolidBrush(cellStyle.BackColor)
+          graphic.FillRectangle(backBrush, rectangle)
+        End Using
       End If
 
       '--------------------------------------------
@@ -198,12 +204,16 @@ Public Class BarChartCell : Inherits DataGridViewImageCell
       If doubleValue < 0 Then
         ' Only -2 means loading; any other negative value leaves the cell blank.
         If doubleValue = -2 Then
-          graphic.DrawString("Loading...", cellStyle.Font, New SolidBrush(FillFromColor), rectangle, strFormat)
+          Using loadingBrush As New SolidBrush(FillFromColor)
+            graphic.DrawString("Loading...", cellStyle.Font, loadingBrush, rectangle, strFormat)
+          End Using
         End If
 
       Else
         ' With an empty Format this draws "0".
-        graphic.DrawString(0R.ToString(cellStyle.Format), cellStyle.Font, New SolidBrush(cellStyle.ForeColor), rectangle, strFormat)
+        Using textBrush As New SolidBrush(cellStyle.ForeColor)
+          graphic.DrawString(0R.ToString(cellStyle.Format), cellStyle.Font, textBrush, rectangle, strFormat)
+        End Using
       End If
     End If
 
