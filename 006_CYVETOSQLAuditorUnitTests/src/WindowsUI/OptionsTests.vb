@@ -159,6 +159,48 @@ Public Class OptionsTests
     End Sub
 
     <Test()> _
+    Public Sub PopularityOfRuleWithoutVotesShowsZeroPercent()
+        Dim dataFile As String = DataFileFixture.CopyDataFile()
+        DataFileFixture.UseDataFile(dataFile)
+        Configuration.IsNoDatabaseSelected = True
+        Try
+            Using form As New NewOptionsForm
+                form.Show()
+                ' The data file holds no votes, so every rule counts 1 selection in 0 votes.
+                StringAssert.StartsWith(String.Format("Popularity: {0} Agreement (1 in 0)", 0.0.ToString("P2")), form.Controls.Find("lblPopularityNotAllowNull", True)(0).Text)
+            End Using
+        Finally
+            CYVETOGeneral.RuleCollection = Nothing
+            IO.File.Delete(dataFile)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The custom date range: a relative start before a fixed end is accepted whatever the hidden
+    ''' start picker holds, and Reset to Default gives the widest fixed range.
+    ''' </summary>
+    <Test()> _
+    Public Sub CustomDateRangeTakesRelativeStartAndResetsToWidestRange()
+        Configuration.IsCustomDateTimeValidationSelected = True
+        Configuration.DateFrom = "-60"
+        Configuration.DateTo = Date.Today.AddDays(-30).ToShortDateString()
+        Try
+            Using form As New DateDataEditForm
+                form.Show()
+                Assert.AreEqual("From 60 days in the past To " & Configuration.DateTo, form.Controls.Find("txtCustomDateData", True)(0).Text)
+
+                CType(form.Controls.Find("btnDefault", True)(0), Button).PerformClick()
+                Assert.IsTrue(CType(form.Controls.Find("radDateStartStatic", True)(0), RadioButton).Checked)
+                Assert.AreEqual(Configuration.MaxValueOfSmallDateTime, CType(form.Controls.Find("dtpicketDateEndStatic", True)(0), DateTimePicker).Value)
+            End Using
+        Finally
+            Configuration.IsSmallDateTimeValidationSelected = True
+            Configuration.DateFrom = Configuration.DateFromDefaultValue
+            Configuration.DateTo = Configuration.DateToDefaultValue
+        End Try
+    End Sub
+
+    <Test()> _
     Public Sub LoginAndWebRegistrationAreRefusedByTheLicenceServer()
         Using standIn As New StandInDomain("CYVETO.Registration.WebService", "RegistrationWebService/Registration_v2.asmx")
             Dim result() As String = standIn.Create(Of Runner)().LoginThenRegister().Split(","c)

@@ -62,6 +62,21 @@ Public Class WizardsTests
         Return CType(GetType(PageQueryAnalyzer).GetProperty("txtScript", Members).GetValue(analyzer, Nothing), TextBox).Text
     End Function
 
+    ''' <summary>The tasks page, reached with a web-link task remembered, then a task without a link chosen.</summary>
+    <Test()> _
+    Public Sub TasksPageReselectsTheRememberedTaskAndShowsEachTasksOwnDetails()
+        Dim page As Page04JobSelection = CType(Startup("Page04JobSelection"), Page04JobSelection)
+        GetType(Page04JobSelection).GetField("LastSelectNodeText", Members).SetValue(Nothing, "SQL Auditor Rules")
+        Assert.IsTrue(page.SetNextPage(New WizardButtonClickedEventArgs))
+        Dim tree As TreeView = CType(GetType(Page04JobSelection).GetProperty("trvWizards", Members).GetValue(page, Nothing), TreeView)
+        Assert.AreEqual("SQL Auditor Rules", tree.SelectedNode.Text)
+        Assert.AreEqual(Color.Blue, tree.SelectedNode.ForeColor)
+
+        tree.SelectedNode = tree.Nodes(0).Nodes(0)
+        Assert.AreEqual("Runs the selected rules over the schema and shows what each found.", page.Controls.Find("lblDescription", True)(0).Text)
+        Assert.AreEqual(String.Empty, page.Controls.Find("lblDetails", True)(0).Text)
+    End Sub
+
     <Test()> _
     Public Sub PrimaryKeyWizardScriptsTheChosenColumn()
         Dim column As String = CandidateColumn(New PrimaryKeyStrategy, "Order Details")
