@@ -175,8 +175,7 @@ Public Class RuleCheckInvalidCharactersInData
                         Continue For
                     End If
                     cmdSQL.CommandText = cmdText
-                    Dim objNum As Object = cmdSQL.ExecuteScalar()
-                    Dim num As Integer = SQLAuditor.Common.IntegerHelper.Parse(objNum.ToString, 0)
+                    Dim num As Integer = SQLAuditor.Common.IntegerHelper.Parse(cmdSQL.ExecuteScalar().ToString, 0)
                     If num > 0 Then
                         tableHit = True
                         ' ObjectName holds the column and ParentName holds [owner].[name];
