@@ -209,7 +209,7 @@ Namespace Rules
                     End Try
                     ' Only the date part is written, so offset 0 gives midnight today, while the
                     ' report used the current time.
-                    tmpDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, CInt(dateoffset), Microsoft.VisualBasic.Now)
+                    tmpDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, dateoffset, Microsoft.VisualBasic.Now)
                     dateFrom = tmpDate.ToString(strDateFormat)
                 End If
                 If IsDate(strDateTo) Then
@@ -224,7 +224,7 @@ Namespace Rules
                     Catch ex As Exception
                         dateOffset = 1
                     End Try
-                    tmpDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, CInt(dateOffset), Microsoft.VisualBasic.Now)
+                    tmpDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, dateOffset, Microsoft.VisualBasic.Now)
                     dateTo = tmpDate.ToString(strDateFormat)
                 End If
 

@@ -49,7 +49,7 @@ Public Class RuleTableMissingTimestamp
         Dim strDefautTimeStampFieldName As String
         ' The column name comes from local settings, with a fallback default. It is written
         ' without brackets, unlike the table name.
-        strDefautTimeStampFieldName = Convert.ToString(clsLocalDataHandling.AppSettingsSelect(TIMESTAMP_COLUMN_NAME, TIMESTAMP_COLUMN_NAME_DEFAULT))
+        strDefautTimeStampFieldName = clsLocalDataHandling.AppSettingsSelect(TIMESTAMP_COLUMN_NAME, TIMESTAMP_COLUMN_NAME_DEFAULT)
 
         sqlScriptBuilder.AppendHeader(RuleTitle, ScriptActionDescription, Nothing, True)
 
