@@ -187,8 +187,6 @@ Public Class SQLSchemaObjectBase
 	''' </summary>
 	Public Function GetNameFromSQLScript(ByVal strScript As String, ByVal objectType As DatabaseObjectType, ByVal strOwner As String) As String
 		Dim strName As String
-		Dim strProcName As String
-		Dim strOwnerName As String
 		Dim strRegex As String
 		Dim strPattern As String
 		Dim r As Regex
@@ -204,8 +202,6 @@ Public Class SQLSchemaObjectBase
 		'	not have a comment (as we've removed them already)
 		strSQLScript = strSQLScript.Replace("@", Environment.NewLine)
 
-		strProcName = "procname"
-		strOwnerName = "owner"
 		strPattern = String.Empty
 		strRegex = String.Empty
 
@@ -278,7 +274,6 @@ Public Class SQLSchemaObjectBase
 		Dim strNewScript As String
 		Dim intFirstSegStart As Integer
 		Dim strProcName As String
-		Dim strOwnerName As String
 		Dim strStringDelimeter As String
 		Dim strPattern As String
 		Dim r As Regex
@@ -286,7 +281,6 @@ Public Class SQLSchemaObjectBase
 		Dim intEndOffset As Integer
 
 		strProcName = "procname"
-		strOwnerName = "owner"
 		strStringDelimeter = "bracket"
 
 		strPattern = "\bCREATE\s+PROC(?:EDURE)?\s+(?:(?:\[|"")?(?<owner>[^""\]\r\n]+)(?:""|\])?\.)?(?:(?<bracket>\[|"")?(?<procname>[^""\]\r\n]+)(?:""|\])?)"
@@ -341,7 +335,6 @@ Public Class SQLSchemaObjectBase
 		Dim strProcNameRegex As String
 		Dim r As Regex
 		Dim objMatches As MatchCollection
-		Dim intFoundPosition As Integer
 
 
 		strProcName = "procname"
@@ -366,7 +359,6 @@ Public Class SQLSchemaObjectBase
 		strNewScript = String.Empty
 		For Each Match In objMatches
 			If Match.Groups(strProcName).Success Then
-				intFoundPosition = Match.Groups(strProcName).Index
 				strNewScript = strNewScript & fullScript.Substring(intFirstSegStart, Match.Groups(strProcName).Index - intFirstSegStart) & newName
 				' A name with a space is captured only up to the space, so the old name's length
 				' is skipped instead. For example, "[My Proc]" captures "My" (2 chars), skipping 7
@@ -388,11 +380,8 @@ Public Class SQLSchemaObjectBase
 		'	on the code that has been changed as the Owner may not be the first token in the script
 		If newOwner <> String.Empty Then
 			fullScript = strNewScript
-			Dim r1 As Regex
 			Dim objMatches1 As MatchCollection
 			Dim Match1 As System.Text.RegularExpressions.Match
-			Dim intFoundPosition1 As Integer
-			r1 = New Regex(strProcNameRegex, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
 			objMatches1 = r.Matches(fullScript)
 
 			' Both the segment start and the output restart because this pass copies from the
@@ -401,7 +390,6 @@ Public Class SQLSchemaObjectBase
 			strNewScript = String.Empty
 			For Each Match1 In objMatches1
 				If Match1.Groups(strOwnerName).Success Then
-					intFoundPosition1 = Match1.Groups(strOwnerName).Index
 					strNewScript = strNewScript & fullScript.Substring(intFirstSegStart, Match1.Groups(strOwnerName).Index - intFirstSegStart) & newOwner
 					intFirstSegStart = Match1.Groups(strOwnerName).Index + Match1.Groups(strOwnerName).Length
 				End If
