@@ -872,12 +872,12 @@ Public Class Configuration
         Get
             Dim TempValue As Object = ConfigurationManager.Items(EConfigurationFields.IngoreRuleVoteForm.ToString)
             If IsNullObject(TempValue) Then
-                Return True
+                Return IngoreRuleVoteFormDefaultValue
             Else
                 Try
                     Return CType(TempValue, Boolean)
                 Catch ex As Exception
-                    Return True
+                    Return IngoreRuleVoteFormDefaultValue
                 End Try
             End If
         End Get
