@@ -43,15 +43,15 @@ Public Class SQLAuditorRegexTests
         Dim scriptSource3, scriptFinal3 As String
         ' The bracketed name itself contains " as" and the owner has spaces inside its brackets,
         ' so the whole bracketed text must be treated as the name and not cut at the AS keyword.
-        scriptSource3 = String.Format("CREATE PROCEDURE [ dbo ].[spname as] AS")
-        scriptFinal3 = String.Format("CREATE PROCEDURE [ dbo ].[procspname as] AS")
+        scriptSource3 = "CREATE PROCEDURE [ dbo ].[spname as] AS"
+        scriptFinal3 = "CREATE PROCEDURE [ dbo ].[procspname as] AS"
         result = obj.ReplaceObjectName(DatabaseObjectType.StoredProcedure, scriptSource3, "spname as", "procspname as")
         Assert.AreEqual(result, scriptFinal3, String.Format("{0} change to {1}: mismatch.", scriptSource3, scriptFinal3))
 
         Dim scriptSource4, scriptFinal4 As String
         '*** Change from spname to procspname, from square bracket to quotes and vice versa 
-        scriptSource4 = String.Format("CREATE PROCEDURE [ dbo ]." & """" & "spname as our" & """" & " AS")
-        scriptFinal4 = String.Format("CREATE PROCEDURE [ dbo ]." & """" & "procspname as our" & """" & " AS")
+        scriptSource4 = "CREATE PROCEDURE [ dbo ]." & """" & "spname as our" & """" & " AS"
+        scriptFinal4 = "CREATE PROCEDURE [ dbo ]." & """" & "procspname as our" & """" & " AS"
         result = obj.ReplaceObjectName(DatabaseObjectType.StoredProcedure, scriptSource4, "spname as our", "procspname as our")
         Assert.AreEqual(result, scriptFinal4, String.Format("{0} change to {1}: mismatch.", scriptSource4, scriptFinal4))
 
