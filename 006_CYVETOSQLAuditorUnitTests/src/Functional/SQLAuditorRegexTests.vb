@@ -31,7 +31,7 @@ Public Class SQLAuditorRegexTests
 
         '*** change store procedure header from sp_ to proc_
         '*** Change from spname to procspname, from space to return new line
-        Dim scriptSource1, scriptSource2 As String
+        Dim scriptSource1 As String
         Dim scriptFinal1 As String
         ' The line break directly after the closing bracket checks that a newline, not only a
         ' space, can end the name.
