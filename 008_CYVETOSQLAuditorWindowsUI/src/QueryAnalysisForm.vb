@@ -161,9 +161,9 @@ Friend Class QueryAnalysisForm
 			sArgs_.Append(" -P ")
 			sArgs_.Append(QuoteArgument(pwd))
 		End If
-		' The -f switch is added for every version result except 3, the same rule as in
+		' The -f switch is added for every version except SQL Server 2005, the same rule as in
 		' RunScript.
-		If CYVETO.SQLAuditor.Business.clsLocalDataHandling.GetSQLServerVersion(CYVETO.SQLAuditor.Business.WorkingDatabaseSettings.CnnString) <> 3 Then
+		If CYVETO.SQLAuditor.Business.clsLocalDataHandling.GetSQLServerVersion(CYVETO.SQLAuditor.Business.WorkingDatabaseSettings.CnnString) <> Global.Microsoft.ApplicationBlocks.Data.SqlHelper.SQLServerVersion.SQLServer2005 Then
 			sArgs_.Append(" -f")
 		End If
 		sArgs_.Append(" ")
@@ -237,8 +237,8 @@ Friend Class QueryAnalysisForm
 			sArgs_.Append(" -P ")
 			sArgs_.Append(QuoteArgument(pwd))
 		End If
-		' The -f switch is added for every version result except 3.
-		If CYVETO.SQLAuditor.Business.clsLocalDataHandling.GetSQLServerVersion(CYVETO.SQLAuditor.Business.WorkingDatabaseSettings.CnnString) <> 3 Then
+		' The -f switch is added for every version except SQL Server 2005.
+		If CYVETO.SQLAuditor.Business.clsLocalDataHandling.GetSQLServerVersion(CYVETO.SQLAuditor.Business.WorkingDatabaseSettings.CnnString) <> Global.Microsoft.ApplicationBlocks.Data.SqlHelper.SQLServerVersion.SQLServer2005 Then
 			sArgs_.Append(" -f")
 		End If
 		sArgs_.Append(" ")
