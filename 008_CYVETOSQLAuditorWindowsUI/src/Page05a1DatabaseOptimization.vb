@@ -264,7 +264,7 @@ Partial Public Class Page05a1DatabaseOptimization
         End If
     End Sub
 
-    Private Sub dgvResultCellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvRule.CellContentClick
+    Private Sub dgvRule_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvRule.CellContentClick
         If e.RowIndex < 0 Then
             Exit Sub
         End If
