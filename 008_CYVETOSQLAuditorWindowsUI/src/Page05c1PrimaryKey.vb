@@ -250,8 +250,8 @@ Public Class Page05c1PrimaryKey
     End Sub
 #End Region
 
-#Region "Private Sub Page05d3ClusteredIndexScript_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load"
-    Private Sub Page05d3ClusteredIndexScript_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+#Region "Private Sub Page05c1PrimaryKey_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load"
+    Private Sub Page05c1PrimaryKey_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lvwTableList.Select()
     End Sub
 #End Region
