@@ -134,11 +134,11 @@ Public Class Page05d2ClusteredIndexColumn
         End If
     End Sub
 
-    Private Sub Page05d3ClusteredIndexScript_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Page05d2ClusteredIndexColumn_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         dgvResult.Select()
     End Sub
 
-    Private Sub dataGridView1_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgvResult.CellFormatting
+    Private Sub dgvResult_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgvResult.CellFormatting
         Dim _IsCandidate As Boolean
         Dim _bln As Boolean
 
@@ -161,7 +161,7 @@ Public Class Page05d2ClusteredIndexColumn
     End Sub
 
 
-    Private Sub dataGridView1_CellChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvResult.CurrentCellChanged
+    Private Sub dgvResult_CurrentCellChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvResult.CurrentCellChanged
         'Check if the row is selected.
         'If nothing selected we disable the next button.
         If Not dgvResult.CurrentRow Is Nothing Then
@@ -238,7 +238,7 @@ Public Class Page05d2ClusteredIndexColumn
         ' after each recalculation.
         dtbColumnList.AcceptChanges()
         'refresh the grid view
-        dataGridView1_CellChanged(dgvResult, Nothing)
+        dgvResult_CurrentCellChanged(dgvResult, Nothing)
     End Sub
 
     Private Function GetPercentageValue(ByVal str As String) As Integer
@@ -262,7 +262,7 @@ Public Class Page05d2ClusteredIndexColumn
         End If
     End Function
 
-    Private Sub TxtFrom_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFrom.KeyPress, txtTo.KeyPress
+    Private Sub txtFrom_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFrom.KeyPress, txtTo.KeyPress
 
         ' Control keys such as backspace and the percent sign pass through, and any other
         ' non-digit key is swallowed. Pasted text raises no KeyPress, so TextChanged still checks
@@ -364,7 +364,7 @@ Public Class Page05d2ClusteredIndexColumn
 
         ' This recomputes the Next button state from the current selection on entry. The handler
         ' ignores its arguments, so passing Nothing is fine.
-        Me.dataGridView1_CellChanged(Nothing, Nothing)
+        Me.dgvResult_CurrentCellChanged(Nothing, Nothing)
     End Sub
 
 #End Region
