@@ -177,12 +177,12 @@ Public Class PageQueryAnalyzer
 
         ' Missing keys come back as empty strings, so an absent server or catalog is still
         ' passed as "".
-        Dim cnnString2 As CYVETO.Framework.Data.ConnectionString = New CYVETO.Framework.Data.ConnectionString(WorkingDatabaseSettings.CnnString)
-        isNT = cnnString2.PropertyValue("Integrated Security", String.Empty)
-        UserName = cnnString2.PropertyValue("User ID", String.Empty)
-        Password = cnnString2.PropertyValue("Password", String.Empty)
-        Server = cnnString2.PropertyValue("Data Source", String.Empty)
-        DatabaseName = cnnString2.PropertyValue("Initial Catalog", String.Empty)
+        Dim cnnString As CYVETO.Framework.Data.ConnectionString = New CYVETO.Framework.Data.ConnectionString(WorkingDatabaseSettings.CnnString)
+        isNT = cnnString.PropertyValue("Integrated Security", String.Empty)
+        UserName = cnnString.PropertyValue("User ID", String.Empty)
+        Password = cnnString.PropertyValue("Password", String.Empty)
+        Server = cnnString.PropertyValue("Data Source", String.Empty)
+        DatabaseName = cnnString.PropertyValue("Initial Catalog", String.Empty)
 
         ' GetEnvironmentVariable returns Nothing when TEMP is unset. The VB string comparison
         ' treats Nothing as equal to String.Empty, so the startup folder is used in that case.
