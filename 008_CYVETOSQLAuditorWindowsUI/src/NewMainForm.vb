@@ -423,9 +423,8 @@ Public Class NewMainForm
         ' Every entry in mWizard must be a ToolStripMenuItem, because a separator would fail
         ' this loop's cast. mWizard must also exist before Load_Init calls this.
         For Each oMenu In Me.mWizard.DropDownItems
-            ' IIf returns Object, so the result is converted and compared to 1. Items are
-            ' enabled only when both the argument and HasBeenProcessed are True.
-            oMenu.Enabled = CInt(IIf(enabled And isProcessed, 1, 0)) = 1
+            ' Items are enabled only when both the argument and HasBeenProcessed are True.
+            oMenu.Enabled = enabled And isProcessed
         Next
     End Sub
 
