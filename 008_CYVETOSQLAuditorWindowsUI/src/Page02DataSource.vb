@@ -435,9 +435,9 @@ Partial Public Class Page02DataSource
         If radSampleDatabase.Checked Then
             If txtSampleCnnString.Text = String.Empty Then
                 'Does not have sample cnn string connection
-                Dim strMsgTip As Object = "Click 'Configure' and create the sample database".PadRight(60, " "c)
+                Dim strMsgTip As String = "Click 'Configure' and create the sample database".PadRight(60, " "c)
                 ' The warning is anchored at the Configure button's centre, raised 20 pixels.
-                balloon.Show(CType(strMsgTip, String), ParentForm, CInt(btnConfigureSampleDatabase.Left + btnConfigureSampleDatabase.Width / 2), CInt(btnConfigureSampleDatabase.Top + btnConfigureSampleDatabase.Height / 2 - 20))
+                balloon.Show(strMsgTip, ParentForm, CInt(btnConfigureSampleDatabase.Left + btnConfigureSampleDatabase.Width / 2), CInt(btnConfigureSampleDatabase.Top + btnConfigureSampleDatabase.Height / 2 - 20))
                 balloon.SetToolTip(btnConfigureSampleDatabase, strMsgTip)
                 Exit Sub
             ElseIf Not onlyCheckEmptySampleDBConnString Then
