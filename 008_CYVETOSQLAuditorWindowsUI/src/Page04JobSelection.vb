@@ -213,10 +213,8 @@ Public Class Page04JobSelection
     Private Sub LinkUrl_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblDetails.LinkClicked
         Dim url As String = CType(e.Link.LinkData, String)
 
-        Dim urlInvalid As String = Nothing
-        ' urlInvalid is Nothing, which VB compares as an empty string, so an empty URL is not
-        ' launched. Only URLs starting with "www" or "http:" are opened.
-        If urlInvalid <> url And (url.StartsWith("www") Or url.StartsWith("http:") = True) Then
+        ' An empty URL is not launched. Only URLs starting with "www" or "http:" are opened.
+        If url <> String.Empty And (url.StartsWith("www") Or url.StartsWith("http:") = True) Then
             System.Diagnostics.Process.Start(url)
             Dim taskinfo As TaskInfo = GetSelectTaskInfo()
             If Not taskinfo Is Nothing Then
