@@ -157,7 +157,7 @@ Public Class Page05a2RulesResult
 
     End Sub
 
-    Private Sub dataGridView1_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgvResult.CellFormatting
+    Private Sub dgvResult_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgvResult.CellFormatting
         If e.ColumnIndex = Me.colStatus.DisplayIndex Then
             ' The status cell holds the integer code; values outside 0 to 3 keep their raw value
             ' and get no image.
@@ -182,7 +182,7 @@ Public Class Page05a2RulesResult
         End If
     End Sub
 
-    Private Sub dgvResultCellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvResult.CellContentClick
+    Private Sub dgvResult_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvResult.CellContentClick
         ' Header clicks arrive with a row index of -1.
         If e.RowIndex < 0 Then Return
         If e.ColumnIndex = Me.colOption.Index Then

@@ -107,11 +107,11 @@ Partial Public Class Page05c2PrimaryKeyColumn
         End If
     End Function
 
-    Private Sub Page05d3ClusteredIndexScript_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Page05c2PrimaryKeyColumn_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         dgvResult.Select()
     End Sub
 
-    Private Sub dataGridView1_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgvResult.CellFormatting
+    Private Sub dgvResult_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgvResult.CellFormatting
         If (e.ColumnIndex = colImage.DisplayIndex) Then
             ' The image column has no bound value, so its picture comes from IsCandidate:
             ' image 0 for candidates, image 1 otherwise.
@@ -129,7 +129,7 @@ Partial Public Class Page05c2PrimaryKeyColumn
         End If
     End Sub
 
-    Private Sub dataGridView1_CellChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvResult.CurrentCellChanged
+    Private Sub dgvResult_CurrentCellChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvResult.CurrentCellChanged
         If dgvResult.SelectedRows.Count > 0 Then
             Me.NextButtonState.Enabled = CType(dgvResult.SelectedRows(0).Cells(colIsCandidate.Index).Value, Boolean)
         Else
@@ -191,7 +191,7 @@ Partial Public Class Page05c2PrimaryKeyColumn
         MyBase.Page_Enter()
         ' Entering the page raises no CurrentCellChanged, so the Next button state is
         ' recomputed here. The handler ignores its arguments.
-        dataGridView1_CellChanged(Nothing, Nothing)
+        dgvResult_CurrentCellChanged(Nothing, Nothing)
     End Sub
 
 End Class
