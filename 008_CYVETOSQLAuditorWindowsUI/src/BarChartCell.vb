@@ -139,14 +139,20 @@ Public Class BarChartCell : Inherits DataGridViewImageCell
       drawRectangle = New Rectangle(2, 2, bitmap.Width - 4, bitmap.Height - 4)
 
       ' Clear background, draw bar and outline
-      graphic.FillRectangle(New SolidBrush(cellStyle.BackColor), drawRectangle)
+      Using backBrush As New SolidBrush(cellStyle.BackColor)
+        graphic.FillRectangle(backBrush, drawRectangle)
+      End Using
       ' The outline uses the unfaded color, so it stays solid while the cell is selected.
-      graphic.DrawRectangle(New Pen(FillFromColor), outerRectangle)
+      Using outlinePen As New Pen(FillFromColor)
+        graphic.DrawRectangle(outlinePen, outerRectangle)
+      End Using
       ' The lower band runs its gradient in reverse, so the two bands mirror each other.
       Dim toBrush As LinearGradientBrush = New LinearGradientBrush(textRectangle, fillTo, fillFrom, LinearGradientMode.Vertical)
       graphic.FillRectangle(toBrush, textRectangle)
+      toBrush.Dispose()
       Dim fromBrush As LinearGradientBrush = New LinearGradientBrush(fillRectangle, fillFrom, fillTo, LinearGradientMode.Vertical)
       graphic.FillRectangle(fromBrush, fillRectangle)
+      fromBrush.Dispose()
 
       '--------------------------------------------
       ' Sets the graphic quality to the highest
@@ -169,19 +175,27 @@ Public Class BarChartCell : Inherits DataGridViewImageCell
       '--------------------------------------------
       ' Draw the text onto the cell bitmap
       '--------------------------------------------
-      graphic.DrawString(mValueText, cellStyle.Font, New SolidBrush(cellStyle.ForeColor), drawRectangle, strFormat)
+      Using textBrush As New SolidBrush(cellStyle.ForeColor)
+        graphic.DrawString(mValueText, cellStyle.Font, textBrush, drawRectangle, strFormat)
+      End Using
 
     Else
       ' If out of range just draw a rectangle
       drawRectangle = New Rectangle(2, 2, bitmap.Width - 4, bitmap.Height - 4)
-      graphic.FillRectangle(New SolidBrush(fillFrom), drawRectangle)
+      Using rangeBrush As New SolidBrush(fillFrom)
+        graphic.FillRectangle(rangeBrush, drawRectangle)
+      End Using
 
       ' Fill outside of range with blank values
       Dim rectangle As Rectangle = New Rectangle(0, 0, OwningColumn.Width, OwningRow.Height)
       If Me.Selected Then
-        graphic.FillRectangle(New SolidBrush(cellStyle.SelectionBackColor), rectangle)
+        Using selectionBrush As New SolidBrush(cellStyle.SelectionBackColor)
+          graphic.FillRectangle(selectionBrush, rectangle)
+        End Using
       Else
-        graphic.FillRectangle(New SolidBrush(cellStyle.BackColor), rectangle)
+        Using backBrush As New SolidBrush(cellStyle.BackColor)
+          graphic.FillRectangle(backBrush, rectangle)
+        End Using
       End If
 
       '--------------------------------------------
@@ -190,18 +204,24 @@ Public Class BarChartCell : Inherits DataGridViewImageCell
       If doubleValue < 0 Then
         ' Only -2 means loading; any other negative value leaves the cell blank.
         If doubleValue = -2 Then
-          graphic.DrawString("Loading...", cellStyle.Font, New SolidBrush(FillFromColor), rectangle, strFormat)
+          Using loadingBrush As New SolidBrush(FillFromColor)
+            graphic.DrawString("Loading...", cellStyle.Font, loadingBrush, rectangle, strFormat)
+          End Using
         End If
 
       Else
         ' With an empty Format this draws "0".
-        graphic.DrawString(0R.ToString(cellStyle.Format), cellStyle.Font, New SolidBrush(cellStyle.ForeColor), rectangle, strFormat)
+        Using textBrush As New SolidBrush(cellStyle.ForeColor)
+          graphic.DrawString(0R.ToString(cellStyle.Format), cellStyle.Font, textBrush, rectangle, strFormat)
+        End Using
       End If
     End If
 
     '------------------------------------------------------------
     ' Return bitmap so it draws in the cell
     '------------------------------------------------------------
+    strFormat.Dispose()
+    graphic.Dispose()
     Return bitmap
 
   End Function

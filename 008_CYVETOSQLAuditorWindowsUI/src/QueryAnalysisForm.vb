@@ -110,9 +110,12 @@ Friend Class QueryAnalysisForm
 			value = String.Empty
 		End If
 		' Wraps the value in double quotes and backslash-escapes inner quotes so that spaces
-		' stay in one argument, e.g. my "db" becomes "my \"db\"". Nothing becomes "", so the
-		' flag still gets a value.
-		Return """" & value.Replace("""", "\""") & """"
+		' stay in one argument, e.g. my "db" becomes "my \"db\"". Backslashes before a quote or
+		' at the end are doubled, e.g. pa\ becomes "pa\\". Nothing becomes "", so the flag
+		' still gets a value.
+		Dim escaped As String = System.Text.RegularExpressions.Regex.Replace(value, "(\\*)""", "$1$1\""")
+		escaped = System.Text.RegularExpressions.Regex.Replace(escaped, "(\\+)$", "$1$1")
+		Return """" & escaped & """"
 	End Function
 
 	Private Sub btnQueryAnalyzer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQueryAnalyzer.Click
@@ -150,7 +153,7 @@ Friend Class QueryAnalysisForm
 		sArgs_.Append(QuoteArgument(database))
 		sArgs_.Append(" ")
 
-		If integrated.ToUpper = "SSPI" Then
+		If integrated.ToUpper = "SSPI" OrElse integrated.ToUpper = "TRUE" OrElse integrated.ToUpper = "YES" Then
 			sArgs_.Append("-E")
 		Else
 			sArgs_.Append("-U ")
@@ -158,9 +161,9 @@ Friend Class QueryAnalysisForm
 			sArgs_.Append(" -P ")
 			sArgs_.Append(QuoteArgument(pwd))
 		End If
-		' The -f switch is added for every version result except 3, the same rule as in
+		' The -f switch is added for every version except SQL Server 2005, the same rule as in
 		' RunScript.
-		If CYVETO.SQLAuditor.Business.clsLocalDataHandling.GetSQLServerVersion(CYVETO.SQLAuditor.Business.WorkingDatabaseSettings.CnnString) <> 3 Then
+		If CYVETO.SQLAuditor.Business.clsLocalDataHandling.GetSQLServerVersion(CYVETO.SQLAuditor.Business.WorkingDatabaseSettings.CnnString) <> Global.Microsoft.ApplicationBlocks.Data.SqlHelper.SQLServerVersion.SQLServer2005 Then
 			sArgs_.Append(" -f")
 		End If
 		sArgs_.Append(" ")
@@ -224,9 +227,9 @@ Friend Class QueryAnalysisForm
      sArgs_.Append(QuoteArgument(database))
      sArgs_.Append(" ")
 
-		' Only SSPI, in any letter case, selects -E. Any other value, including True, sends
+		' SSPI, True or Yes, in any letter case, selects -E. Any other value sends
 		' the user ID and password.
-		If integrated.ToUpper = "SSPI" Then
+		If integrated.ToUpper = "SSPI" OrElse integrated.ToUpper = "TRUE" OrElse integrated.ToUpper = "YES" Then
 			sArgs_.Append("-E")
 		Else
 			sArgs_.Append("-U ")
@@ -234,8 +237,8 @@ Friend Class QueryAnalysisForm
 			sArgs_.Append(" -P ")
 			sArgs_.Append(QuoteArgument(pwd))
 		End If
-		' The -f switch is added for every version result except 3.
-		If CYVETO.SQLAuditor.Business.clsLocalDataHandling.GetSQLServerVersion(CYVETO.SQLAuditor.Business.WorkingDatabaseSettings.CnnString) <> 3 Then
+		' The -f switch is added for every version except SQL Server 2005.
+		If CYVETO.SQLAuditor.Business.clsLocalDataHandling.GetSQLServerVersion(CYVETO.SQLAuditor.Business.WorkingDatabaseSettings.CnnString) <> Global.Microsoft.ApplicationBlocks.Data.SqlHelper.SQLServerVersion.SQLServer2005 Then
 			sArgs_.Append(" -f")
 		End If
 		sArgs_.Append(" ")

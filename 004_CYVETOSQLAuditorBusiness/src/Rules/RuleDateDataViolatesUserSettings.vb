@@ -209,7 +209,7 @@ Namespace Rules
                     End Try
                     ' Only the date part is written, so offset 0 gives midnight today, while the
                     ' report used the current time.
-                    tmpDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, CInt(dateoffset), Microsoft.VisualBasic.Now)
+                    tmpDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, dateoffset, Microsoft.VisualBasic.Now)
                     dateFrom = tmpDate.ToString(strDateFormat)
                 End If
                 If IsDate(strDateTo) Then
@@ -224,7 +224,7 @@ Namespace Rules
                     Catch ex As Exception
                         dateOffset = 1
                     End Try
-                    tmpDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, CInt(dateOffset), Microsoft.VisualBasic.Now)
+                    tmpDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, dateOffset, Microsoft.VisualBasic.Now)
                     dateTo = tmpDate.ToString(strDateFormat)
                 End If
 
@@ -240,13 +240,14 @@ Namespace Rules
 
                         ' BETWEEN includes both bounds. Because the upper bound is midnight,
                         ' values later that same day fall outside it.
-                        strSQL = String.Format("SELECT [{0}] FROM [{1}] WHERE [{0}] NOT BETWEEN CAST('{2}' AS datetime) AND CAST('{3}' AS datetime)", columnName, tableName, dateFrom, dateTo)
+                        strSQL = String.Format("SELECT [{0}] FROM [{1}] WHERE [{0}] NOT BETWEEN CAST('{2}' AS datetime) AND CAST('{3}' AS datetime)", Replace(columnName, "]", "]]"), Replace(tableName, "]", "]]"), dateFrom, dateTo)
 
-                        .AppendComment("Table: [" & tableName & "], Column: [" & columnName & "]")
-                        .AppendPrintStatement("Table: [" & tableName & "], Column: [" & columnName & "]")
+                        Dim strLabel As String = OneLine("Table: [" & Replace(tableName, "]", "]]") & "], Column: [" & Replace(columnName, "]", "]]") & "]")
+                        .AppendComment(strLabel)
+                        .AppendPrintStatement(strLabel)
                         ' The SELECT is written commented out, so running the script only prints
                         ' the table and column names.
-                        .Append("--" & strSQL & System.Environment.NewLine)
+                        .Append("--" & OneLine(strSQL) & System.Environment.NewLine)
                     Next
 
                 End With
@@ -258,6 +259,10 @@ Namespace Rules
 
             Return strScript.ToString()
 
+        End Function
+
+        Private Shared Function OneLine(ByVal text As String) As String
+            Return text.Replace(vbCr, " ").Replace(vbLf, " ")
         End Function
 
 #End Region

@@ -49,7 +49,7 @@ Public Class RuleTableMissingTimestamp
         Dim strDefautTimeStampFieldName As String
         ' The column name comes from local settings, with a fallback default. It is written
         ' without brackets, unlike the table name.
-        strDefautTimeStampFieldName = Convert.ToString(clsLocalDataHandling.AppSettingsSelect(TIMESTAMP_COLUMN_NAME, TIMESTAMP_COLUMN_NAME_DEFAULT))
+        strDefautTimeStampFieldName = clsLocalDataHandling.AppSettingsSelect(TIMESTAMP_COLUMN_NAME, TIMESTAMP_COLUMN_NAME_DEFAULT)
 
         sqlScriptBuilder.AppendHeader(RuleTitle, ScriptActionDescription, Nothing, True)
 
@@ -110,6 +110,7 @@ Public Class RuleTableMissingTimestamp
 
         Dim objTempDBsOld As SQLSchemaDatabase = CYVETOGeneral.SQLServerCurr.Databases.Current()
         Dim strSqlInsert As String
+        Dim intIssueCount As Integer = 0
 
         If objTempDBsOld Is Nothing Then
             ' A report result of 0 is returned when no database is current.
@@ -138,10 +139,12 @@ Public Class RuleTableMissingTimestamp
                 ' string literals in the Access insert.
                 strSqlInsert = "INSERT INTO tblReport (ObjectID, Name, CategoryID, Summary, RuleID) VALUES (" & objTempTable.ID & ",'" & Replace(objTempTable.Name, "'", "''") & "'," & CategoryID.ToString & ", '" & Replace(strSummary, "'", "''") & "','" & strRuleID & "')"
                 clsLocalDataHandling.ModifyDataInAccessDB(strSqlInsert, CommandType.Text)
+                intIssueCount = intIssueCount + 1
 
             End If
 
         Next
+        Return New ReportGenerateResult(intIssueCount)
     End Function
     Public Overrides Function ScriptGenerate() As String
         Dim sqlScriptBuilder As SQLScript = GetSQLScriptBuilder()

@@ -98,6 +98,7 @@ Namespace Schema
             Dim column As SQLSchemaColumn
 
             rdr = MyBase.GetSchemaDataReader(mstrSchemaSourceSQL)
+            Try
             ' Clearing first keeps a reload from appending duplicate columns.
             maylColumn.Clear()
 
@@ -153,7 +154,9 @@ Namespace Schema
                 maylColumn.Add(column)
             Loop
 
+            Finally
             rdr.Close()
+            End Try
 
             MyBase.mbolIsSchemaLoaded = True
             MyBase.mbolIsSchemaCurrent = True
@@ -204,12 +207,12 @@ Namespace Schema
         Public Overloads Function Add(ByVal column As SQLSchemaColumn) As Integer
             ' CheckSchemaLoaded runs before the column is appended.
             CheckSchemaLoaded()
-            maylColumn.Add(column)
+            Return maylColumn.Add(column)
         End Function
 
         Private Overloads Function Add(ByVal value As Object) As Integer Implements System.Collections.IList.Add
             CheckSchemaLoaded()
-            maylColumn.Add(value)
+            Return maylColumn.Add(value)
         End Function
 
         Public Sub Clear() Implements System.Collections.IList.Clear

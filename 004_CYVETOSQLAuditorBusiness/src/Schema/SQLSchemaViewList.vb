@@ -88,6 +88,7 @@ Namespace Schema
 
             ' Rows are sorted by Name, so the integer indexer and enumeration follow that order.
             rdr = GetSchemaDataReader("SELECT * FROM [schemaViews] ORDER BY [Name]")
+            Try
 
             ' Clearing first makes a reload replace the earlier views instead of adding to them.
             maylView.Clear()
@@ -100,8 +101,7 @@ Namespace Schema
                 ' Convert.ToDateTime and Convert.ToBoolean throw on a null column.
                 view.Name = Convert.ToString(rdr("Name"))
                 view.Owner = Convert.ToString(rdr("Owner"))
-                view.NameInSQLScript = view.Name
-                GetNameFromSQLScript(Convert.ToString(rdr("SQLScript")), DatabaseObjectType.View, view.Owner)
+                view.NameInSQLScript = GetNameFromSQLScript(Convert.ToString(rdr("SQLScript")), DatabaseObjectType.View, view.Owner)
                 view.CreateDate = Convert.ToDateTime(rdr("CreateDate"))
                 view.IsVerified = Convert.ToBoolean(rdr("Verified"))
                 view.SQLScript = Convert.ToString(rdr("SQLScript"))
@@ -111,7 +111,9 @@ Namespace Schema
 
             End While
 
+            Finally
             rdr.Close()
+            End Try
 
             ' The flags are set only after every row has been read. If reading throws, this line
             ' is not reached.

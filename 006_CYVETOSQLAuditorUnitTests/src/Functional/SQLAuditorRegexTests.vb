@@ -31,7 +31,7 @@ Public Class SQLAuditorRegexTests
 
         '*** change store procedure header from sp_ to proc_
         '*** Change from spname to procspname, from space to return new line
-        Dim scriptSource1, scriptSource2 As String
+        Dim scriptSource1 As String
         Dim scriptFinal1 As String
         ' The line break directly after the closing bracket checks that a newline, not only a
         ' space, can end the name.
@@ -43,15 +43,15 @@ Public Class SQLAuditorRegexTests
         Dim scriptSource3, scriptFinal3 As String
         ' The bracketed name itself contains " as" and the owner has spaces inside its brackets,
         ' so the whole bracketed text must be treated as the name and not cut at the AS keyword.
-        scriptSource3 = String.Format("CREATE PROCEDURE [ dbo ].[spname as] AS")
-        scriptFinal3 = String.Format("CREATE PROCEDURE [ dbo ].[procspname as] AS")
+        scriptSource3 = "CREATE PROCEDURE [ dbo ].[spname as] AS"
+        scriptFinal3 = "CREATE PROCEDURE [ dbo ].[procspname as] AS"
         result = obj.ReplaceObjectName(DatabaseObjectType.StoredProcedure, scriptSource3, "spname as", "procspname as")
         Assert.AreEqual(result, scriptFinal3, String.Format("{0} change to {1}: mismatch.", scriptSource3, scriptFinal3))
 
         Dim scriptSource4, scriptFinal4 As String
         '*** Change from spname to procspname, from square bracket to quotes and vice versa 
-        scriptSource4 = String.Format("CREATE PROCEDURE [ dbo ]." & """" & "spname as our" & """" & " AS")
-        scriptFinal4 = String.Format("CREATE PROCEDURE [ dbo ]." & """" & "procspname as our" & """" & " AS")
+        scriptSource4 = "CREATE PROCEDURE [ dbo ]." & """" & "spname as our" & """" & " AS"
+        scriptFinal4 = "CREATE PROCEDURE [ dbo ]." & """" & "procspname as our" & """" & " AS"
         result = obj.ReplaceObjectName(DatabaseObjectType.StoredProcedure, scriptSource4, "spname as our", "procspname as our")
         Assert.AreEqual(result, scriptFinal4, String.Format("{0} change to {1}: mismatch.", scriptSource4, scriptFinal4))
 
@@ -162,7 +162,7 @@ Public Class SQLAuditorRegexTests
 
 
         scriptFinal9 = "CREATE TRIGGER sysmember ON New_E WITH ENCRYPTION FOR INSERT,UPDATE AS EXEC master.xp_sendmail 'TestUser' "
-        result = obj2.ReplaceTableName(tnOption, scriptSource9, "E")
+        result = obj2.ReplaceTableName(tnOption, scriptSource9, "sysmember")
         Assert.AreEqual(result, scriptFinal9)
     End Sub
 

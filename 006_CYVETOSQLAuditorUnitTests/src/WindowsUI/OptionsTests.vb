@@ -119,6 +119,87 @@ Public Class OptionsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The edit form of the tab's New button, while the sample already has a timestamp column: OK
+    ''' stays off for a type picked before any name, and for a second timestamp once it is named.
+    ''' </summary>
+    <Test()> _
+    Public Sub NewStandardColumnNeedsANameAndNoSecondTimestamp()
+        Dim dataFile As String = DataFileFixture.CopyDataFile()
+        DataFileFixture.UseDataFile(dataFile)
+        Configuration.IsNoDatabaseSelected = True
+        Dim okEnabled As New List(Of Boolean)
+        Dim form As New NewOptionsForm
+        Dim timer As New Timer With {.Interval = 300}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.OfType(Of StandardColumnEditForm)().ToArray()
+                                       Dim dataType As ComboBox = CType(f.Controls.Find("cmbDataType", True)(0), ComboBox)
+                                       dataType.SelectedItem = "char"
+                                       okEnabled.Add(ButtonOf(f, "OK").Enabled)
+                                       dataType.SelectedItem = "timestamp"
+                                       f.Controls.Find("txtColumnName", True)(0).Text = "RowVersion"
+                                       okEnabled.Add(ButtonOf(f, "OK").Enabled)
+                                       ButtonOf(f, "Cancel").PerformClick()
+                                   Next
+                               End Sub
+        AddHandler form.Shown, Sub()
+                                   CType(form.Controls.Find("dgdUserDefinedNamingConvention", True)(0), TabControl).SelectedTab = CType(form.Controls.Find("tpgStandardColumn", True)(0), TabPage)
+                                   CType(form.Controls.Find("btnNewStandardColumn", True)(0), Button).PerformClick()
+                                   ButtonOf(form, "Cancel").PerformClick()
+                               End Sub
+        timer.Start()
+        Try
+            form.ShowDialog()
+        Finally
+            timer.Stop()
+            CYVETOGeneral.RuleCollection = Nothing
+            IO.File.Delete(dataFile)
+        End Try
+        CollectionAssert.AreEqual(New Boolean() {False, False}, okEnabled)
+    End Sub
+
+    <Test()> _
+    Public Sub PopularityOfRuleWithoutVotesShowsZeroPercent()
+        Dim dataFile As String = DataFileFixture.CopyDataFile()
+        DataFileFixture.UseDataFile(dataFile)
+        Configuration.IsNoDatabaseSelected = True
+        Try
+            Using form As New NewOptionsForm
+                form.Show()
+                ' The data file holds no votes, so every rule counts 1 selection in 0 votes.
+                StringAssert.StartsWith(String.Format("Popularity: {0} Agreement (1 in 0)", 0.0.ToString("P2")), form.Controls.Find("lblPopularityNotAllowNull", True)(0).Text)
+            End Using
+        Finally
+            CYVETOGeneral.RuleCollection = Nothing
+            IO.File.Delete(dataFile)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The custom date range: a relative start before a fixed end is accepted whatever the hidden
+    ''' start picker holds, and Reset to Default gives the widest fixed range.
+    ''' </summary>
+    <Test()> _
+    Public Sub CustomDateRangeTakesRelativeStartAndResetsToWidestRange()
+        Configuration.IsCustomDateTimeValidationSelected = True
+        Configuration.DateFrom = "-60"
+        Configuration.DateTo = Date.Today.AddDays(-30).ToShortDateString()
+        Try
+            Using form As New DateDataEditForm
+                form.Show()
+                Assert.AreEqual("From 60 days in the past To " & Configuration.DateTo, form.Controls.Find("txtCustomDateData", True)(0).Text)
+
+                CType(form.Controls.Find("btnDefault", True)(0), Button).PerformClick()
+                Assert.IsTrue(CType(form.Controls.Find("radDateStartStatic", True)(0), RadioButton).Checked)
+                Assert.AreEqual(Configuration.MaxValueOfSmallDateTime, CType(form.Controls.Find("dtpicketDateEndStatic", True)(0), DateTimePicker).Value)
+            End Using
+        Finally
+            Configuration.IsSmallDateTimeValidationSelected = True
+            Configuration.DateFrom = Configuration.DateFromDefaultValue
+            Configuration.DateTo = Configuration.DateToDefaultValue
+        End Try
+    End Sub
+
     <Test()> _
     Public Sub LoginAndWebRegistrationAreRefusedByTheLicenceServer()
         Using standIn As New StandInDomain("CYVETO.Registration.WebService", "RegistrationWebService/Registration_v2.asmx")
