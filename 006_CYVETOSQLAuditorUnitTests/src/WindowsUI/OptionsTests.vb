@@ -66,15 +66,25 @@ Public Class OptionsTests
     ''' then presses the form's OK or Cancel; returns the forms that showed besides those two.
     ''' </summary>
     Private Shared Function AddStandardColumnThen(ByVal columnName As String, ByVal button As String) As String
+        Return NewStandardColumnThen(Sub(f)
+                                         f.Controls.Find("txtColumnName", True)(0).Text = columnName
+                                         CType(f.Controls.Find("cmbDataType", True)(0), ComboBox).SelectedItem = "varchar"
+                                         ButtonOf(f, "OK").PerformClick()
+                                     End Sub, button)
+    End Function
+
+    ''' <summary>
+    ''' Opens the Options form, hands the edit form of the Standard Columns tab's New button to
+    ''' editForm, then presses the form's OK or Cancel; returns the forms that showed besides those.
+    ''' </summary>
+    Private Shared Function NewStandardColumnThen(ByVal editForm As Action(Of Form), ByVal button As String) As String
         Dim shown As String = String.Empty
         Dim form As New NewOptionsForm
         Dim timer As New Timer With {.Interval = 300}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                                        If TypeOf f Is StandardColumnEditForm Then
-                                           f.Controls.Find("txtColumnName", True)(0).Text = columnName
-                                           CType(f.Controls.Find("cmbDataType", True)(0), ComboBox).SelectedItem = "varchar"
-                                           ButtonOf(f, "OK").PerformClick()
+                                           editForm(f)
                                        ElseIf f IsNot form Then
                                            shown &= f.GetType().Name
                                            f.Close()
@@ -129,29 +139,17 @@ Public Class OptionsTests
         DataFileFixture.UseDataFile(dataFile)
         Configuration.IsNoDatabaseSelected = True
         Dim okEnabled As New List(Of Boolean)
-        Dim form As New NewOptionsForm
-        Dim timer As New Timer With {.Interval = 300}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.OfType(Of StandardColumnEditForm)().ToArray()
-                                       Dim dataType As ComboBox = CType(f.Controls.Find("cmbDataType", True)(0), ComboBox)
-                                       dataType.SelectedItem = "char"
-                                       okEnabled.Add(ButtonOf(f, "OK").Enabled)
-                                       dataType.SelectedItem = "timestamp"
-                                       f.Controls.Find("txtColumnName", True)(0).Text = "RowVersion"
-                                       okEnabled.Add(ButtonOf(f, "OK").Enabled)
-                                       ButtonOf(f, "Cancel").PerformClick()
-                                   Next
-                               End Sub
-        AddHandler form.Shown, Sub()
-                                   CType(form.Controls.Find("dgdUserDefinedNamingConvention", True)(0), TabControl).SelectedTab = CType(form.Controls.Find("tpgStandardColumn", True)(0), TabPage)
-                                   CType(form.Controls.Find("btnNewStandardColumn", True)(0), Button).PerformClick()
-                                   ButtonOf(form, "Cancel").PerformClick()
-                               End Sub
-        timer.Start()
         Try
-            form.ShowDialog()
+            NewStandardColumnThen(Sub(f)
+                                      Dim dataType As ComboBox = CType(f.Controls.Find("cmbDataType", True)(0), ComboBox)
+                                      dataType.SelectedItem = "char"
+                                      okEnabled.Add(ButtonOf(f, "OK").Enabled)
+                                      dataType.SelectedItem = "timestamp"
+                                      f.Controls.Find("txtColumnName", True)(0).Text = "RowVersion"
+                                      okEnabled.Add(ButtonOf(f, "OK").Enabled)
+                                      ButtonOf(f, "Cancel").PerformClick()
+                                  End Sub, "Cancel")
         Finally
-            timer.Stop()
             CYVETOGeneral.RuleCollection = Nothing
             IO.File.Delete(dataFile)
         End Try
