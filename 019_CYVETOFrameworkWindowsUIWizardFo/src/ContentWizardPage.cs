@@ -243,7 +243,6 @@ namespace CYVETO.Framework.WindowsUI.WizardForms
 					ref rectTitle,
 					nFormat);
 
-				NativeMethods.DeleteObject(hFont);
 				font.Dispose();
 
 				// The font that was selected before is put back into the device context before the
@@ -253,6 +252,7 @@ namespace CYVETO.Framework.WindowsUI.WizardForms
 					hOldFont);
 
 				NativeMethods.SelectObject(hdc, hOldFontRef);
+				NativeMethods.DeleteObject(hFont);
 			}
 
             // Draw description
