@@ -15,6 +15,10 @@ Public Class SimpleSound
 
     End Function
 
+    ' The bytes of the sound playing now, pinned so that SND_ASYNC playback can read them after
+    ' PlaySound returns; freed when the next sound starts.
+    Private Shared m_PlayingHandle As GCHandle
+
     Public Shared Sub PlayWavResource(ByVal wav As String)
         Dim assemblyName As String = System.Reflection.Assembly.GetExecutingAssembly.GetName().Name.ToString
         ' The resource name is "<assembly name>.<wav>". A missing resource returns without
@@ -25,6 +29,9 @@ Public Class SimpleSound
 
         s.Read(b, 0, s.Length)
         ' SND_ASYNC returns before playback ends.
+        Dim previousHandle As GCHandle = m_PlayingHandle
+        m_PlayingHandle = GCHandle.Alloc(b, GCHandleType.Pinned)
         PlaySound(b, IntPtr.Zero, SND_MEMORY Or SND_ASYNC)
+        If previousHandle.IsAllocated Then previousHandle.Free()
     End Sub
 End Class
