@@ -277,13 +277,12 @@ namespace CYVETO.Framework.WindowsUI.WizardForms
                     ref rectDescription,
                     nFormat);
 
-                NativeMethods.DeleteObject(hFont);
-
                 HandleRef hOldFontRef = new HandleRef(
                     Font,
                     hOldFont);
 
                 NativeMethods.SelectObject(hdc, hOldFontRef);
+                NativeMethods.DeleteObject(hFont);
             }
 			e.Graphics.ReleaseHdc(dc);
 			//Draw logo
