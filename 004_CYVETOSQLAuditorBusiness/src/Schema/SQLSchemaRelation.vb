@@ -265,15 +265,11 @@ Public Class SQLSchemaRelation
 				strScript.Remove(strScript.Length - 1 - Environment.NewLine.Length, 1 + Environment.NewLine.Length)
 				strScript.Append(Environment.NewLine & _
 								 vbTab & ")" & Environment.NewLine)
-				' Cascade actions are only scripted for a checked constraint.
-				If mbolChecked Then
-					If mbolIsUpdateCascade = True Then
-						strScript.Append(vbTab & "ON UPDATE CASCADE" & Environment.NewLine)
-					End If
-					If mbolIsDeleteCascade = True Then
-						strScript.Append(vbTab & "ON DELETE CASCADE" & Environment.NewLine)
-					End If
-
+				If mbolIsUpdateCascade = True Then
+					strScript.Append(vbTab & "ON UPDATE CASCADE" & Environment.NewLine)
+				End If
+				If mbolIsDeleteCascade = True Then
+					strScript.Append(vbTab & "ON DELETE CASCADE" & Environment.NewLine)
 				End If
 				If mbolExcludeReplication Then
 					strScript.Append(vbTab & "NOT FOR REPLICATION" & Environment.NewLine)
