@@ -210,9 +210,9 @@ Namespace Schema
                     sbScript.Append(UpdateSQLScript(SQLScriptType.Alter, strOwner, DatabaseObjectType.Proc))
 
                 Case SQLScriptType.Drop
-                    ' The Drop text is built exactly as in the one-argument overload.
+                    ' As in the one-argument overload, but under the owner passed in.
                     sbScript.Append(System.Environment.NewLine & String.Format("DROP PROCEDURE [{0}].[{1}]", _
-                        IIf(Me.Owner = "", "dbo", Me.Owner), Me.mstrName) & System.Environment.NewLine)
+                        IIf(strOwner = "", "dbo", strOwner), Me.mstrName) & System.Environment.NewLine)
             End Select
 
             sbScript.Append(System.Environment.NewLine & System.Environment.NewLine)
