@@ -265,10 +265,11 @@ Namespace Schema
                     strbSQL.Append(UpdateSQLScript(SQLScriptType.Alter, strOwner, DatabaseObjectType.View))
 
                 Case SQLScriptType.Drop
-                    ' In this overload DROP uses only the bracketed view name without an owner.
-                    ' strOwner reaches only the Create and Alter branches.
+                    ' In this overload DROP names the view under strOwner.
                     strbSQL.Append(Environment.NewLine)
                     strbSQL.Append("DROP VIEW [")
+                    strbSQL.Append(strOwner)
+                    strbSQL.Append("].[")
                     strbSQL.Append(mstrName)
                     strbSQL.Append("]")
                     strbSQL.Append(Environment.NewLine)
