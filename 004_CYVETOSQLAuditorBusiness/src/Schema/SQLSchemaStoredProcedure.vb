@@ -141,8 +141,9 @@ Namespace Schema
         End Function
 
         Protected Function UpdateSQLScript(ByVal pScriptType As SQLScriptType, ByVal strOwner As String, ByVal pDatabaseObjectType As DatabaseObjectType) As String
-            ' The result depends only on the stored script, NameInSQLScript and Name.
-            Return ReplaceObjectName(DatabaseObjectType.Proc, mstrSQLScript, Me.NameInSQLScript, mstrName)
+            ' The owner argument is passed on, so Script(type, owner) can write the procedure
+            ' under another owner.
+            Return ReplaceObjectName(DatabaseObjectType.Proc, mstrSQLScript, Me.NameInSQLScript, mstrName, strOwner)
         End Function
 
         ''' <summary>
