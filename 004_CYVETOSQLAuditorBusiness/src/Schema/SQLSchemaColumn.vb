@@ -448,12 +448,10 @@ Namespace Schema
 
                     strScript.Append(" ")
 
-                    ' For Alter, COLLATE goes right after the type and before NULL or NOT NULL.
-                    ' For Create it is appended at the end instead. Either way it dereferences
-                    ' ParentTable.ParentDatabase, so ParentTable must be set whenever Collation is
-                    ' not empty.
-                    If scriptType = SQLScriptType.Alter _
-                        AndAlso Not mstrCollation = String.Empty Then
+                    ' COLLATE goes right after the type and before NULL or NOT NULL. It
+                    ' dereferences ParentTable.ParentDatabase, so ParentTable must be set whenever
+                    ' Collation is not empty.
+                    If Not mstrCollation = String.Empty Then
                         strScript.Append(GetCollation(mParentTable.ParentDatabase.Collation, mstrCollation) & " ")
                     End If
 
@@ -497,12 +495,6 @@ Namespace Schema
                     ' Like and the "=" match regardless of case.
                     If scriptType = SQLScriptType.Create AndAlso (mbolIs_RowGUID OrElse (mstrName Like "*rowguid*" And mstrDatatype = "uniqueidentifier")) Then
                         strScript.Append(Environment.NewLine & vbTab & vbTab & "ROWGUIDCOL ")
-                    End If
-
-                    If scriptType = SQLScriptType.Create Then
-                        If mstrCollation <> String.Empty Then
-                            strScript.Append(Environment.NewLine & vbTab & vbTab & GetCollation(mParentTable.ParentDatabase.Collation, mstrCollation) & " ")
-                        End If
                     End If
 
                 Case SQLScriptType.Drop
