@@ -43,6 +43,14 @@ Public Class SchemaScriptTests
         Assert.AreEqual(3, script.Split(New String() {"ROWGUIDCOL"}, StringSplitOptions.None).Length - 1)
     End Sub
 
+    <Test()> _
+    Public Sub NewColumnOfAnotherCollationHasCollateRightAfterItsType()
+        Dim column As Schema.SQLSchemaColumn = CYVETOGeneral.SQLServerCurr.Databases.Current.Tables("tblCustomers").Columns("City")
+        column.Collation = "SQL_Latin1_General_CP1_CI_AS"
+
+        StringAssert.Contains("ADD [City] nvarchar(15) COLLATE SQL_Latin1_General_CP1_CI_AS NULL", column.Script(Schema.SQLScriptType.Create))
+    End Sub
+
 End Class
 
 End Namespace
