@@ -51,6 +51,17 @@ Public Class SchemaScriptTests
         StringAssert.Contains("ADD [City] nvarchar(15) COLLATE SQL_Latin1_General_CP1_CI_AS NULL", column.Script(Schema.SQLScriptType.Create))
     End Sub
 
+    <Test()> _
+    Public Sub UncheckedForeignKeyIsRecreatedWithItsCascade()
+        ' fk_Orders_tblCustomers is not checked.
+        clsLocalDataHandling.ModifyDataInAccessDB("UPDATE [schemaKeys] SET [IsUpdateCascade] = True WHERE [Name] = 'fk_Orders_tblCustomers'", CommandType.Text)
+
+        Dim script As String = Rule("RuleRelationMissingNotForReplication").ScriptGenerate()
+
+        StringAssert.Contains("ON UPDATE CASCADE", script)
+        StringAssert.Contains("NOCHECK CONSTRAINT [fk_Orders_tblCustomers]", script)
+    End Sub
+
 End Class
 
 End Namespace
