@@ -62,6 +62,15 @@ Public Class SchemaScriptTests
         StringAssert.Contains("NOCHECK CONSTRAINT [fk_Orders_tblCustomers]", script)
     End Sub
 
+    <Test()> _
+    Public Sub ProcedureAndViewAreScriptedUnderTheOwnerPassedIn()
+        Dim db As Schema.SQLSchemaDatabase = CYVETOGeneral.SQLServerCurr.Databases.Current
+
+        StringAssert.Contains("DROP PROCEDURE [sales].[uspGetCustomer]", db.StoredProcedures("uspGetCustomer").Script(Schema.SQLScriptType.Drop, "sales"))
+        StringAssert.Contains("CREATE PROCEDURE [sales].[uspGetCustomer]", db.StoredProcedures("uspGetCustomer").Script(Schema.SQLScriptType.Create, "sales"))
+        StringAssert.Contains("DROP VIEW [sales].[Customer List]", db.Views("Customer List").Script(Schema.SQLScriptType.Drop, "sales"))
+    End Sub
+
 End Class
 
 End Namespace
