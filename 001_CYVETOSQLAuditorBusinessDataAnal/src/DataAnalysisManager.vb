@@ -73,8 +73,8 @@ Public Class DataAnalysisManager
                     Dim analysisRow As RuleAnalysis_V2_DataSet.viewRuleAnalysisRow = FindAnalysisRowByRuleID(m_ruleAnalysisDataTable, rule.RuleIntID)
                     ' Rules with no matching row keep whatever counts they already had.
                     If Not (analysisRow Is Nothing) Then
-                        rule.SelectedTimes = CInt(IIf(analysisRow.IsSelectedTimesNull, 0, analysisRow.SelectedTimes))
-                        rule.ImplementTimes = CInt(IIf(analysisRow.IsImplementedTimesNull, 0, analysisRow.ImplementedTimes))
+                        rule.SelectedTimes = CInt(If(analysisRow.IsSelectedTimesNull, 0, analysisRow.SelectedTimes))
+                        rule.ImplementTimes = CInt(If(analysisRow.IsImplementedTimesNull, 0, analysisRow.ImplementedTimes))
                         rule.AgreeTimes = analysisRow.AgreeTimes
                         rule.DisagreeTimes = analysisRow.DisagreeTimes
                         rule.TooHardToImplementTimes = analysisRow.TooHardToImplementTimes
