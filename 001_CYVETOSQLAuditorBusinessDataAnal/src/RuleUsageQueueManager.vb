@@ -78,6 +78,7 @@ Public Class RuleUsageQueueManager
             dsUpdate.Tables.Add(ruleUsageTable)
 
             Try
+                m_isSyncing = True
                 Dim webservice As RuleUsageLoggingService = WebserviceFactory.CreateWebService()
 
                 AddHandler webservice.InsertDatabaseAndRuleUsageCompleted, AddressOf SubmitQueueDataCallback
@@ -103,9 +104,9 @@ Public Class RuleUsageQueueManager
             If e.Result > 0 Then    'the select on the webservice returned something.
                 'ok, the queue was actually sent, so just remove the sucka from the database now
                 RemoveQueue()
-                m_isSyncing = False
             End If
         End If
+        m_isSyncing = False
     End Sub
 
     Private Sub RemoveQueue()
