@@ -93,6 +93,24 @@ Public Class DataAnalysisTests
             answered.WaitOne(20000)
             Return New Integer() {rule.AgreeTimes, rule.DisagreeTimes}
         End Function
+
+        ''' <summary>
+        ''' Queues a vote offline, then goes online twice before the first send is answered, and
+        ''' returns the rows left once the queue is sent.
+        ''' </summary>
+        Public Function GoOnlineTwice(ByVal dataFile As String) As Integer
+            DataFileFixture.UseDataFile(dataFile)
+            Dim offline As New OfflineDataAnalysisManager
+            offline.VoteForSingleRuleAsync(CYVETOGeneral.RuleCollection.GetRule("RuleObjectNameHasSpace").RuleIntID, ERuleAgreement.Agree, String.Empty)
+            Dim manager As New DataAnalysisManager("server", "database")
+            manager.RetrieveRuleUsageDataTable(True)
+            manager.RetrieveRuleUsageDataTable(True)
+            For i As Integer = 1 To 40
+                If QueueRows().Rows.Count = 0 Then Exit For
+                Threading.Thread.Sleep(500)
+            Next
+            Return QueueRows().Rows.Count
+        End Function
     End Class
 
     Private Shared Function NewStandIn() As StandInDomain
@@ -108,6 +126,15 @@ Public Class DataAnalysisTests
             Assert.AreEqual(1, result(1), "the queued row holds the rule run")
             Assert.AreEqual(0, result(2), "rows left after sending")
             Assert.AreEqual(1, result(3), "SelectedTimes in the analysis")
+        End Using
+        IO.File.Delete(dataFile)
+    End Sub
+
+    <Test()> _
+    Public Sub GoingOnlineTwiceWhileTheQueueIsSent_EmptiesIt()
+        Dim dataFile As String = DataFileFixture.CopyDataFile()
+        Using standIn As StandInDomain = NewStandIn()
+            Assert.AreEqual(0, standIn.Create(Of Runner)().GoOnlineTwice(dataFile), "rows left after sending")
         End Using
         IO.File.Delete(dataFile)
     End Sub
