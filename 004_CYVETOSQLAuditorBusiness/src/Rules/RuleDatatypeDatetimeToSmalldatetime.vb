@@ -22,7 +22,7 @@ Namespace Rules
     ''' </summary>
     ''' <remarks>
     ''' Foreign key(s) and keys(uniq, index) will be dropped, first. 
-    ''' A column is reported if none of its records has milliseconds and seconds or lies outside the range (1/1/1900 and 6/6/2079).
+    ''' A column is reported if none of its records has milliseconds or seconds or lies outside the range (1/1/1900 and 6/6/2079).
     ''' </remarks>
     Public Class RuleDatatypeDatetimeToSmalldatetime
         Inherits SQLAuditorRuleBase
@@ -62,7 +62,7 @@ Namespace Rules
                     ' ************ SQL ************'
                     Dim strSQLCheckDatetimeRange As String = "SELECT COUNT(*) As RecordCount " & _
                          "FROM [" & strTblName.Replace("]", "]]") & "] " & _
-                         "WHERE(DatePart(millisecond,[" & columnName.Replace("]", "]]") & "]) <> 0 AND DatePart(Second,[" & columnName.Replace("]", "]]") & "]) <> 0) OR ([" & columnName.Replace("]", "]]") & "] < '1900/1/1') OR [" & columnName.Replace("]", "]]") & "] > '2079/6/6'"
+                         "WHERE(DatePart(millisecond,[" & columnName.Replace("]", "]]") & "]) <> 0 OR DatePart(Second,[" & columnName.Replace("]", "]]") & "]) <> 0) OR ([" & columnName.Replace("]", "]]") & "] < '1900/1/1') OR [" & columnName.Replace("]", "]]") & "] > '2079/6/6'"
                     ' Names are bracketed with "]" doubled, so a column named a]b is written as
                     ' [a]]b]. NULL values fail every comparison and are never counted.
                     Dim cmdCheckDatetimeRange As New SqlCommand(strSQLCheckDatetimeRange, cnn2)
