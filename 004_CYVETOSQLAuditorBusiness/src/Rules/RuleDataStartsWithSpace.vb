@@ -140,19 +140,21 @@ Namespace Rules
                 Dim objRows As DataRow
 
                 For Each objRows In tblDataStartsWithSpace.Rows
+                    ' The report step counted in [owner].[table], so the UPDATE names the owner too.
+                    Dim strOwner As String = CYVETOGeneral.SQLServerCurr.Databases.Current.Tables(objRows.Item("TableName").ToString).Owner.Replace("]", "]]")
                     objScript.AppendPrintStatement("Updating column [" + objRows.Item("ColumnName").ToString + "] in table [" + objRows.Item("TableName").ToString + "]")
                     objScript.AppendPrintStatement("Count of records to update: " + objRows.Item("Summary").ToString)
 
                     ' Under Option Compare Text this comparison ignores case, so "TEXT" also takes
                     ' the SUBSTRING branch.
                     If objRows.Item("DataType").ToString = "text" Or objRows.Item("DataType").ToString = "ntext" Then
-                        objScript.Append("UPDATE [" & objRows.Item("TableName").ToString.Replace("]", "]]") & "]" & Environment.NewLine & _
+                        objScript.Append("UPDATE [" & strOwner & "].[" & objRows.Item("TableName").ToString.Replace("]", "]]") & "]" & Environment.NewLine & _
                                          Microsoft.VisualBasic.ChrW(9) & "SET [" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "] = SUBSTRING([" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "], 2, DATALENGTH([" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "]))" & Environment.NewLine & _
                                          "WHERE CHARINDEX(char(32),[" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "],1) = 1" & Environment.NewLine & _
                                          "AND DATALENGTH([" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "]) > 0 ")
                     Else
                         ' LTRIM removes all leading spaces in one pass, so '   abc' becomes 'abc'.
-                        objScript.Append("UPDATE [" & objRows.Item("TableName").ToString.Replace("]", "]]") & "]" & Environment.NewLine & _
+                        objScript.Append("UPDATE [" & strOwner & "].[" & objRows.Item("TableName").ToString.Replace("]", "]]") & "]" & Environment.NewLine & _
                                          Microsoft.VisualBasic.ChrW(9) & "SET [" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "] = LTRIM([" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "])" & Environment.NewLine & _
                                          "WHERE CHARINDEX(char(32),[" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "],1) = 1" & Environment.NewLine & _
                                          "AND DATALENGTH([" & objRows.Item("ColumnName").ToString.Replace("]", "]]") & "]) > 0 ")
