@@ -141,6 +141,8 @@ Namespace Rules
                 Dim objRows As DataRow
 
                 For Each objRows In tblDataStartsWithEmptyLine.Rows
+                    ' The report step counted in [owner].[table], so the UPDATE names the owner too.
+                    Dim strOwner As String = CYVETOGeneral.SQLServerCurr.Databases.Current.Tables(objRows.Item("TableName").ToString).Owner.Replace("]", "]]")
                     objScript.AppendPrintStatement("Updating column [" + objRows.Item("ColumnName").ToString + "] in table [" + objRows.Item("TableName").ToString + "]")
                     objScript.AppendPrintStatement("Count of records to update: " + objRows.Item("Summary").ToString)
 
@@ -148,7 +150,7 @@ Namespace Rules
                     ' DATALENGTH is in bytes, which is at least the character count, so the rest
                     ' is never cut short. Only one leading pair is removed per run, so values
                     ' starting with two pairs still match afterwards.
-                    objScript.Append("UPDATE [" + objRows.Item("TableName").ToString.Replace("]", "]]") + "]" & Chr(13) & Chr(10) & "" & Chr(9) & "SET [" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "] = SUBSTRING([" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "], 3, DATALENGTH([" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "]))" & Environment.NewLine & "WHERE CHARINDEX(char(13),[" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "],1) = 1 AND CHARINDEX(char(10),[" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "],1) = 2")
+                    objScript.Append("UPDATE [" + strOwner + "].[" + objRows.Item("TableName").ToString.Replace("]", "]]") + "]" & Chr(13) & Chr(10) & "" & Chr(9) & "SET [" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "] = SUBSTRING([" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "], 3, DATALENGTH([" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "]))" & Environment.NewLine & "WHERE CHARINDEX(char(13),[" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "],1) = 1 AND CHARINDEX(char(10),[" + objRows.Item("ColumnName").ToString.Replace("]", "]]") + "],1) = 2")
                     objScript.AppendNewLine()
                 Next
 
