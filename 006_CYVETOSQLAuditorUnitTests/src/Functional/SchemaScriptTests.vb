@@ -71,6 +71,18 @@ Public Class SchemaScriptTests
         StringAssert.Contains("DROP VIEW [sales].[Customer List]", db.Views("Customer List").Script(Schema.SQLScriptType.Drop, "sales"))
     End Sub
 
+    <Test()> _
+    Public Sub LeadingSpaceAndEmptyLineUpdatesNameTheTablesOwner()
+        clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [schemaTables] ([Owner], [Name], [ID], [CreateDate], [DataSpaceUsed], [Rows], [SQLScript]) VALUES ('sales', 'Accounts', 105, #2002-06-01#, 0, 2, '')", CommandType.Text)
+        For Each ruleID As String In New String() {"RuleDataStartsWithSpace", "RuleDataStartsWithEmptyLine"}
+            ' The row that the rule's report step writes for a column of sales.Accounts.
+            clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [tblReport] ([ObjectID], [Name], [CategoryID], [Summary], [RuleID], [ParentName], [ObjectName]) " & _
+                "VALUES (105, 'Accounts.Note', 1, '2 record(s)', '" & ruleID & "', 'Accounts', 'Note')", CommandType.Text)
+
+            StringAssert.Contains("UPDATE [sales].[Accounts]", Rule(ruleID).ScriptGenerate())
+        Next
+    End Sub
+
 End Class
 
 End Namespace
