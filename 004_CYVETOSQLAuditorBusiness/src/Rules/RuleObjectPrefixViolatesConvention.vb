@@ -479,7 +479,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
                     script.AppendPrintStatement("Renaming table [" & objectName & "] to [" & resObjectName & "]")
 
                     'Check the Table Name is Exited before Rename.
-                    If db.FindObjectName(EDatabaseObject.Table, objectName) Then
+                    If db.FindObjectName(EDatabaseObject.Table, resObjectName) Then
                         script.AppendPrintStatement(String.Format("There is already a Table named '{1}', please rename '{0}' manually.", objectName, resObjectName))
                     Else
                         Dim dependence As ObjectDependenceOption = GetDependence(objectName)
@@ -601,7 +601,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
                     script.AppendPrintStatement("Renaming view [" & objectName & "] to [" & resObjectName & "]")
 
                     'Check the table Name is Exited before Rename.
-                    If db.FindObjectName(EDatabaseObject.View, objectName) Then
+                    If db.FindObjectName(EDatabaseObject.View, resObjectName) Then
                         script.AppendPrintStatement(String.Format("There is already a Table named '{1}', please rename '{0}' manually.", objectName, resObjectName))
                     Else
                         'Check what depends on the view
@@ -664,7 +664,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
                     script.AppendPrintStatement("Renaming stored procedure [" & objectName & "] to [" & resObjectName & "]")
 
                     'Check the Table Name is Exited before Rename. 
-                    If db.FindObjectName(EDatabaseObject.StoredProcedure, objectName) Then
+                    If db.FindObjectName(EDatabaseObject.StoredProcedure, resObjectName) Then
                         script.AppendPrintStatement(String.Format("There is already a Table named '{1}', please rename '{0}' manually.", objectName, resObjectName))
                     Else
                         'Check the sProc depend on which
