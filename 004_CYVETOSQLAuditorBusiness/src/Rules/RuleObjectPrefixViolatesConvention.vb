@@ -47,7 +47,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
 
     ''' <summary>
     ''' Result of GetDependence. FoundException and ExceptionMessage are set only when sp_depends
-    ''' raised a SqlException.
+    ''' raised a SqlException, and HasDependence is then True as well.
     ''' </summary>
     Private Class ObjectDependenceOption
         Public HasDependence As Boolean
@@ -398,7 +398,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
     ''' Runs sp_depends for the name. No rows or no result set counts as no dependence. A single
     ''' result set counts only when it has exactly two columns, and two or more result sets always
     ''' count. A SqlException is returned in FoundException and ExceptionMessage with HasDependence
-    ''' left False; other exceptions propagate. The connection is closed in every case.
+    ''' set True; other exceptions propagate. The connection is closed in every case.
     ''' </summary>
     Private Function GetDependence(ByVal objectName As String) As ObjectDependenceOption
         Dim cn As New System.Data.SqlClient.SqlConnection(WorkingDatabaseSettings.CnnString)
@@ -425,6 +425,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
             End If
             ds.Dispose()
         Catch ex As System.Data.SqlClient.SqlException
+            dependence.HasDependence = True
             dependence.FoundException = True
             dependence.ExceptionMessage = ex.Message
         Finally
