@@ -83,6 +83,19 @@ Public Class SchemaScriptTests
         Next
     End Sub
 
+    <Test()> _
+    Public Sub PrefixRenameLeavesViewsAndProceduresWhoseDependenciesCannotBeRead()
+        clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [schemaStoredProcedures] ([ID], [Name], [Owner], [CreateDate], [Encrypted], [StartUp], [SQLScript]) " & _
+            "VALUES (303, 'GetOrderCount', 'dbo', #2002-06-01#, False, False, 'CREATE PROCEDURE [dbo].[GetOrderCount] AS SELECT COUNT(*) FROM dbo.Orders')", CommandType.Text)
+        ' No server answers there, so sp_depends fails.
+        WorkingDatabaseSettings.CnnString = "Data Source=127.0.0.1,1;Initial Catalog=Northwind;User ID=sa;Password=x;Connect Timeout=2"
+
+        Dim script As String = Rule("RuleObjectPrefixViolatesConvention").ScriptGenerate()
+
+        StringAssert.Contains("Cannot renaming view [Customer List] to [vwCustomer List]", script)
+        StringAssert.Contains("Cannot renaming stored procedure [GetOrderCount] to [uspGetOrderCount]", script)
+    End Sub
+
 End Class
 
 End Namespace
