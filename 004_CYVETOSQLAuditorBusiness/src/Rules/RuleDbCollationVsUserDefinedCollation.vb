@@ -73,7 +73,7 @@ Partial Public Class RuleDbCollationVsUserDefinedCollation
 						' Columns with an empty collation are skipped, so only columns that carry
 						' a collation are compared.
 						If objSchemaColumn.Collation <> String.Empty AndAlso objSchemaColumn.Collation <> strUserDefinedCollation Then
-							Dim errorText As String = String.Format("[{2}].[{3}] collation [{0}] is different from collation [{1}] defined in Tools > Options", objSchemaDatabase.Collation, strUserDefinedCollation, objSchemaTable.Name, objSchemaColumn.Name)
+							Dim errorText As String = String.Format("[{2}].[{3}] collation [{0}] is different from collation [{1}] defined in Tools > Options", objSchemaColumn.Collation, strUserDefinedCollation, objSchemaTable.Name, objSchemaColumn.Name)
 							InsertReportRow(0, objSchemaDatabase.Name, errorText)
 							errorCount += 1
 						End If
