@@ -122,7 +122,7 @@ Partial Public Class RuleDbCollationVsUserDefinedCollation
 				For Each objSchemaTable As SQLSchemaTable In objSchemaDatabase.Tables
 					For Each objSchemaColumn As SQLSchemaColumn In objSchemaTable.Columns
 						If objSchemaColumn.Collation <> String.Empty AndAlso objSchemaColumn.Collation <> strUserDefinedCollation Then
-							Dim errorText As String = String.Format("[{2}].[{3}] collation [{0}] is different from collation [{1}] defined in Tools > Options", objSchemaDatabase.Collation, strUserDefinedCollation, objSchemaTable.Name, objSchemaColumn.Name)
+							Dim errorText As String = String.Format("[{2}].[{3}] collation [{0}] is different from collation [{1}] defined in Tools > Options", objSchemaColumn.Collation, strUserDefinedCollation, objSchemaTable.Name, objSchemaColumn.Name)
 							scriptBuilder.AppendPrintStatement(errorText)
 						End If
 					Next
