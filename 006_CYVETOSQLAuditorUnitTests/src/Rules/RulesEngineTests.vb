@@ -107,6 +107,20 @@ Public Class RulesEngineTests
     End Sub
 
     <Test()> _
+    Public Sub ColumnCollationFindingShowsTheColumnsOwnCollation()
+        clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [schemaColumns] ([ObjectOwner], [ObjectName], [Name], [ObjectType], [Key], [Datatype], [Length], [Precision], [Scale], [Allow_Nulls], " & _
+            "[Default_Value], [Default_Object], [Default_Owner], [Rule], [Rule_Owner], [Identity], [Identity_Seed], [Identity_Increment], [Is_RowGUID], [Formula], [Collation], [Description], [Order], " & _
+            "[RecCount], [UniqueCount], [UniquePercentage], [IsClusteredIndexCandidate], [EmptyNotNULLStringCount]) " & _
+            "VALUES ('dbo', 'tblCustomers', 'Notes', 'Table', False, 'nvarchar', 100, 0, 0, True, '', False, '', '', '', False, 0, 0, False, '', 'French_CI_AS', '', 5, 3, 3, 100, False, 0)", CommandType.Text)
+
+        Assert.IsTrue(Run("RuleDbCollationVsUserDefinedCollation"))
+        Dim summary As Object = clsLocalDataHandling.GetScalarFromAccessDB("SELECT Summary FROM tblReport WHERE Summary LIKE '%Notes%'", CommandType.Text)
+
+        StringAssert.StartsWith("[tblCustomers].[Notes] collation [French_CI_AS] is different", summary.ToString())
+        StringAssert.Contains("[tblCustomers].[Notes] collation [French_CI_AS] is different", Rule("RuleDbCollationVsUserDefinedCollation").ScriptGenerate())
+    End Sub
+
+    <Test()> _
     Public Sub ChangedVoteMovesTheCount()
         Dim voted As SQLAuditorRuleBase = Rule("RuleTableMissingPrimaryKey")
         Dim agree As Integer = voted.AgreeTimes
