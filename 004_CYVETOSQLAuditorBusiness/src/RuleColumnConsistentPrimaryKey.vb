@@ -54,6 +54,7 @@ Public Class RuleColumnConsistentPrimaryKey
                 InsertReportRow(defaultReportIDString, reportRow.ObjectName, msg)
             End If
         Next
+        Return New Common.ReportGenerateResult(numberOfTablesFound)
     End Function
     Public Overrides Function ScriptGenerate() As String
         Return MyBase.ScriptGenerate()
