@@ -104,6 +104,7 @@ Public Class RulesEngineTests
         Assert.IsTrue(Run("RuleColumnConsistentPrimaryKey"))
         Assert.AreEqual(New String() {"Order Details", "Orders", "tblEmployeeTerritoriesHistory"}, ReportNames("RuleColumnConsistentPrimaryKey"))
         Assert.AreEqual("Column [OrdersKey] does not exist.", clsLocalDataHandling.GetScalarFromAccessDB("SELECT Summary FROM tblReport WHERE Name = 'Orders'", CommandType.Text))
+        Assert.AreEqual(3, keyRule.ReportGenerate().RecordsAffected)
     End Sub
 
     <Test()> _
