@@ -431,16 +431,11 @@ txtInvalidCharInDataOtherChar.TextChanged, chkInvalidCharacterColumns.CheckedCha
     End Sub
 
     Private Sub ResetStandardColumn()
-        ' clear all data
-        dsStandardColumns.tblOptionStandardColumns.Rows.Clear()
-        ' AcceptChanges turns the cleared rows into no pending deletes. The stored rows are
-        ' removed by the direct delete that follows.
-        dsStandardColumns.AcceptChanges()
-
-        ' The stored rows are deleted in the Access database immediately, not when the options are
-        ' saved.
-        Dim sqlstr As String = "delete * from tblOptionStandardColumns"
-        clsLocalDataHandling.ModifyDataInAccessDB(sqlstr, CommandType.Text)
+        ' clear all data: the rows are marked deleted, so the stored rows are deleted only when
+        ' the options are saved
+        For Each row As DataRow In dsStandardColumns.tblOptionStandardColumns.Select()
+            row.Delete()
+        Next
 
         ' fill data with original factory data set
         Dim list As String() = New String() {"DateCreated,datetime,(getdate()),8", _
