@@ -74,10 +74,11 @@ Public Class OptionsTests
     End Function
 
     ''' <summary>
-    ''' Opens the Options form, hands the edit form of the Standard Columns tab's New button to
-    ''' editForm, then presses the form's OK or Cancel; returns the forms that showed besides those.
+    ''' Opens the Options form, presses a button of the Standard Columns tab (New unless named),
+    ''' hands its edit form to editForm and answers OK to any other box, then presses the form's OK
+    ''' or Cancel; returns the forms that showed besides those two.
     ''' </summary>
-    Private Shared Function NewStandardColumnThen(ByVal editForm As Action(Of Form), ByVal button As String) As String
+    Private Shared Function NewStandardColumnThen(ByVal editForm As Action(Of Form), ByVal button As String, Optional ByVal tabButton As String = "btnNewStandardColumn") As String
         Dim shown As String = String.Empty
         Dim form As New NewOptionsForm
         Dim timer As New Timer With {.Interval = 300}
@@ -87,13 +88,13 @@ Public Class OptionsTests
                                            editForm(f)
                                        ElseIf f IsNot form Then
                                            shown &= f.GetType().Name
-                                           f.Close()
+                                           f.DialogResult = DialogResult.OK
                                        End If
                                    Next
                                End Sub
         AddHandler form.Shown, Sub()
                                    CType(form.Controls.Find("dgdUserDefinedNamingConvention", True)(0), TabControl).SelectedTab = CType(form.Controls.Find("tpgStandardColumn", True)(0), TabPage)
-                                   CType(form.Controls.Find("btnNewStandardColumn", True)(0), Button).PerformClick()
+                                   CType(form.Controls.Find(tabButton, True)(0), Button).PerformClick()
                                    ButtonOf(form, button).PerformClick()
                                End Sub
         timer.Start()
@@ -109,8 +110,9 @@ Public Class OptionsTests
         Return form.Controls.Find("dataEntryControl1", True)(0).Controls.OfType(Of Button)().Single(Function(b) b.Text = text)
     End Function
 
+    ''' <summary>A column added, then the tab's Reset to the four default columns, each kept by OK and not by Cancel.</summary>
     <Test()> _
-    Public Sub StandardColumnAddedInOptionsIsKeptByOkAndNotByCancel()
+    Public Sub StandardColumnChangesInOptionsAreKeptByOkAndNotByCancel()
         Dim dataFile As String = DataFileFixture.CopyDataFile()
         DataFileFixture.UseDataFile(dataFile)
         Configuration.IsNoDatabaseSelected = True
@@ -123,6 +125,12 @@ Public Class OptionsTests
             Dim kept As String = "SELECT COUNT(*) FROM tblOptionStandardColumns WHERE ColumnName = '{0}'"
             Assert.AreEqual(1, CInt(clsLocalDataHandling.GetScalarFromAccessDB(String.Format(kept, "ModifiedBy"), CommandType.Text)))
             Assert.AreEqual(0, CInt(clsLocalDataHandling.GetScalarFromAccessDB(String.Format(kept, "CancelledBy"), CommandType.Text)))
+
+            NewStandardColumnThen(Nothing, "Cancel", "btnResetStandardColumn")
+            Assert.AreEqual(1, CInt(clsLocalDataHandling.GetScalarFromAccessDB(String.Format(kept, "ModifiedBy"), CommandType.Text)))
+            NewStandardColumnThen(Nothing, "OK", "btnResetStandardColumn")
+            Assert.AreEqual(0, CInt(clsLocalDataHandling.GetScalarFromAccessDB(String.Format(kept, "ModifiedBy"), CommandType.Text)))
+            Assert.AreEqual(4, CInt(clsLocalDataHandling.GetScalarFromAccessDB("SELECT COUNT(*) FROM tblOptionStandardColumns", CommandType.Text)))
         Finally
             CYVETOGeneral.RuleCollection = Nothing
             IO.File.Delete(dataFile)
