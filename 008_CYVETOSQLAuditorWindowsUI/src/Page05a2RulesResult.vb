@@ -257,14 +257,12 @@ Public Class Page05a2RulesResult
     End Sub
 
     Private Sub NewStartWizard(ByVal rule As String)
-        ' IndexOf returns 0 when the title starts with the phrase, and "> 0" treats that as no
-        ' match, so the phrase must appear after the first character. A title matching none of the
-        ' three phrases opens the clustered index wizard.
-        If rule.ToLower.IndexOf("timestamp column") > 0 Then
+        ' A title matching none of the three phrases opens the clustered index wizard.
+        If rule.ToLower.IndexOf("timestamp column") >= 0 Then
             Startup.Page04JobSelection.StartWizard(Startup.Page05e1Timestamp)
-        ElseIf rule.ToLower.IndexOf("lastmodified column") > 0 Then
+        ElseIf rule.ToLower.IndexOf("lastmodified column") >= 0 Then
             Startup.Page04JobSelection.StartWizard(Startup.Page05g1LastModified)
-        ElseIf rule.ToLower.IndexOf("primary key") > 0 Then
+        ElseIf rule.ToLower.IndexOf("primary key") >= 0 Then
             Startup.Page04JobSelection.StartWizard(Startup.Page05c1PrimaryKey)
         Else
             Startup.Page04JobSelection.StartWizard(Startup.Page05d1ClusteredIndex)
