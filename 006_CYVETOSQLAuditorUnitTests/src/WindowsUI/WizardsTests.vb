@@ -77,6 +77,27 @@ Public Class WizardsTests
         Assert.AreEqual(String.Empty, page.Controls.Find("lblDetails", True)(0).Text)
     End Sub
 
+    ''' <summary>The results page's Wizard button for a rule whose title starts with its wizard's phrase.</summary>
+    <Test()> _
+    Public Sub ResultsPageOpensTheWizardThatStartsTheRuleTitle()
+        Dim page As Page05a2RulesResult = CType(Startup("Page05a2RulesResult"), Page05a2RulesResult)
+        Dim rule As SQLAuditorRuleBase = clsLocalDataHandling.GetRuleByName("RuleTableMissingPrimaryKey")
+        rule.RuleTitle = "Primary key on every table"
+        rule.Status = CYVETO.SQLAuditor.Common.ERuleStatus.RedCross
+        Dim form As TaskForm = CType(Startup("TaskForm"), TaskForm)
+        Dim shown As WizardPage = Nothing
+        Dim closer As New Timer
+        AddHandler closer.Tick, Sub()
+                                    closer.Stop()
+                                    shown = form.WizardHost.ActivePage
+                                    form.DialogResult = DialogResult.Cancel
+                                End Sub
+        closer.Start()
+        GetType(Page05a2RulesResult).GetMethod("ExecuteWizard", Members).Invoke(page, New Object() {"Wizard", rule.RuleID})
+        closer.Stop()
+        Assert.AreEqual(GetType(Page05c1PrimaryKey), shown.GetType())
+    End Sub
+
     <Test()> _
     Public Sub PrimaryKeyWizardScriptsTheChosenColumn()
         Dim column As String = CandidateColumn(New PrimaryKeyStrategy, "Order Details")
