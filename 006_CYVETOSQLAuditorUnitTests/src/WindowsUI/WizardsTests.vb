@@ -77,25 +77,26 @@ Public Class WizardsTests
         Assert.AreEqual(String.Empty, page.Controls.Find("lblDetails", True)(0).Text)
     End Sub
 
-    ''' <summary>The results page's Wizard button for a rule whose title starts with its wizard's phrase.</summary>
+    ''' <summary>The results page's Wizard button, for a rule whose title starts with its wizard's phrase and for the shipped last-modified rule.</summary>
     <Test()> _
-    Public Sub ResultsPageOpensTheWizardThatStartsTheRuleTitle()
+    Public Sub ResultsPageOpensEachRulesOwnWizard()
         Dim page As Page05a2RulesResult = CType(Startup("Page05a2RulesResult"), Page05a2RulesResult)
-        Dim rule As SQLAuditorRuleBase = clsLocalDataHandling.GetRuleByName("RuleTableMissingPrimaryKey")
-        rule.RuleTitle = "Primary key on every table"
-        rule.Status = CYVETO.SQLAuditor.Common.ERuleStatus.RedCross
+        clsLocalDataHandling.GetRuleByName("RuleTableMissingPrimaryKey").RuleTitle = "Primary key on every table"
         Dim form As TaskForm = CType(Startup("TaskForm"), TaskForm)
-        Dim shown As WizardPage = Nothing
+        Dim shown As New List(Of Type)
         Dim closer As New Timer
         AddHandler closer.Tick, Sub()
                                     closer.Stop()
-                                    shown = form.WizardHost.ActivePage
+                                    shown.Add(form.WizardHost.ActivePage.GetType())
                                     form.DialogResult = DialogResult.Cancel
                                 End Sub
-        closer.Start()
-        GetType(Page05a2RulesResult).GetMethod("ExecuteWizard", Members).Invoke(page, New Object() {"Wizard", rule.RuleID})
-        closer.Stop()
-        Assert.AreEqual(GetType(Page05c1PrimaryKey), shown.GetType())
+        For Each ruleID As String In New String() {"RuleTableMissingPrimaryKey", "RuleTableMissingLastModified"}
+            clsLocalDataHandling.GetRuleByName(ruleID).Status = CYVETO.SQLAuditor.Common.ERuleStatus.RedCross
+            closer.Start()
+            GetType(Page05a2RulesResult).GetMethod("ExecuteWizard", Members).Invoke(page, New Object() {"Wizard", ruleID})
+            closer.Stop()
+        Next
+        CollectionAssert.AreEqual(New Type() {GetType(Page05c1PrimaryKey), GetType(Page05g1LastModified)}, shown)
     End Sub
 
     <Test()> _
