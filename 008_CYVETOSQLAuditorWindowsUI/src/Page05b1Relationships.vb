@@ -336,6 +336,11 @@ Public Class Page05b1Relationships
 
 #Region " Overrides "
 
+    Public Overrides Function SetNextPage(ByVal e As FuelAdvance.Components.Windows.Wizards.WizardButtonClickedEventArgs) As Boolean
+        ' With no database selected there is no server whose version could be read.
+        Return CYVETO.SQLAuditor.Common.Configuration.IsNoDatabaseSelected OrElse Me.Next_Init()
+    End Function
+
     Protected Overrides Sub OnNextClicked(ByVal e As FuelAdvance.Components.Windows.Wizards.WizardButtonClickedEventArgs)
         ' The base handler runs before the script is built, and the result of Next_Action does not
         ' change what happens here.
