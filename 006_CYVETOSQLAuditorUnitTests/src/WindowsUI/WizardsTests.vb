@@ -154,6 +154,8 @@ Public Class WizardsTests
     ''' <summary>With the sample's two foreign keys removed, step 2 ticks both columns and step 3, the relationships page, scripts them.</summary>
     <Test()> _
     Public Sub ForeignKeyWizardScriptsTheTickedColumnsThroughTheRelationshipsPage()
+        ' No server is here, so step 3 reads no server version only in "No database" mode.
+        CYVETO.SQLAuditor.Common.Configuration.IsNoDatabaseSelected = True
         Using cnn As New OleDb.OleDbConnection(CYVETOGeneral.gstrCnnStrAccessAuditorData)
             cnn.Open()
             Dim cmd As New OleDb.OleDbCommand("DELETE FROM [schemaKeys]", cnn)
