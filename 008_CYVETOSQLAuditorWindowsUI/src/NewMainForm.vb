@@ -176,7 +176,7 @@ Public Class NewMainForm
 
         'Assign connection details for AdminForm if not done before
         If CYVETO.SQLAuditor.RAD.Common.CommonFactory.ConnectionString = String.Empty Then
-            CYVETO.SQLAuditor.RAD.Common.CommonFactory.ConnectionString = ConnectionStringMaker.GetOleDbAccessConnectionString("C:\DataDevUser\ProjectWinTFS\CYVETO.SQLAuditor\trunk\CYVETO.SQLAuditor.WindowsUI\" & CYVETO.SQLAuditor.Common.Configuration.ApplicationAccessFileNames(0))
+            CYVETO.SQLAuditor.RAD.Common.CommonFactory.ConnectionString = CYVETO.SQLAuditor.Common.Configuration.CnnStrAccessAuditorData
         End If
 
         theqryMenuLevel2DataSet = New CYVETO.SQLAuditor.RAD.Data.qryMenuLevel2DataSet
