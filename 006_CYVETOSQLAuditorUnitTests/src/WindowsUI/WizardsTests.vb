@@ -77,6 +77,16 @@ Public Class WizardsTests
         Assert.AreEqual(String.Empty, page.Controls.Find("lblDetails", True)(0).Text)
     End Sub
 
+    ''' <summary>The main window's Rules menu, built before anything gave the data layer its connection, lists the data file's links.</summary>
+    <Test()> _
+    Public Sub MainWindowBuiltFirstListsTheDataFilesRuleLinks()
+        CYVETO.SQLAuditor.RAD.Common.CommonFactory.ConnectionString = String.Empty
+        Using form As New NewMainForm
+            Dim rules As ToolStripMenuItem = CType(GetType(NewMainForm).GetProperty("mLink", Members).GetValue(form, Nothing), ToolStripMenuItem)
+            Assert.AreEqual("SQL Auditor Rules", rules.DropDownItems(0).Text)
+        End Using
+    End Sub
+
     ''' <summary>The results page's Wizard button, for a rule whose title starts with its wizard's phrase and for the shipped last-modified rule.</summary>
     <Test()> _
     Public Sub ResultsPageOpensEachRulesOwnWizard()
