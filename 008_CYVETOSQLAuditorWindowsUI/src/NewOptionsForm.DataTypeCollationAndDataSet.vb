@@ -657,6 +657,9 @@ Partial Public Class NewOptionsForm
             Dim rowCount As Integer = da.Update(dsStandardColumns.tblOptionStandardColumns)
 
             updatedStandardColumns = (rowCount >= 0)
+            ' Reloading after the update gives the added rows the IDs the data file gave them, so a
+            ' later delete or reset in this session finds them.
+            LoadStandardColumnData()
         End If
 
 
