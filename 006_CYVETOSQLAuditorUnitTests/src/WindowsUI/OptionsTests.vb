@@ -62,23 +62,24 @@ Public Class OptionsTests
     End Sub
 
     ''' <summary>
-    ''' Opens the Options form, adds a standard column with the tab's New button and its edit form,
-    ''' then presses the form's OK or Cancel; returns the forms that showed besides those two.
+    ''' Opens the Options form, adds a standard column with the tab's New button (or the buttons
+    ''' named) and its edit form, then presses the form's OK or Cancel; returns the forms that
+    ''' showed besides those two.
     ''' </summary>
-    Private Shared Function AddStandardColumnThen(ByVal columnName As String, ByVal button As String) As String
+    Private Shared Function AddStandardColumnThen(ByVal columnName As String, ByVal button As String, ByVal ParamArray clicks() As String) As String
         Return NewStandardColumnThen(Sub(f)
                                          f.Controls.Find("txtColumnName", True)(0).Text = columnName
                                          CType(f.Controls.Find("cmbDataType", True)(0), ComboBox).SelectedItem = "varchar"
                                          ButtonOf(f, "OK").PerformClick()
-                                     End Sub, button)
+                                     End Sub, button, clicks)
     End Function
 
     ''' <summary>
-    ''' Opens the Options form, presses a button of the Standard Columns tab (New unless named),
-    ''' hands its edit form to editForm and answers OK to any other box, then presses the form's OK
-    ''' or Cancel; returns the forms that showed besides those two.
+    ''' Opens the Options form, presses the Standard Columns tab's New button (or the tab's and the
+    ''' form's buttons named, in turn), hands its edit form to editForm and answers OK to any other
+    ''' box, then presses the form's OK or Cancel; returns the forms that showed besides those two.
     ''' </summary>
-    Private Shared Function NewStandardColumnThen(ByVal editForm As Action(Of Form), ByVal button As String, Optional ByVal tabButton As String = "btnNewStandardColumn") As String
+    Private Shared Function NewStandardColumnThen(ByVal editForm As Action(Of Form), ByVal button As String, ByVal ParamArray clicks() As String) As String
         Dim shown As String = String.Empty
         Dim form As New NewOptionsForm
         Dim timer As New Timer With {.Interval = 300}
@@ -94,7 +95,9 @@ Public Class OptionsTests
                                End Sub
         AddHandler form.Shown, Sub()
                                    CType(form.Controls.Find("dgdUserDefinedNamingConvention", True)(0), TabControl).SelectedTab = CType(form.Controls.Find("tpgStandardColumn", True)(0), TabPage)
-                                   CType(form.Controls.Find(tabButton, True)(0), Button).PerformClick()
+                                   For Each click As String In If(clicks.Length = 0, New String() {"btnNewStandardColumn"}, clicks)
+                                       If click.StartsWith("btn") Then CType(form.Controls.Find(click, True)(0), Button).PerformClick() Else ButtonOf(form, click).PerformClick()
+                                   Next
                                    ButtonOf(form, button).PerformClick()
                                End Sub
         timer.Start()
@@ -130,6 +133,10 @@ Public Class OptionsTests
             Assert.AreEqual(1, CInt(clsLocalDataHandling.GetScalarFromAccessDB(String.Format(kept, "ModifiedBy"), CommandType.Text)))
             NewStandardColumnThen(Nothing, "OK", "btnResetStandardColumn")
             Assert.AreEqual(0, CInt(clsLocalDataHandling.GetScalarFromAccessDB(String.Format(kept, "ModifiedBy"), CommandType.Text)))
+            Assert.AreEqual(4, CInt(clsLocalDataHandling.GetScalarFromAccessDB("SELECT COUNT(*) FROM tblOptionStandardColumns", CommandType.Text)))
+
+            ' A column applied, then Reset in the same session, goes with the rest.
+            Assert.AreEqual("MessageBoxForm", AddStandardColumnThen("AppliedBy", "OK", "btnNewStandardColumn", "&Apply", "btnResetStandardColumn"))
             Assert.AreEqual(4, CInt(clsLocalDataHandling.GetScalarFromAccessDB("SELECT COUNT(*) FROM tblOptionStandardColumns", CommandType.Text)))
         Finally
             CYVETOGeneral.RuleCollection = Nothing
