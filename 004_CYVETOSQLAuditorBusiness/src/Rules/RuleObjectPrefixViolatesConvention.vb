@@ -47,7 +47,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
 
     ''' <summary>
     ''' Result of GetDependence. FoundException and ExceptionMessage are set only when sp_depends
-    ''' raised a SqlException.
+    ''' raised a SqlException, and HasDependence is then True as well.
     ''' </summary>
     Private Class ObjectDependenceOption
         Public HasDependence As Boolean
@@ -398,7 +398,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
     ''' Runs sp_depends for the name. No rows or no result set counts as no dependence. A single
     ''' result set counts only when it has exactly two columns, and two or more result sets always
     ''' count. A SqlException is returned in FoundException and ExceptionMessage with HasDependence
-    ''' left False; other exceptions propagate. The connection is closed in every case.
+    ''' set True; other exceptions propagate. The connection is closed in every case.
     ''' </summary>
     Private Function GetDependence(ByVal objectName As String) As ObjectDependenceOption
         Dim cn As New System.Data.SqlClient.SqlConnection(WorkingDatabaseSettings.CnnString)
@@ -425,6 +425,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
             End If
             ds.Dispose()
         Catch ex As System.Data.SqlClient.SqlException
+            dependence.HasDependence = True
             dependence.FoundException = True
             dependence.ExceptionMessage = ex.Message
         Finally
@@ -479,7 +480,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
                     script.AppendPrintStatement("Renaming table [" & objectName & "] to [" & resObjectName & "]")
 
                     'Check the Table Name is Exited before Rename.
-                    If db.FindObjectName(EDatabaseObject.Table, objectName) Then
+                    If db.FindObjectName(EDatabaseObject.Table, resObjectName) Then
                         script.AppendPrintStatement(String.Format("There is already a Table named '{1}', please rename '{0}' manually.", objectName, resObjectName))
                     Else
                         Dim dependence As ObjectDependenceOption = GetDependence(objectName)
@@ -601,7 +602,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
                     script.AppendPrintStatement("Renaming view [" & objectName & "] to [" & resObjectName & "]")
 
                     'Check the table Name is Exited before Rename.
-                    If db.FindObjectName(EDatabaseObject.View, objectName) Then
+                    If db.FindObjectName(EDatabaseObject.View, resObjectName) Then
                         script.AppendPrintStatement(String.Format("There is already a Table named '{1}', please rename '{0}' manually.", objectName, resObjectName))
                     Else
                         'Check what depends on the view
@@ -664,7 +665,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
                     script.AppendPrintStatement("Renaming stored procedure [" & objectName & "] to [" & resObjectName & "]")
 
                     'Check the Table Name is Exited before Rename. 
-                    If db.FindObjectName(EDatabaseObject.StoredProcedure, objectName) Then
+                    If db.FindObjectName(EDatabaseObject.StoredProcedure, resObjectName) Then
                         script.AppendPrintStatement(String.Format("There is already a Table named '{1}', please rename '{0}' manually.", objectName, resObjectName))
                     Else
                         'Check the sProc depend on which

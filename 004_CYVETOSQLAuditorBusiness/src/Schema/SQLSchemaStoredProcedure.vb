@@ -141,8 +141,9 @@ Namespace Schema
         End Function
 
         Protected Function UpdateSQLScript(ByVal pScriptType As SQLScriptType, ByVal strOwner As String, ByVal pDatabaseObjectType As DatabaseObjectType) As String
-            ' The result depends only on the stored script, NameInSQLScript and Name.
-            Return ReplaceObjectName(DatabaseObjectType.Proc, mstrSQLScript, Me.NameInSQLScript, mstrName)
+            ' The owner argument is passed on, so Script(type, owner) can write the procedure
+            ' under another owner.
+            Return ReplaceObjectName(DatabaseObjectType.Proc, mstrSQLScript, Me.NameInSQLScript, mstrName, strOwner)
         End Function
 
         ''' <summary>
@@ -210,9 +211,9 @@ Namespace Schema
                     sbScript.Append(UpdateSQLScript(SQLScriptType.Alter, strOwner, DatabaseObjectType.Proc))
 
                 Case SQLScriptType.Drop
-                    ' The Drop text is built exactly as in the one-argument overload.
+                    ' As in the one-argument overload, but under the owner passed in.
                     sbScript.Append(System.Environment.NewLine & String.Format("DROP PROCEDURE [{0}].[{1}]", _
-                        IIf(Me.Owner = "", "dbo", Me.Owner), Me.mstrName) & System.Environment.NewLine)
+                        IIf(strOwner = "", "dbo", strOwner), Me.mstrName) & System.Environment.NewLine)
             End Select
 
             sbScript.Append(System.Environment.NewLine & System.Environment.NewLine)

@@ -43,6 +43,59 @@ Public Class SchemaScriptTests
         Assert.AreEqual(3, script.Split(New String() {"ROWGUIDCOL"}, StringSplitOptions.None).Length - 1)
     End Sub
 
+    <Test()> _
+    Public Sub NewColumnOfAnotherCollationHasCollateRightAfterItsType()
+        Dim column As Schema.SQLSchemaColumn = CYVETOGeneral.SQLServerCurr.Databases.Current.Tables("tblCustomers").Columns("City")
+        column.Collation = "SQL_Latin1_General_CP1_CI_AS"
+
+        StringAssert.Contains("ADD [City] nvarchar(15) COLLATE SQL_Latin1_General_CP1_CI_AS NULL", column.Script(Schema.SQLScriptType.Create))
+    End Sub
+
+    <Test()> _
+    Public Sub UncheckedForeignKeyIsRecreatedWithItsCascade()
+        ' fk_Orders_tblCustomers is not checked.
+        clsLocalDataHandling.ModifyDataInAccessDB("UPDATE [schemaKeys] SET [IsUpdateCascade] = True WHERE [Name] = 'fk_Orders_tblCustomers'", CommandType.Text)
+
+        Dim script As String = Rule("RuleRelationMissingNotForReplication").ScriptGenerate()
+
+        StringAssert.Contains("ON UPDATE CASCADE", script)
+        StringAssert.Contains("NOCHECK CONSTRAINT [fk_Orders_tblCustomers]", script)
+    End Sub
+
+    <Test()> _
+    Public Sub ProcedureAndViewAreScriptedUnderTheOwnerPassedIn()
+        Dim db As Schema.SQLSchemaDatabase = CYVETOGeneral.SQLServerCurr.Databases.Current
+
+        StringAssert.Contains("DROP PROCEDURE [sales].[uspGetCustomer]", db.StoredProcedures("uspGetCustomer").Script(Schema.SQLScriptType.Drop, "sales"))
+        StringAssert.Contains("CREATE PROCEDURE [sales].[uspGetCustomer]", db.StoredProcedures("uspGetCustomer").Script(Schema.SQLScriptType.Create, "sales"))
+        StringAssert.Contains("DROP VIEW [sales].[Customer List]", db.Views("Customer List").Script(Schema.SQLScriptType.Drop, "sales"))
+    End Sub
+
+    <Test()> _
+    Public Sub LeadingSpaceAndEmptyLineUpdatesNameTheTablesOwner()
+        clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [schemaTables] ([Owner], [Name], [ID], [CreateDate], [DataSpaceUsed], [Rows], [SQLScript]) VALUES ('sales', 'Accounts', 105, #2002-06-01#, 0, 2, '')", CommandType.Text)
+        For Each ruleID As String In New String() {"RuleDataStartsWithSpace", "RuleDataStartsWithEmptyLine"}
+            ' The row that the rule's report step writes for a column of sales.Accounts.
+            clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [tblReport] ([ObjectID], [Name], [CategoryID], [Summary], [RuleID], [ParentName], [ObjectName]) " & _
+                "VALUES (105, 'Accounts.Note', 1, '2 record(s)', '" & ruleID & "', 'Accounts', 'Note')", CommandType.Text)
+
+            StringAssert.Contains("UPDATE [sales].[Accounts]", Rule(ruleID).ScriptGenerate())
+        Next
+    End Sub
+
+    <Test()> _
+    Public Sub PrefixRenameLeavesViewsAndProceduresWhoseDependenciesCannotBeRead()
+        clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [schemaStoredProcedures] ([ID], [Name], [Owner], [CreateDate], [Encrypted], [StartUp], [SQLScript]) " & _
+            "VALUES (303, 'GetOrderCount', 'dbo', #2002-06-01#, False, False, 'CREATE PROCEDURE [dbo].[GetOrderCount] AS SELECT COUNT(*) FROM dbo.Orders')", CommandType.Text)
+        ' No server answers there, so sp_depends fails.
+        WorkingDatabaseSettings.CnnString = "Data Source=127.0.0.1,1;Initial Catalog=Northwind;User ID=sa;Password=x;Connect Timeout=2"
+
+        Dim script As String = Rule("RuleObjectPrefixViolatesConvention").ScriptGenerate()
+
+        StringAssert.Contains("Cannot renaming view [Customer List] to [vwCustomer List]", script)
+        StringAssert.Contains("Cannot renaming stored procedure [GetOrderCount] to [uspGetOrderCount]", script)
+    End Sub
+
 End Class
 
 End Namespace

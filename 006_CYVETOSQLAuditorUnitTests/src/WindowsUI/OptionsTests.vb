@@ -62,22 +62,24 @@ Public Class OptionsTests
     End Sub
 
     ''' <summary>
-    ''' Opens the Options form, adds a standard column with the tab's New button and its edit form,
-    ''' then presses the form's OK or Cancel; returns the forms that showed besides those two.
+    ''' Opens the Options form, adds a standard column with the tab's New button (or the buttons
+    ''' named) and its edit form, then presses the form's OK or Cancel; returns the forms that
+    ''' showed besides those two.
     ''' </summary>
-    Private Shared Function AddStandardColumnThen(ByVal columnName As String, ByVal button As String) As String
+    Private Shared Function AddStandardColumnThen(ByVal columnName As String, ByVal button As String, ByVal ParamArray clicks() As String) As String
         Return NewStandardColumnThen(Sub(f)
                                          f.Controls.Find("txtColumnName", True)(0).Text = columnName
                                          CType(f.Controls.Find("cmbDataType", True)(0), ComboBox).SelectedItem = "varchar"
                                          ButtonOf(f, "OK").PerformClick()
-                                     End Sub, button)
+                                     End Sub, button, clicks)
     End Function
 
     ''' <summary>
-    ''' Opens the Options form, hands the edit form of the Standard Columns tab's New button to
-    ''' editForm, then presses the form's OK or Cancel; returns the forms that showed besides those.
+    ''' Opens the Options form, presses the Standard Columns tab's New button (or the tab's and the
+    ''' form's buttons named, in turn), hands its edit form to editForm and answers OK to any other
+    ''' box, then presses the form's OK or Cancel; returns the forms that showed besides those two.
     ''' </summary>
-    Private Shared Function NewStandardColumnThen(ByVal editForm As Action(Of Form), ByVal button As String) As String
+    Private Shared Function NewStandardColumnThen(ByVal editForm As Action(Of Form), ByVal button As String, ByVal ParamArray clicks() As String) As String
         Dim shown As String = String.Empty
         Dim form As New NewOptionsForm
         Dim timer As New Timer With {.Interval = 300}
@@ -87,13 +89,15 @@ Public Class OptionsTests
                                            editForm(f)
                                        ElseIf f IsNot form Then
                                            shown &= f.GetType().Name
-                                           f.Close()
+                                           f.DialogResult = DialogResult.OK
                                        End If
                                    Next
                                End Sub
         AddHandler form.Shown, Sub()
                                    CType(form.Controls.Find("dgdUserDefinedNamingConvention", True)(0), TabControl).SelectedTab = CType(form.Controls.Find("tpgStandardColumn", True)(0), TabPage)
-                                   CType(form.Controls.Find("btnNewStandardColumn", True)(0), Button).PerformClick()
+                                   For Each click As String In If(clicks.Length = 0, New String() {"btnNewStandardColumn"}, clicks)
+                                       If click.StartsWith("btn") Then CType(form.Controls.Find(click, True)(0), Button).PerformClick() Else ButtonOf(form, click).PerformClick()
+                                   Next
                                    ButtonOf(form, button).PerformClick()
                                End Sub
         timer.Start()
@@ -109,8 +113,9 @@ Public Class OptionsTests
         Return form.Controls.Find("dataEntryControl1", True)(0).Controls.OfType(Of Button)().Single(Function(b) b.Text = text)
     End Function
 
+    ''' <summary>A column added, then the tab's Reset to the four default columns, each kept by OK and not by Cancel.</summary>
     <Test()> _
-    Public Sub StandardColumnAddedInOptionsIsKeptByOkAndNotByCancel()
+    Public Sub StandardColumnChangesInOptionsAreKeptByOkAndNotByCancel()
         Dim dataFile As String = DataFileFixture.CopyDataFile()
         DataFileFixture.UseDataFile(dataFile)
         Configuration.IsNoDatabaseSelected = True
@@ -123,6 +128,16 @@ Public Class OptionsTests
             Dim kept As String = "SELECT COUNT(*) FROM tblOptionStandardColumns WHERE ColumnName = '{0}'"
             Assert.AreEqual(1, CInt(clsLocalDataHandling.GetScalarFromAccessDB(String.Format(kept, "ModifiedBy"), CommandType.Text)))
             Assert.AreEqual(0, CInt(clsLocalDataHandling.GetScalarFromAccessDB(String.Format(kept, "CancelledBy"), CommandType.Text)))
+
+            NewStandardColumnThen(Nothing, "Cancel", "btnResetStandardColumn")
+            Assert.AreEqual(1, CInt(clsLocalDataHandling.GetScalarFromAccessDB(String.Format(kept, "ModifiedBy"), CommandType.Text)))
+            NewStandardColumnThen(Nothing, "OK", "btnResetStandardColumn")
+            Assert.AreEqual(0, CInt(clsLocalDataHandling.GetScalarFromAccessDB(String.Format(kept, "ModifiedBy"), CommandType.Text)))
+            Assert.AreEqual(4, CInt(clsLocalDataHandling.GetScalarFromAccessDB("SELECT COUNT(*) FROM tblOptionStandardColumns", CommandType.Text)))
+
+            ' A column applied, then Reset in the same session, goes with the rest.
+            Assert.AreEqual("MessageBoxForm", AddStandardColumnThen("AppliedBy", "OK", "btnNewStandardColumn", "&Apply", "btnResetStandardColumn"))
+            Assert.AreEqual(4, CInt(clsLocalDataHandling.GetScalarFromAccessDB("SELECT COUNT(*) FROM tblOptionStandardColumns", CommandType.Text)))
         Finally
             CYVETOGeneral.RuleCollection = Nothing
             IO.File.Delete(dataFile)

@@ -77,6 +77,38 @@ Public Class WizardsTests
         Assert.AreEqual(String.Empty, page.Controls.Find("lblDetails", True)(0).Text)
     End Sub
 
+    ''' <summary>The main window's Rules menu, built before anything gave the data layer its connection, lists the data file's links.</summary>
+    <Test()> _
+    Public Sub MainWindowBuiltFirstListsTheDataFilesRuleLinks()
+        CYVETO.SQLAuditor.RAD.Common.CommonFactory.ConnectionString = String.Empty
+        Using form As New NewMainForm
+            Dim rules As ToolStripMenuItem = CType(GetType(NewMainForm).GetProperty("mLink", Members).GetValue(form, Nothing), ToolStripMenuItem)
+            Assert.AreEqual("SQL Auditor Rules", rules.DropDownItems(0).Text)
+        End Using
+    End Sub
+
+    ''' <summary>The results page's Wizard button, for a rule whose title starts with its wizard's phrase and for the shipped last-modified rule.</summary>
+    <Test()> _
+    Public Sub ResultsPageOpensEachRulesOwnWizard()
+        Dim page As Page05a2RulesResult = CType(Startup("Page05a2RulesResult"), Page05a2RulesResult)
+        clsLocalDataHandling.GetRuleByName("RuleTableMissingPrimaryKey").RuleTitle = "Primary key on every table"
+        Dim form As TaskForm = CType(Startup("TaskForm"), TaskForm)
+        Dim shown As New List(Of Type)
+        Dim closer As New Timer
+        AddHandler closer.Tick, Sub()
+                                    closer.Stop()
+                                    shown.Add(form.WizardHost.ActivePage.GetType())
+                                    form.DialogResult = DialogResult.Cancel
+                                End Sub
+        For Each ruleID As String In New String() {"RuleTableMissingPrimaryKey", "RuleTableMissingLastModified"}
+            clsLocalDataHandling.GetRuleByName(ruleID).Status = CYVETO.SQLAuditor.Common.ERuleStatus.RedCross
+            closer.Start()
+            GetType(Page05a2RulesResult).GetMethod("ExecuteWizard", Members).Invoke(page, New Object() {"Wizard", ruleID})
+            closer.Stop()
+        Next
+        CollectionAssert.AreEqual(New Type() {GetType(Page05c1PrimaryKey), GetType(Page05g1LastModified)}, shown)
+    End Sub
+
     <Test()> _
     Public Sub PrimaryKeyWizardScriptsTheChosenColumn()
         Dim column As String = CandidateColumn(New PrimaryKeyStrategy, "Order Details")
@@ -132,6 +164,8 @@ Public Class WizardsTests
     ''' <summary>With the sample's two foreign keys removed, step 2 ticks both columns and step 3, the relationships page, scripts them.</summary>
     <Test()> _
     Public Sub ForeignKeyWizardScriptsTheTickedColumnsThroughTheRelationshipsPage()
+        ' No server is here, so step 3 reads no server version only in "No database" mode.
+        CYVETO.SQLAuditor.Common.Configuration.IsNoDatabaseSelected = True
         Using cnn As New OleDb.OleDbConnection(CYVETOGeneral.gstrCnnStrAccessAuditorData)
             cnn.Open()
             Dim cmd As New OleDb.OleDbCommand("DELETE FROM [schemaKeys]", cnn)
