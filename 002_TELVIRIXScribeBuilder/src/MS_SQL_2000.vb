@@ -574,7 +574,7 @@ Friend Class MS_SQL_2000
                 ProgressInfo.txtProgress.AppendText("Done" & Environment.NewLine)
                 ProgressInfo.Update()
             Next
-            ProgressInfo.Close()
+            ProgressInfo.Hide()
             Return True
 
         Catch ex As Exception
@@ -947,7 +947,7 @@ Friend Class MS_SQL_2000
                 ProgressInfo.txtProgress.AppendText("Done" & Environment.NewLine)
                 ProgressInfo.Update()
             Next
-            ProgressInfo.Close()
+            ProgressInfo.Hide()
         Catch ex As Exception
             Return False
         End Try
@@ -1018,7 +1018,7 @@ Friend Class MS_SQL_2000
                 ProgressInfo.txtProgress.AppendText("done")
                 ProgressInfo.Update()
             Next
-            ProgressInfo.Close()
+            ProgressInfo.Hide()
 
         Catch ex As Exception
             Return False
@@ -1069,7 +1069,7 @@ Friend Class MS_SQL_2000
                 ProgressInfo.txtProgress.AppendText("done")
                 ProgressInfo.Update()
             Next
-            ProgressInfo.Close()
+            ProgressInfo.Hide()
         Catch ex As Exception
             Return False
         End Try
@@ -1183,7 +1183,7 @@ Friend Class MS_SQL_2000
                 ProgressInfo.txtProgress.AppendText("done")
                 ProgressInfo.Update()
             Next
-            ProgressInfo.Close()
+            ProgressInfo.Hide()
             Return True
 
         Catch ex As Exception
