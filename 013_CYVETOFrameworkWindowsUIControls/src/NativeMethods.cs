@@ -248,17 +248,21 @@ namespace CYVETO.Framework.WindowsUI.Controls
 
         /// <summary>
         /// Overload taking System.Drawing.Rectangle; Rectangle stores x, y, width, height, whereas
-        /// RECT stores edges, so the two layouts differ.
+        /// RECT stores edges, so both are converted to RECT for the call.
         /// </summary>
-        [DllImport("uxtheme.dll", CallingConvention = CallingConvention.StdCall)]
-        public static extern void DrawThemeBackground(
+        public static void DrawThemeBackground(
                 HandleRef hTheme,   // handle to theme data
                 HandleRef hdc,      // handle to device context
                 int iPartId,        // part to draw
                 int iStateId,       // state to draw
                 ref Rectangle pRect,    // rectangle to draw in
                 ref Rectangle pClipRect // clip rectangle
-                );
+                )
+        {
+            RECT rect = new RECT(pRect.Left, pRect.Top, pRect.Right, pRect.Bottom);
+            RECT clipRect = new RECT(pClipRect.Left, pClipRect.Top, pClipRect.Right, pClipRect.Bottom);
+            DrawThemeBackground(hTheme, hdc, iPartId, iStateId, ref rect, ref clipRect);
+        }
 
         /// <summary>
         /// Paints the parent's background behind the control, as transparent controls need before
