@@ -202,8 +202,13 @@ namespace CYVETO.Framework.WindowsUI.Controls
         public static extern int RegisterWindowMessage([MarshalAs(UnmanagedType.LPStr)]string lpString);
 
         // !!! Text and Fonts
-        [DllImport("user32.dll", CharSet = CharSet.Auto)]
-        public static extern int DrawText(HandleRef hdc, String lpString, int nCount, ref Rectangle lpRect, UInt32 uFormat);
+        public static int DrawText(HandleRef hdc, String lpString, int nCount, ref Rectangle lpRect, UInt32 uFormat)
+        {
+            RECT rect = new RECT(lpRect.Left, lpRect.Top, lpRect.Right, lpRect.Bottom);
+            int result = DrawText(hdc, lpString, nCount, ref rect, uFormat);
+            lpRect = Rectangle.FromLTRB(rect.left, rect.top, rect.right, rect.bottom);
+            return result;
+        }
 
         /// <summary>
         /// When DT_CALCRECT is set, lpRect is changed to the measured size and no text is drawn.
@@ -269,7 +274,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
         /// drawing themselves.
         /// </summary>
         [DllImport("uxtheme.dll", CallingConvention = CallingConvention.StdCall)]
-        public static extern int DrawThemeParentBackground(HandleRef hWnd, HandleRef hdc, ref Rectangle rect);
+        public static extern int DrawThemeParentBackground(HandleRef hWnd, HandleRef hdc, ref RECT rect);
 
         [DllImport("uxtheme.dll", CallingConvention = CallingConvention.StdCall)]
         public static extern void GetThemeColor(
@@ -294,8 +299,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
                 int dwTextFlags2,
                 ref RECT rect
                 );
-        [DllImport("uxtheme.dll", CallingConvention = CallingConvention.StdCall, CharSet = CharSet.Unicode)]
-        public static extern int DrawThemeText(
+        public static int DrawThemeText(
                 HandleRef hTheme,
                 HandleRef hdc,
                 int iPartId,
@@ -305,7 +309,11 @@ namespace CYVETO.Framework.WindowsUI.Controls
                 int dwTextFlag,
                 int dwTextFlags2,
                 ref Rectangle rect
-                );
+                )
+        {
+            RECT r = new RECT(rect.Left, rect.Top, rect.Right, rect.Bottom);
+            return DrawThemeText(hTheme, hdc, iPartId, iStateId, pszText, iCharCount, dwTextFlag, dwTextFlags2, ref r);
+        }
 
         /// <summary>
         /// pBoundingRect is an input; pExtentRect receives the measured text size.
