@@ -699,10 +699,10 @@ namespace CYVETO.Framework.WindowsUI.Threading
 				bool actionChosen = false;
 
 				//a background worker failed, decide what to do.
-				if (!success && useRetryAbortCancelOnFailed)
+				if (!success && useRetryAbortCancelOnFailed && TaskDetails[index].State != TaskState.Cancelled)
 				{
-					// A cancelled task also returns success false, so this dialog appears for
-					// cancellations as well as failures. Button2 makes Retry the default.
+					// A task the user cancelled keeps its Cancelled state, so only failures reach
+					// this dialog. Button2 makes Retry the default.
 					DialogResult result =
 						MessageBox.Show(this,
 										"An error occurred on task: " + Tasks[index].Description + Environment.
