@@ -31,6 +31,16 @@ namespace CYVETO.Framework.Tests
             }
         }
 
+        private class WorkerRunningUntilCancelled : ProgressWorker
+        {
+            public override bool Run()
+            {
+                while (!ShouldCancel)
+                    System.Threading.Thread.Sleep(10);
+                return false;
+            }
+        }
+
         [Test, Timeout(60000)]
         public void ProgressForm_RunsWorkerToItsEndAndCloses()
         {
@@ -66,6 +76,35 @@ namespace CYVETO.Framework.Tests
                 Assert.AreEqual(DialogResult.Abort, form.ShowDialog());
             }
             Assert.AreEqual(1, completed);
+        }
+
+        [Test, Timeout(60000)]
+        public void MultiProgressForm_AsksNoRetryForATaskTheUserCancels()
+        {
+            ProgressWorkerCollection tasks = new ProgressWorkerCollection();
+            tasks.Add(new WorkerRunningUntilCancelled());
+            tasks.Add(new CountingWorker());
+            string shown = string.Empty;
+            using (MultiProgressForm form = new MultiProgressForm(tasks, true, true))
+            using (Timer timer = new Timer())
+            {
+                form.UseOrderedExecution = true;
+                form.UseRetryAbortCancelOnFailed = true;
+                form.Shown += delegate
+                {
+                    ((ListView) form.Controls.Find("taskDetailsListView", true)[0]).Items[0].Selected = true;
+                    ((Button) form.Controls.Find("cancelButton", true)[0]).PerformClick();
+                };
+                timer.Interval = 300;
+                timer.Tick += delegate
+                {
+                    foreach (Form open in new System.Collections.ArrayList(Application.OpenForms))
+                        if (open != form) { shown += open.GetType().Name; open.Close(); }
+                };
+                timer.Start();
+                Assert.AreEqual(DialogResult.Abort, form.ShowDialog());
+            }
+            Assert.AreEqual(string.Empty, shown);
         }
 
         [Test]
