@@ -129,12 +129,13 @@ Namespace Rules
             ' is therefore scripted only once each way.
             Dim droppedNames, recreatedNames As Collections.Hashtable
 
-            Dim changeScript, restoreScript As SQLScript
+            Dim changeScript, restoreScript, relationScript As SQLScript
 
             changeScript = GetSQLScriptBuilder()
 
             'Reserve for Off-line Script
             restoreScript = GetSQLScriptBuilder()
+            relationScript = GetSQLScriptBuilder()
 
             'Hash tables
             droppedNames = New Collections.Hashtable()
@@ -276,18 +277,18 @@ Namespace Rules
                     For Each curRelation In curColumn.ChildRelations
                         If Not recreatedNames.ContainsKey(curRelation.Name) Then
                             recreatedNames.Add(curRelation.Name, curRelation.Name)
-                            restoreScript.AppendComment("Restore foreign keys - child ... ")
+                            relationScript.AppendComment("Restore foreign keys - child ... ")
                             ' Child relations are recreated with IgnoreDataIntegrityOnCreate,
                             ' while parent relations use the default check type.
-                            restoreScript.Append(curRelation.Script(SQLScriptType.Create, SQLSchemaRelationCheckType.IgnoreDataIntegrityOnCreate))
+                            relationScript.Append(curRelation.Script(SQLScriptType.Create, SQLSchemaRelationCheckType.IgnoreDataIntegrityOnCreate))
                         End If
                     Next
 
                     For Each curRelation In curColumn.ParentRelations
                         If Not recreatedNames.ContainsKey(curRelation.Name) Then
                             recreatedNames.Add(curRelation.Name, curRelation.Name)
-                            restoreScript.AppendComment("Restore foreign keys - child ... ")
-                            restoreScript.Append(curRelation.Script(SQLScriptType.Create))
+                            relationScript.AppendComment("Restore foreign keys - child ... ")
+                            relationScript.Append(curRelation.Script(SQLScriptType.Create))
                         End If
                     Next
 
@@ -299,6 +300,8 @@ Namespace Rules
 
                 ' Don't loose recent Off-line Script 
                 changeScript.Append(restoreScript.ToString())
+                ' Foreign keys follow every restored index, so the keys they reference exist again.
+                changeScript.Append(relationScript.ToString())
 
                 'Script constraints for last table
                 changeScript.AppendNewLine()
