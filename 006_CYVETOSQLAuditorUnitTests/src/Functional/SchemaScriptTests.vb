@@ -84,6 +84,22 @@ Public Class SchemaScriptTests
     End Sub
 
     <Test()> _
+    Public Sub DatetimeChangeRecreatesTheReferencedKeyBeforeItsForeignKey()
+        ' The rows that the report step writes when the key column and the column that references it
+        ' are both datetime; the referencing table comes first.
+        For Each tableName As String In New String() {"Order Details", "Orders"}
+            clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [tblReport] ([ObjectID], [Name], [CategoryID], [Summary], [RuleID]) " & _
+                "VALUES (0, '" & tableName & "', 1, 'OrderID', 'RuleDatatypeDatetimeToSmalldatetime')", CommandType.Text)
+        Next
+
+        Dim script As String = Rule("RuleDatatypeDatetimeToSmalldatetime").ScriptGenerate()
+
+        Dim key As Integer = script.IndexOf("ADD CONSTRAINT [pk_Orders] PRIMARY KEY")
+        Assert.Greater(key, 0)
+        Assert.Less(key, script.IndexOf("[fk_OrderDetails_Orders] FOREIGN KEY"))
+    End Sub
+
+    <Test()> _
     Public Sub PrefixRenameLeavesViewsAndProceduresWhoseDependenciesCannotBeRead()
         clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [schemaStoredProcedures] ([ID], [Name], [Owner], [CreateDate], [Encrypted], [StartUp], [SQLScript]) " & _
             "VALUES (303, 'GetOrderCount', 'dbo', #2002-06-01#, False, False, 'CREATE PROCEDURE [dbo].[GetOrderCount] AS SELECT COUNT(*) FROM dbo.Orders')", CommandType.Text)
