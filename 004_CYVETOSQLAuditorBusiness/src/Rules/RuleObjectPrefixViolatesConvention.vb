@@ -245,7 +245,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
                 Continue For
             End If
 
-            Dim correctObjectName As Boolean = row.Name.ToLower().Trim().StartsWith(prefix)
+            Dim correctObjectName As Boolean = row.Name.ToLower().Trim().StartsWith(prefix.ToLower())
 
             If correctObjectName Then
                 Continue For
