@@ -736,7 +736,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
                 Continue For
             End If
 
-            Dim correctObjectName As Boolean = row.Name.ToLower.Trim.StartsWith(indexPrefix)
+            Dim correctObjectName As Boolean = row.Name.ToLower.Trim.StartsWith(indexPrefix.ToLower)
             If correctObjectName Then
                 Continue For
             End If
