@@ -1,5 +1,6 @@
 Imports NUnit.Framework
 Imports CYVETO.SQLAuditor.Business
+Imports CYVETO.SQLAuditor.Common
 
 Namespace Functional
 ''' <summary>
@@ -97,6 +98,21 @@ Public Class SchemaScriptTests
         Dim key As Integer = script.IndexOf("ADD CONSTRAINT [pk_Orders] PRIMARY KEY")
         Assert.Greater(key, 0)
         Assert.Less(key, script.IndexOf("[fk_OrderDetails_Orders] FOREIGN KEY"))
+    End Sub
+
+    <Test()> _
+    Public Sub IndexWithTheUpperCasePrefixIsNeitherReportedNorRenamed()
+        Dim row As NamingConventionsDataSet.tblOptionNamingConventionsRow = NamingConventions.NonClusteredIndexRow
+        row.PrefixDefaultValue = "IX_"
+        Try
+            Rule("RuleObjectPrefixViolatesConvention").ReportGenerate()
+            Dim script As String = Rule("RuleObjectPrefixViolatesConvention").ScriptGenerate()
+
+            Assert.AreEqual(0, clsLocalDataHandling.GetScalarFromAccessDB("SELECT COUNT(*) FROM tblReport WHERE Name = 'ix_Orders_RowID'", CommandType.Text))
+            StringAssert.DoesNotContain("DROP INDEX", script)
+        Finally
+            row.PrefixDefaultValue = "ix_"
+        End Try
     End Sub
 
     <Test()> _
