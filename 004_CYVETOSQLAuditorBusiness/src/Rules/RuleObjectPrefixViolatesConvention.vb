@@ -740,6 +740,9 @@ Partial Public Class RuleObjectPrefixViolatesConvention
             If correctObjectName Then
                 Continue For
             End If
+            ' An index over several columns has a row for each, and is dropped and renamed once.
+            If hashtableIndexChecked.Contains((row.ObjectName & "." & row.Name).ToLower()) Then Continue For
+            hashtableIndexChecked.Add((row.ObjectName & "." & row.Name).ToLower())
 
             'Delete Index Script
             script.AppendComment(String.Format("Droping Index [{2}] on [{0}].[{1}]", row.ObjectOwner, row.ObjectName, row.Name))
