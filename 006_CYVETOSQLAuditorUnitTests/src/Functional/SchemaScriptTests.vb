@@ -116,6 +116,19 @@ Public Class SchemaScriptTests
     End Sub
 
     <Test()> _
+    Public Sub IndexOverTwoColumnsIsDroppedAndRecreatedOnce()
+        For Each column As String In New String() {"CustomerID", "OrderDate"}
+            clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [schemaIndexes] ([ObjectType], [ObjectOwner], [ObjectName], [Name], [ColumnName], [Clustered], [PrimaryKey], [UniqueIndex], [UniqueConstraint], [SQLScript]) " & _
+                "VALUES ('Table', 'dbo', 'Orders', 'OrdersByCustomer', '" & column & "', False, False, False, False, 'CREATE NONCLUSTERED INDEX [OrdersByCustomer] ON [dbo].[Orders] ([CustomerID], [OrderDate])')", CommandType.Text)
+        Next
+
+        Dim script As String = Rule("RuleObjectPrefixViolatesConvention").ScriptGenerate()
+
+        Assert.AreEqual(1, script.Split(New String() {"DROP INDEX"}, StringSplitOptions.None).Length - 1)
+        Assert.AreEqual(1, script.Split(New String() {"create nonclustered index"}, StringSplitOptions.None).Length - 1)
+    End Sub
+
+    <Test()> _
     Public Sub PrefixRenameLeavesViewsAndProceduresWhoseDependenciesCannotBeRead()
         clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [schemaStoredProcedures] ([ID], [Name], [Owner], [CreateDate], [Encrypted], [StartUp], [SQLScript]) " & _
             "VALUES (303, 'GetOrderCount', 'dbo', #2002-06-01#, False, False, 'CREATE PROCEDURE [dbo].[GetOrderCount] AS SELECT COUNT(*) FROM dbo.Orders')", CommandType.Text)
