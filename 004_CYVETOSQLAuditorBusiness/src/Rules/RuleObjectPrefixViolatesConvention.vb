@@ -461,8 +461,8 @@ Partial Public Class RuleObjectPrefixViolatesConvention
         If NamingConventions.IsEmptyPrefixTable Then
         Else
             ' The new table prefix is the first entry of the required list, e.g. "tbl, t" turns
-            ' Orders into tblOrders. Other object kinds take the first entry of their default
-            ' list.
+            ' Orders into tblOrders. Indexes take the first entry of their own required list;
+            ' views, procedures and triggers that of their default list.
             prefix = GetFirstDefaultPrefix(NamingConventions.TableRow.PrefixValue)
             For Each table As Schema.SQLSchemaTable In db.Tables
                 objectName = table.Name
@@ -824,22 +824,22 @@ Partial Public Class RuleObjectPrefixViolatesConvention
     Private Function GetPrefixForIndex(ByVal row As schemaIndexesDataSet.schemaIndexesRow) As String
         If row.PrimaryKey Or row.UniqueConstraint Then
             If row.Clustered Then
-                Return GetFirstDefaultPrefix(NamingConventions.ClusteredPrimaryKeyRow.PrefixDefaultValue)
+                Return GetFirstDefaultPrefix(NamingConventions.ClusteredPrimaryKeyRow.PrefixValue)
             Else
-                Return GetFirstDefaultPrefix(NamingConventions.NonClusteredPrimaryKeyRow.PrefixDefaultValue)
+                Return GetFirstDefaultPrefix(NamingConventions.NonClusteredPrimaryKeyRow.PrefixValue)
             End If
         Else
             If row.Clustered Then
                 If row.UniqueIndex Then
-                    Return GetFirstDefaultPrefix(NamingConventions.ClusteredUniqueIndexRow.PrefixDefaultValue)
+                    Return GetFirstDefaultPrefix(NamingConventions.ClusteredUniqueIndexRow.PrefixValue)
                 Else
-                    Return GetFirstDefaultPrefix(NamingConventions.ClusteredNonUniqueIndexRow.PrefixDefaultValue)
+                    Return GetFirstDefaultPrefix(NamingConventions.ClusteredNonUniqueIndexRow.PrefixValue)
                 End If
             Else
                 If row.UniqueIndex Then
-                    Return GetFirstDefaultPrefix(NamingConventions.NonClusteredUniqueIndexRow.PrefixDefaultValue)
+                    Return GetFirstDefaultPrefix(NamingConventions.NonClusteredUniqueIndexRow.PrefixValue)
                 Else
-                    Return GetFirstDefaultPrefix(NamingConventions.NonClusteredIndexRow.PrefixDefaultValue)
+                    Return GetFirstDefaultPrefix(NamingConventions.NonClusteredIndexRow.PrefixValue)
                 End If
             End If
         End If
