@@ -101,17 +101,22 @@ Public Class SchemaScriptTests
     End Sub
 
     <Test()> _
-    Public Sub IndexWithTheUpperCasePrefixIsNeitherReportedNorRenamed()
+    Public Sub IndexPrefixSetInOptionsIsMatchedInAnyCase()
         Dim row As NamingConventionsDataSet.tblOptionNamingConventionsRow = NamingConventions.NonClusteredIndexRow
-        row.PrefixDefaultValue = "IX_"
+        row.PrefixValue = "IX_"
         Try
             Rule("RuleObjectPrefixViolatesConvention").ReportGenerate()
             Dim script As String = Rule("RuleObjectPrefixViolatesConvention").ScriptGenerate()
 
             Assert.AreEqual(0, clsLocalDataHandling.GetScalarFromAccessDB("SELECT COUNT(*) FROM tblReport WHERE Name = 'ix_Orders_RowID'", CommandType.Text))
             StringAssert.DoesNotContain("DROP INDEX", script)
+
+            ' The prefix is the one set in the options, not the shipped default.
+            row.PrefixValue = "idx_"
+            Rule("RuleObjectPrefixViolatesConvention").ReportGenerate()
+            Assert.AreEqual(1, clsLocalDataHandling.GetScalarFromAccessDB("SELECT COUNT(*) FROM tblReport WHERE Name = 'ix_Orders_RowID'", CommandType.Text))
         Finally
-            row.PrefixDefaultValue = "ix_"
+            row.PrefixValue = "ix_"
         End Try
     End Sub
 
