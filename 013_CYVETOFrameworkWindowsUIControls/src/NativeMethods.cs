@@ -202,8 +202,13 @@ namespace CYVETO.Framework.WindowsUI.Controls
         public static extern int RegisterWindowMessage([MarshalAs(UnmanagedType.LPStr)]string lpString);
 
         // !!! Text and Fonts
-        [DllImport("user32.dll", CharSet = CharSet.Auto)]
-        public static extern int DrawText(HandleRef hdc, String lpString, int nCount, ref Rectangle lpRect, UInt32 uFormat);
+        public static int DrawText(HandleRef hdc, String lpString, int nCount, ref Rectangle lpRect, UInt32 uFormat)
+        {
+            RECT rect = new RECT(lpRect.Left, lpRect.Top, lpRect.Right, lpRect.Bottom);
+            int result = DrawText(hdc, lpString, nCount, ref rect, uFormat);
+            lpRect = Rectangle.FromLTRB(rect.left, rect.top, rect.right, rect.bottom);
+            return result;
+        }
 
         /// <summary>
         /// When DT_CALCRECT is set, lpRect is changed to the measured size and no text is drawn.
@@ -248,24 +253,28 @@ namespace CYVETO.Framework.WindowsUI.Controls
 
         /// <summary>
         /// Overload taking System.Drawing.Rectangle; Rectangle stores x, y, width, height, whereas
-        /// RECT stores edges, so the two layouts differ.
+        /// RECT stores edges, so both are converted to RECT for the call.
         /// </summary>
-        [DllImport("uxtheme.dll", CallingConvention = CallingConvention.StdCall)]
-        public static extern void DrawThemeBackground(
+        public static void DrawThemeBackground(
                 HandleRef hTheme,   // handle to theme data
                 HandleRef hdc,      // handle to device context
                 int iPartId,        // part to draw
                 int iStateId,       // state to draw
                 ref Rectangle pRect,    // rectangle to draw in
                 ref Rectangle pClipRect // clip rectangle
-                );
+                )
+        {
+            RECT rect = new RECT(pRect.Left, pRect.Top, pRect.Right, pRect.Bottom);
+            RECT clipRect = new RECT(pClipRect.Left, pClipRect.Top, pClipRect.Right, pClipRect.Bottom);
+            DrawThemeBackground(hTheme, hdc, iPartId, iStateId, ref rect, ref clipRect);
+        }
 
         /// <summary>
         /// Paints the parent's background behind the control, as transparent controls need before
         /// drawing themselves.
         /// </summary>
         [DllImport("uxtheme.dll", CallingConvention = CallingConvention.StdCall)]
-        public static extern int DrawThemeParentBackground(HandleRef hWnd, HandleRef hdc, ref Rectangle rect);
+        public static extern int DrawThemeParentBackground(HandleRef hWnd, HandleRef hdc, ref RECT rect);
 
         [DllImport("uxtheme.dll", CallingConvention = CallingConvention.StdCall)]
         public static extern void GetThemeColor(
@@ -290,8 +299,7 @@ namespace CYVETO.Framework.WindowsUI.Controls
                 int dwTextFlags2,
                 ref RECT rect
                 );
-        [DllImport("uxtheme.dll", CallingConvention = CallingConvention.StdCall, CharSet = CharSet.Unicode)]
-        public static extern int DrawThemeText(
+        public static int DrawThemeText(
                 HandleRef hTheme,
                 HandleRef hdc,
                 int iPartId,
@@ -301,7 +309,11 @@ namespace CYVETO.Framework.WindowsUI.Controls
                 int dwTextFlag,
                 int dwTextFlags2,
                 ref Rectangle rect
-                );
+                )
+        {
+            RECT r = new RECT(rect.Left, rect.Top, rect.Right, rect.Bottom);
+            return DrawThemeText(hTheme, hdc, iPartId, iStateId, pszText, iCharCount, dwTextFlag, dwTextFlags2, ref r);
+        }
 
         /// <summary>
         /// pBoundingRect is an input; pExtentRect receives the measured text size.

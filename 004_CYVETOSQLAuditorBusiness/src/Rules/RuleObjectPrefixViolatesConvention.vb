@@ -245,7 +245,7 @@ Partial Public Class RuleObjectPrefixViolatesConvention
                 Continue For
             End If
 
-            Dim correctObjectName As Boolean = row.Name.ToLower().Trim().StartsWith(prefix)
+            Dim correctObjectName As Boolean = row.Name.ToLower().Trim().StartsWith(prefix.ToLower())
 
             If correctObjectName Then
                 Continue For
@@ -461,8 +461,8 @@ Partial Public Class RuleObjectPrefixViolatesConvention
         If NamingConventions.IsEmptyPrefixTable Then
         Else
             ' The new table prefix is the first entry of the required list, e.g. "tbl, t" turns
-            ' Orders into tblOrders. Other object kinds take the first entry of their default
-            ' list.
+            ' Orders into tblOrders. Indexes take the first entry of their own required list;
+            ' views, procedures and triggers that of their default list.
             prefix = GetFirstDefaultPrefix(NamingConventions.TableRow.PrefixValue)
             For Each table As Schema.SQLSchemaTable In db.Tables
                 objectName = table.Name
@@ -736,10 +736,13 @@ Partial Public Class RuleObjectPrefixViolatesConvention
                 Continue For
             End If
 
-            Dim correctObjectName As Boolean = row.Name.ToLower.Trim.StartsWith(indexPrefix)
+            Dim correctObjectName As Boolean = row.Name.ToLower.Trim.StartsWith(indexPrefix.ToLower)
             If correctObjectName Then
                 Continue For
             End If
+            ' An index over several columns has a row for each, and is dropped and renamed once.
+            If hashtableIndexChecked.Contains((row.ObjectName & "." & row.Name).ToLower()) Then Continue For
+            hashtableIndexChecked.Add((row.ObjectName & "." & row.Name).ToLower())
 
             'Delete Index Script
             script.AppendComment(String.Format("Droping Index [{2}] on [{0}].[{1}]", row.ObjectOwner, row.ObjectName, row.Name))
@@ -821,22 +824,22 @@ Partial Public Class RuleObjectPrefixViolatesConvention
     Private Function GetPrefixForIndex(ByVal row As schemaIndexesDataSet.schemaIndexesRow) As String
         If row.PrimaryKey Or row.UniqueConstraint Then
             If row.Clustered Then
-                Return GetFirstDefaultPrefix(NamingConventions.ClusteredPrimaryKeyRow.PrefixDefaultValue)
+                Return GetFirstDefaultPrefix(NamingConventions.ClusteredPrimaryKeyRow.PrefixValue)
             Else
-                Return GetFirstDefaultPrefix(NamingConventions.NonClusteredPrimaryKeyRow.PrefixDefaultValue)
+                Return GetFirstDefaultPrefix(NamingConventions.NonClusteredPrimaryKeyRow.PrefixValue)
             End If
         Else
             If row.Clustered Then
                 If row.UniqueIndex Then
-                    Return GetFirstDefaultPrefix(NamingConventions.ClusteredUniqueIndexRow.PrefixDefaultValue)
+                    Return GetFirstDefaultPrefix(NamingConventions.ClusteredUniqueIndexRow.PrefixValue)
                 Else
-                    Return GetFirstDefaultPrefix(NamingConventions.ClusteredNonUniqueIndexRow.PrefixDefaultValue)
+                    Return GetFirstDefaultPrefix(NamingConventions.ClusteredNonUniqueIndexRow.PrefixValue)
                 End If
             Else
                 If row.UniqueIndex Then
-                    Return GetFirstDefaultPrefix(NamingConventions.NonClusteredUniqueIndexRow.PrefixDefaultValue)
+                    Return GetFirstDefaultPrefix(NamingConventions.NonClusteredUniqueIndexRow.PrefixValue)
                 Else
-                    Return GetFirstDefaultPrefix(NamingConventions.NonClusteredIndexRow.PrefixDefaultValue)
+                    Return GetFirstDefaultPrefix(NamingConventions.NonClusteredIndexRow.PrefixValue)
                 End If
             End If
         End If

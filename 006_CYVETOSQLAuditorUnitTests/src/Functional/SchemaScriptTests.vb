@@ -1,5 +1,6 @@
 Imports NUnit.Framework
 Imports CYVETO.SQLAuditor.Business
+Imports CYVETO.SQLAuditor.Common
 
 Namespace Functional
 ''' <summary>
@@ -81,6 +82,55 @@ Public Class SchemaScriptTests
 
             StringAssert.Contains("UPDATE [sales].[Accounts]", Rule(ruleID).ScriptGenerate())
         Next
+    End Sub
+
+    <Test()> _
+    Public Sub DatetimeChangeRecreatesTheReferencedKeyBeforeItsForeignKey()
+        ' The rows that the report step writes when the key column and the column that references it
+        ' are both datetime; the referencing table comes first.
+        For Each tableName As String In New String() {"Order Details", "Orders"}
+            clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [tblReport] ([ObjectID], [Name], [CategoryID], [Summary], [RuleID]) " & _
+                "VALUES (0, '" & tableName & "', 1, 'OrderID', 'RuleDatatypeDatetimeToSmalldatetime')", CommandType.Text)
+        Next
+
+        Dim script As String = Rule("RuleDatatypeDatetimeToSmalldatetime").ScriptGenerate()
+
+        Dim key As Integer = script.IndexOf("ADD CONSTRAINT [pk_Orders] PRIMARY KEY")
+        Assert.Greater(key, 0)
+        Assert.Less(key, script.IndexOf("[fk_OrderDetails_Orders] FOREIGN KEY"))
+    End Sub
+
+    <Test()> _
+    Public Sub IndexPrefixSetInOptionsIsMatchedInAnyCase()
+        Dim row As NamingConventionsDataSet.tblOptionNamingConventionsRow = NamingConventions.NonClusteredIndexRow
+        row.PrefixValue = "IX_"
+        Try
+            Rule("RuleObjectPrefixViolatesConvention").ReportGenerate()
+            Dim script As String = Rule("RuleObjectPrefixViolatesConvention").ScriptGenerate()
+
+            Assert.AreEqual(0, clsLocalDataHandling.GetScalarFromAccessDB("SELECT COUNT(*) FROM tblReport WHERE Name = 'ix_Orders_RowID'", CommandType.Text))
+            StringAssert.DoesNotContain("DROP INDEX", script)
+
+            ' The prefix is the one set in the options, not the shipped default.
+            row.PrefixValue = "idx_"
+            Rule("RuleObjectPrefixViolatesConvention").ReportGenerate()
+            Assert.AreEqual(1, clsLocalDataHandling.GetScalarFromAccessDB("SELECT COUNT(*) FROM tblReport WHERE Name = 'ix_Orders_RowID'", CommandType.Text))
+        Finally
+            row.PrefixValue = "ix_"
+        End Try
+    End Sub
+
+    <Test()> _
+    Public Sub IndexOverTwoColumnsIsDroppedAndRecreatedOnce()
+        For Each column As String In New String() {"CustomerID", "OrderDate"}
+            clsLocalDataHandling.ModifyDataInAccessDB("INSERT INTO [schemaIndexes] ([ObjectType], [ObjectOwner], [ObjectName], [Name], [ColumnName], [Clustered], [PrimaryKey], [UniqueIndex], [UniqueConstraint], [SQLScript]) " & _
+                "VALUES ('Table', 'dbo', 'Orders', 'OrdersByCustomer', '" & column & "', False, False, False, False, 'CREATE NONCLUSTERED INDEX [OrdersByCustomer] ON [dbo].[Orders] ([CustomerID], [OrderDate])')", CommandType.Text)
+        Next
+
+        Dim script As String = Rule("RuleObjectPrefixViolatesConvention").ScriptGenerate()
+
+        Assert.AreEqual(1, script.Split(New String() {"DROP INDEX"}, StringSplitOptions.None).Length - 1)
+        Assert.AreEqual(1, script.Split(New String() {"create nonclustered index"}, StringSplitOptions.None).Length - 1)
     End Sub
 
     <Test()> _
